@@ -1,0 +1,4 @@
+Partial Class BSdisplay
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,483 @@
+Imports System.Data.OleDb
+Partial Public Class DailySheetCash
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Posts one receipt as a double entry. The Cash ledger table gets a Cr row naming the party,
+    ''' and the party's table gets a Dr row naming Cash. Each ledger has its own table, "L" plus its
+    ''' id.
+    ''' </summary>
+    Private Sub save2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles save2.Click
+        Try
+            Dim cid As Integer = LedgerId(lna2.Text)
+            ' A Return inside the Try still runs Finally, so cn.Close runs even when validation
+            ' stops the save.
+            If cid = 0 Then
+                MsgBox(lna2.Text & " Invalid Ledger.")
+                Return
+            End If
+            'checking receipt amount
+            If dAmt2.Text = "" Then
+                MsgBox("Empty  Amount.")
+                Return
+            End If
+
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            VoucherSave()
+
+            cid = LedgerId("Cash") 'CASH "Debit"
+
+            ' Values are positional. On the Cash row the amount goes in the sixth column with 0 in
+            ' the seventh, and the party row reverses this, so the column order of every L table
+            ' must match.
+            st = "insert into L" & cid & " values(?,?,'Cr',?,'Receipt',?,0,?)"
+
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("@vno", vno.Text)
+            cmd.Parameters.AddWithValue("@dat", dDat.Text)
+            cmd.Parameters.AddWithValue("@lname", lna2.Text)
+            cmd.Parameters.AddWithValue("@amt", dAmt2.Text)
+            cmd.Parameters.AddWithValue("@rem", rema2.Text)
+            cmd.ExecuteNonQuery()
+
+            cid = LedgerId(lna2.Text) 'receipt
+            st = "insert into L" & cid & " values(?,?,'Dr','Cash','Receipt',0,?,?)"
+
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("@vno", vno.Text)
+            cmd.Parameters.AddWithValue("@dat", dDat.Text)
+            cmd.Parameters.AddWithValue("@amt", dAmt2.Text)
+            cmd.Parameters.AddWithValue("@rem", rema2.Text)
+            cmd.ExecuteNonQuery()
+            show2_Click(sender, e)
+
+            ' Cleared only after both inserts succeed. If either throws, the amount stays in the
+            ' box for another attempt.
+            dAmt2.Text = ""
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            cn.Close()
+        End Try
+
+    End Sub
+
+    Private Sub lna1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lna1.Click
+        ' The list is rebuilt from scratch on every click. The name is read by position from
+        ' column 1, so the Ledger column order matters.
+        st = "select * from Ledger order by LName"
+        adp = New OleDbDataAdapter(st, cn)
+        Dim ds As New DataSet
+        r = adp.Fill(ds, "cha")
+        lna1.Items.Clear()
+        For i As Integer = 0 To r - 1 Step 1
+            lna1.Items.Add(ds.Tables("cha").Rows(i).Item(1).ToString)
+        Next
+    End Sub
+
+    Private Sub lna1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lna1.SelectedIndexChanged
+        Try
+            st = "select * from Ledger where Lname=?"
+            adp = New OleDbDataAdapter(st, cn)
+            adp.SelectCommand.Parameters.AddWithValue("@lname", lna1.Text)
+            ds1 = New DataSet
+            r = adp.Fill(ds1, "cha")
+            If r <> 0 Then
+
+                ' Only the first matching row is used, and column 6 is read by position.
+                comAdd1.Text = (ds1.Tables("cha").Rows(0).Item(6).ToString)
+
+            Else
+                MsgBox("Wrong Ledger.")
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    Private Sub lna2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lna2.Click
+        st = "select * from Ledger order by LName"
+        adp = New OleDbDataAdapter(st, cn)
+        Dim ds As New DataSet
+        r = adp.Fill(ds, "cha")
+        lna2.Items.Clear()
+        For i As Integer = 0 To r - 1 Step 1
+            lna2.Items.Add(ds.Tables("cha").Rows(i).Item(1).ToString)
+        Next
+    End Sub
+
+    Private Sub lna2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lna2.SelectedIndexChanged
+        Try
+            st = "select * from Ledger where Lname=?"
+            adp = New OleDbDataAdapter(st, cn)
+            adp.SelectCommand.Parameters.AddWithValue("@lname", lna2.Text)
+            ds1 = New DataSet
+            r = adp.Fill(ds1, "cha")
+            If r <> 0 Then
+
+                comAdd2.Text = (ds1.Tables("cha").Rows(0).Item(6).ToString)
+
+            Else
+                MsgBox("Wrong Ledger.")
+            End If
+
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+
+    Private Sub show3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub show4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub Panel2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel2.Paint
+
+    End Sub
+
+    Private Sub dg3_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg3.CellClick
+        Try
+            ' Skips the header (-1) and the last grid row.
+            If e.RowIndex < 0 Or e.RowIndex = (dg3.RowCount - 1) Then
+                Exit Sub
+            End If
+            ' Cells 0, 3, 6 and 7 are read by position and must match the grid's column order.
+            vno.Text = dg3.Rows(e.RowIndex).Cells(0).Value.ToString
+            lna1.Text = dg3.Rows(e.RowIndex).Cells(3).Value.ToString
+            dAmt1.Text = dg3.Rows(e.RowIndex).Cells(6).Value.ToString
+            rema1.Text = dg3.Rows(e.RowIndex).Cells(7).Value.ToString
+        Catch ex As Exception
+            MsgBox("Check Selection." + ex.ToString)
+        Finally
+
+        End Try
+
+    End Sub
+
+    Private Sub dg3_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg3.CellContentClick
+
+    End Sub
+
+    Private Sub bsave_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bsave_1.Click
+
+        If bag.Text = "" Or qt.Text = "" Or comm.Text = "" Or cBuy.Text = "" Or cNo.Text = "" Or lna3.Text = "" Then
+            MsgBox(" Empty Data.")
+            Return
+        End If
+        'check for duplicate challan
+        st = "select * from SaleMaster where Challan=?"
+        adp = New OleDbDataAdapter(st, cn)
+        adp.SelectCommand.Parameters.AddWithValue("@challan", cNo.Text)
+        Dim ds3 As New DataSet
+        Dim found As Integer = adp.Fill(ds3, "cha")
+        ' The master row is written only for a new challan number, so repeat saves add more items
+        ' under the same challan. The item insert below always runs.
+        If found = 0 Then
+            saveMaster_Click(sender, e)
+        End If
+        Try
+            ' saveMaster_Click closes cn in its Finally, so it is opened again here.
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            ' Thirteen positional values, in the SaleItem column order.
+            st = "insert into SaleItem values(?,?,?,?,?,?,?,?,?,?,?,?,?)"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("@challan", cNo.Text)
+            cmd.Parameters.AddWithValue("@comm", comm.Text)
+            cmd.Parameters.AddWithValue("@bag", bag.Text)
+            cmd.Parameters.AddWithValue("@ckg", ckg.Text)
+            cmd.Parameters.AddWithValue("@qt", qt.Text)
+            cmd.Parameters.AddWithValue("@rat", rat.Text)
+            cmd.Parameters.AddWithValue("@amt", amt.Text)
+            cmd.Parameters.AddWithValue("@cgstrat", CGSTrat.Text)
+            cmd.Parameters.AddWithValue("@lessrat", lessRat.Text)
+            cmd.Parameters.AddWithValue("@cgstamt", CGSTamt.Text)
+            cmd.Parameters.AddWithValue("@less", less.Text)
+            cmd.Parameters.AddWithValue("@net", net.Text)
+            cmd.Parameters.AddWithValue("@tyna", TyNa.Text)
+            cmd.ExecuteNonQuery()
+            'update bag data
+            st = "select max(TranNo) from  Bag"
+            adp = New OleDbDataAdapter(st, cn)
+            ds1 = New DataSet
+            r = adp.Fill(ds1, "cha")
+
+            Dim bNo As Integer = 0
+            ' On an empty Bag table max() returns DBNull, which gives "" and so TranNo 1.
+            ' Otherwise the next number is max plus one, e.g. 41 becomes 42.
+            If ds1.Tables("cha").Rows(0).Item(0).ToString = "" Then
+                bNo = 1
+            Else
+                Dim n As Integer = ds1.Tables("cha").Rows(0).Item(0) + 1
+                bNo = n
+            End If
+            Dim q As String
+            q = "Sale"
+            st = "INSERT INTO Bag VALUES(" & bNo & ",?,'" & q & "',?,?,?,?,?,?,?,'lock',0,0,'')"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("@dat", dDat.Text)
+            cmd.Parameters.AddWithValue("@bag", bag.Text)
+            cmd.Parameters.AddWithValue("@vno", vno.Text)
+            cmd.Parameters.AddWithValue("@buyer", cBuy.Text)
+            cmd.Parameters.AddWithValue("@rem", crem.Text)
+            cmd.Parameters.AddWithValue("@comm", comm.Text)
+            cmd.Parameters.AddWithValue("@tyna", TyNa.Text)
+            cmd.Parameters.AddWithValue("@lname", lna3.Text)
+            cmd.ExecuteNonQuery()
+            'end bag update
+
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+
+            ' The SaleItem and Bag rows are already written by this point. Returning here leaves
+            ' them in place.
+            Dim ino As Integer = LedgerId(comm.Text) 'ITEM
+            If ino = 0 Then
+                MsgBox(comm.Text & " Invalid Ledger. Create New Ledger.")
+                Return
+            End If
+            ' Errors from the item ledger insert are swallowed, so the success message still
+            ' shows.
+            Try
+                st = "insert into L" & ino & " values(?,?,'Dr',?,'Sale',0,?,?)"
+
+                cmd = New OleDbCommand(st, cn)
+                cmd.Parameters.AddWithValue("@vno", vno.Text)
+                cmd.Parameters.AddWithValue("@dat", dDat.Text)
+                cmd.Parameters.AddWithValue("@lname", lna3.Text)
+                cmd.Parameters.AddWithValue("@net", net.Text)
+                cmd.Parameters.AddWithValue("@rem", crem.Text)
+                cmd.ExecuteNonQuery()
+
+            Catch ex As Exception
+
+            End Try
+
+            MsgBox(" Successfully Saved Data.")
+
+            ' CLng throws on a non-numeric challan. The outer Catch then reports it with the
+            ' "Challan Already Exist" message.
+            st = "select  * from SaleItem where Challan=" & CLng(cNo.Text)
+            showItem(st)
+
+            ' Cleared after showItem, because showItem refills the item fields from the last row.
+            TyNa.Text = ""
+
+        Catch ex As Exception
+            MsgBox("Challan Already Exist. Improper Data." & Environment.NewLine & ex.ToString)
+
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Takes a complete SQL statement built by the caller. It is run as given.
+    ''' </summary>
+    Public Sub showItem(ByVal ddd As String)
+        Try
+            st = ddd
+            adp = New OleDbDataAdapter(st, cn)
+            dsDepo = New DataSet
+            dg1.DataSource = dsDepo
+            r = adp.Fill(dsDepo, "cha")
+            ' Shows the number of rows returned.
+            co3.Text = r
+            dg1.DataSource = dsDepo
+            dg1.DataMember = "cha"
+            ' Widths are set by index, so the result needs at least nine columns. With fewer, the
+            ' Catch reports the error.
+            dg1.Columns(0).Width = 50
+            dg1.Columns(1).Width = 200
+            dg1.Columns(2).Width = 50
+            dg1.Columns(3).Width = 60
+            dg1.Columns(4).Width = 70
+            dg1.Columns(5).Width = 70
+            dg1.Columns(7).Width = 70
+            dg1.Columns(8).Width = 70
+
+            Dim bSum As Double = 0
+            Dim qSum As Double = 0
+            ' Each pass overwrites the item fields, so they end up holding the last row. Totals
+            ' add column 4 (quantity) and column 11 (net). For example, quantities 10 and 15 give
+            ' totQ 25. A blank value makes CDbl throw, and the totals are then left unchanged.
+            For i As Integer = 0 To r - 1 Step 1
+                comm.Text = dsDepo.Tables("cha").Rows(i).Item(1).ToString
+                qt.Text = dsDepo.Tables("cha").Rows(i).Item(4).ToString
+                rat.Text = dsDepo.Tables("cha").Rows(i).Item(5).ToString
+                amt.Text = dsDepo.Tables("cha").Rows(i).Item(6).ToString
+                CGSTrat.Text = dsDepo.Tables("cha").Rows(i).Item(7).ToString
+                lessRat.Text = dsDepo.Tables("cha").Rows(i).Item(8).ToString
+                CGSTamt.Text = dsDepo.Tables("cha").Rows(i).Item(9).ToString
+                less.Text = dsDepo.Tables("cha").Rows(i).Item(10).ToString
+                TyNa.Text = dsDepo.Tables("cha").Rows(i).Item(12).ToString
+                net.Text = dsDepo.Tables("cha").Rows(i).Item(11).ToString
+                qSum += CDbl(dsDepo.Tables("cha").Rows(i).Item(4).ToString)
+                bSum += CDbl(dsDepo.Tables("cha").Rows(i).Item(11).ToString)
+            Next
+            totB.Text = bSum
+            totQ.Text = qSum
+
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Adjusts the daily stock table for commodity chh ("stock" plus chh) on the picked date. This
+    ''' method opens cn when closed but never closes it.
+    ''' </summary>
+    Public Sub RiceSale(ByVal oper As String, ByVal chh As String, ByVal qn As Double)
+        Try
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            If oper = "save" Then
+                'check if date exist
+
+                st = "select * from stock" & chh & " where SDate=?"
+                adp = New OleDbDataAdapter(st, cn)
+                adp.SelectCommand.Parameters.AddWithValue("@dat", dDat.Text)
+                ds1 = New DataSet
+                r = adp.Fill(ds1, "cha")
+                ' With no row for the date, a new row is created with qn as its fourth value and 0
+                ' elsewhere. Otherwise qn is added to Delivered. For example, 40 delivered plus qn
+                ' 12.5 gives 52.5.
+                If r = 0 Then
+                    ' qn is joined into the SQL text, so its string form must be a number Access
+                    ' can parse.
+                    st = "insert into stock" & chh & " values(?,0,0," & qn & ",0)"
+                Else
+                    st = "update stock" & chh & " set Delivered=Delivered+" & qn & "  where cdate(SDate)=cdate(?)"
+                End If
+
+                cmd = New OleDbCommand(st, cn)
+                cmd.Parameters.AddWithValue("@dat", dDat.Text)
+                r = cmd.ExecuteNonQuery()
+            ElseIf (oper = "delete") Then
+                'check if date exist
+                st = "select * from stock" & chh & " where SDate=?"
+                adp = New OleDbDataAdapter(st, cn)
+                adp.SelectCommand.Parameters.AddWithValue("@dat", dDat.Text)
+                ds1 = New DataSet
+                r = adp.Fill(ds1, "cha")
+                ' A delete for a date with no stock row changes nothing.
+                If r <> 0 Then
+
+                    st = "update stock" & chh & " set Delivered=Delivered-" & qn & "  where cdate(SDate)=cdate(?)"
+
+                    cmd = New OleDbCommand(st, cn)
+                    cmd.Parameters.AddWithValue("@dat", dDat.Text)
+                    r = cmd.ExecuteNonQuery()
+                End If
+            End If
+        Catch ex As Exception
+            ' Any failure, including a missing stock table, is shown with the opening-balance
+            ' message.
+            MsgBox(chh & " has no Opening Balance." & Environment.NewLine & ex.ToString)
+        Finally
+
+        End Try
+    End Sub
+
+
+    ''' <summary>
+    ''' Same steps as RiceSale, applied to the stock table named by chh.
+    ''' </summary>
+    Public Sub GunnySale(ByVal oper As String, ByVal chh As String, ByVal qn As Double)
+        Try
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            If oper = "save" Then
+                'check if date exist
+
+                st = "select * from stock" & chh & " where SDate=?"
+                adp = New OleDbDataAdapter(st, cn)
+                adp.SelectCommand.Parameters.AddWithValue("@dat", dDat.Text)
+                ds1 = New DataSet
+                r = adp.Fill(ds1, "cha")
+                If r = 0 Then
+                    st = "insert into stock" & chh & " values(?,0,0," & qn & ",0)"
+                Else
+                    st = "update stock" & chh & " set Delivered=Delivered+" & qn & "  where cdate(SDate)=cdate(?)"
+                End If
+
+                cmd = New OleDbCommand(st, cn)
+                cmd.Parameters.AddWithValue("@dat", dDat.Text)
+                r = cmd.ExecuteNonQuery()
+            ElseIf (oper = "delete") Then
+                'check if date exist
+                st = "select * from stock" & chh & " where SDate=?"
+                adp = New OleDbDataAdapter(st, cn)
+                adp.SelectCommand.Parameters.AddWithValue("@dat", dDat.Text)
+                ds1 = New DataSet
+                r = adp.Fill(ds1, "cha")
+                If r <> 0 Then
+
+                    st = "update stock" & chh & " set Delivered=Delivered-" & qn & "  where cdate(SDate)=cdate(?)"
+
+                    cmd = New OleDbCommand(st, cn)
+                    cmd.Parameters.AddWithValue("@dat", dDat.Text)
+                    r = cmd.ExecuteNonQuery()
+                End If
+            End If
+        Catch ex As Exception
+            MsgBox(chh & " has no Opening Balance." & Environment.NewLine & ex.ToString)
+        Finally
+
+        End Try
+    End Sub
+
+
+    Private Sub saveMaster_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles saveMaster.Click
+        ' A buyer name containing "<" is rejected the same way as an empty one.
+        If cBuy.Text = "" Or cBuy.Text.Contains("<") Then
+            MsgBox(" Empty Buyer Name.")
+            Return
+        End If
+        Try
+
+            If cNo.Text.Trim = "" Or cBuy.Text = "" Then
+                MsgBox(" Empty Field Data.")
+                Return
+            End If
+            VoucherSave()
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            ' Twenty-one positional values. Literal '' and 0 fill the columns this screen does not
+            ' set, so the order must match SaleMaster.
+            st = "INSERT INTO SaleMaster VALUES(?,?,?,'',?,?,?,0,0,'',?,'',0,0,0,0,0,'',0,'',0)"
+
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("@challan", cNo.Text)
+            cmd.Parameters.AddWithValue("@dat", dDat.Text)
+            ' The buyer and truck number are trimmed before saving, but the challan number is
+            ' saved as typed.
+            cmd.Parameters.AddWithValue("@buyer", cBuy.Text.Trim)
+            cmd.Parameters.AddWithValue("@tno", tno.Text.Trim)
+            cmd.Parameters.AddWithValue("@rem", crem.Text)
+            cmd.Parameters.AddWithValue("@vno", vno.Text)
+            cmd.Parameters.AddWithValue("@lname", lna3.Text)
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            ' Closes cn even after an early Return.
+            cn.Close()
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,1182 @@
+Partial Class PayToPartyWheat
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.rd22 = New System.Windows.Forms.RadioButton()
+        Me.Label14 = New System.Windows.Forms.Label()
+        Me.dAmt = New System.Windows.Forms.TextBox()
+        Me.rd11 = New System.Windows.Forms.RadioButton()
+        Me.head = New System.Windows.Forms.Label()
+        Me.Button9 = New System.Windows.Forms.Button()
+        Me.save = New System.Windows.Forms.Button()
+        Me.payTo = New System.Windows.Forms.ComboBox()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.refr = New System.Windows.Forms.Button()
+        Me.ti = New System.Windows.Forms.Label()
+        Me.lnagrp = New System.Windows.Forms.ComboBox()
+        Me.Label13 = New System.Windows.Forms.Label()
+        Me.creaSunCr = New System.Windows.Forms.Button()
+        Me.disp = New System.Windows.Forms.Button()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.dg1 = New System.Windows.Forms.DataGridView()
+        Me.dele = New System.Windows.Forms.Button()
+        Me.lna = New System.Windows.Forms.ComboBox()
+        Me.Label15 = New System.Windows.Forms.Label()
+        Me.vno = New System.Windows.Forms.ComboBox()
+        Me.Panel2 = New System.Windows.Forms.Panel()
+        Me.drcr = New System.Windows.Forms.ComboBox()
+        Me.Label17 = New System.Windows.Forms.Label()
+        Me.vty = New System.Windows.Forms.ComboBox()
+        Me.Label16 = New System.Windows.Forms.Label()
+        Me.rd33 = New System.Windows.Forms.RadioButton()
+        Me.PanelBnk = New System.Windows.Forms.Panel()
+        Me.Label43 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.rd2 = New System.Windows.Forms.RadioButton()
+        Me.idno = New System.Windows.Forms.ComboBox()
+        Me.rd1 = New System.Windows.Forms.RadioButton()
+        Me.toAcno = New System.Windows.Forms.ComboBox()
+        Me.Label19 = New System.Windows.Forms.Label()
+        Me.toBan = New System.Windows.Forms.ComboBox()
+        Me.Label20 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.bal = New System.Windows.Forms.TextBox()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.dche = New System.Windows.Forms.TextBox()
+        Me.chDat = New System.Windows.Forms.DateTimePicker()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.toBal = New System.Windows.Forms.TextBox()
+        Me.gNat = New System.Windows.Forms.TextBox()
+        Me.Label22 = New System.Windows.Forms.Label()
+        Me.grp = New System.Windows.Forms.ComboBox()
+        Me.Label21 = New System.Windows.Forms.Label()
+        Me.showAll = New System.Windows.Forms.Button()
+        Me.Label18 = New System.Windows.Forms.Label()
+        Me.Label23 = New System.Windows.Forms.Label()
+        Me.co = New System.Windows.Forms.Label()
+        Me.Label24 = New System.Windows.Forms.Label()
+        Me.totc = New System.Windows.Forms.Label()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.totD = New System.Windows.Forms.Label()
+        Me.Label25 = New System.Windows.Forms.Label()
+        Me.Panel4 = New System.Windows.Forms.Panel()
+        Me.common = New System.Windows.Forms.Panel()
+        Me.comAmt = New System.Windows.Forms.TextBox()
+        Me.Label46 = New System.Windows.Forms.Label()
+        Me.comSingle = New System.Windows.Forms.Button()
+        Me.comShow = New System.Windows.Forms.Button()
+        Me.comNote = New System.Windows.Forms.TextBox()
+        Me.Label45 = New System.Windows.Forms.Label()
+        Me.comNa = New System.Windows.Forms.ComboBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.comAdd = New System.Windows.Forms.TextBox()
+        Me.Label44 = New System.Windows.Forms.Label()
+        Me.Button3 = New System.Windows.Forms.Button()
+        Me.Button4 = New System.Windows.Forms.Button()
+        Me.dDat = New System.Windows.Forms.DateTimePicker()
+        Me.exp_excel = New System.Windows.Forms.Button()
+        Me.PayPrint = New System.Windows.Forms.Button()
+        Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.rema = New System.Windows.Forms.TextBox()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.dueAmt = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.cdat = New System.Windows.Forms.DateTimePicker()
+        Me.Label34 = New System.Windows.Forms.Label()
+        Me.cNoDue = New System.Windows.Forms.ComboBox()
+        Me.cNo = New System.Windows.Forms.ComboBox()
+        Me.Label32 = New System.Windows.Forms.Label()
+        Me.Label31 = New System.Windows.Forms.Label()
+        Me.Panel3 = New System.Windows.Forms.Panel()
+        Me.dp2 = New System.Windows.Forms.DateTimePicker()
+        Me.Label27 = New System.Windows.Forms.Label()
+        Me.Label28 = New System.Windows.Forms.Label()
+        Me.dp1 = New System.Windows.Forms.DateTimePicker()
+        Me.Panel1.SuspendLayout()
+        CType(Me.dg1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Panel2.SuspendLayout()
+        Me.PanelBnk.SuspendLayout()
+        Me.Panel4.SuspendLayout()
+        Me.common.SuspendLayout()
+        Me.Panel3.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label11.Location = New System.Drawing.Point(26, 88)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(90, 13)
+        Me.Label11.TabIndex = 1730
+        Me.Label11.Text = "Payment Date:"
+        '
+        'rd22
+        '
+        Me.rd22.AutoSize = True
+        Me.rd22.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rd22.Location = New System.Drawing.Point(106, 45)
+        Me.rd22.Name = "rd22"
+        Me.rd22.Size = New System.Drawing.Size(113, 20)
+        Me.rd22.TabIndex = 1768
+        Me.rd22.Text = "RTGS/NEFT"
+        Me.rd22.UseVisualStyleBackColor = True
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label14.Location = New System.Drawing.Point(51, 114)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(63, 15)
+        Me.Label14.TabIndex = 1763
+        Me.Label14.Text = "Amount :"
+        '
+        'dAmt
+        '
+        Me.dAmt.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dAmt.Location = New System.Drawing.Point(122, 111)
+        Me.dAmt.Name = "dAmt"
+        Me.dAmt.Size = New System.Drawing.Size(91, 21)
+        Me.dAmt.TabIndex = 1764
+        '
+        'rd11
+        '
+        Me.rd11.AutoSize = True
+        Me.rd11.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rd11.Location = New System.Drawing.Point(19, 45)
+        Me.rd11.Name = "rd11"
+        Me.rd11.Size = New System.Drawing.Size(61, 20)
+        Me.rd11.TabIndex = 1767
+        Me.rd11.Text = "Cash"
+        Me.rd11.UseVisualStyleBackColor = True
+        '
+        'head
+        '
+        Me.head.AutoSize = True
+        Me.head.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.head.Location = New System.Drawing.Point(374, 6)
+        Me.head.Name = "head"
+        Me.head.Size = New System.Drawing.Size(93, 16)
+        Me.head.TabIndex = 1766
+        Me.head.Text = "Pay-Through:"
+        '
+        'Button9
+        '
+        Me.Button9.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.Button9.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button9.Location = New System.Drawing.Point(595, -5)
+        Me.Button9.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button9.Name = "Button9"
+        Me.Button9.Size = New System.Drawing.Size(90, 29)
+        Me.Button9.TabIndex = 324
+        Me.Button9.Text = "Close"
+        Me.Button9.UseVisualStyleBackColor = False
+        '
+        'save
+        '
+        Me.save.BackColor = System.Drawing.Color.Lime
+        Me.save.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.save.Location = New System.Drawing.Point(695, 160)
+        Me.save.Name = "save"
+        Me.save.Size = New System.Drawing.Size(98, 84)
+        Me.save.TabIndex = 1735
+        Me.save.Text = "Save " & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Entry"
+        Me.save.UseVisualStyleBackColor = False
+        '
+        'payTo
+        '
+        Me.payTo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.payTo.FormatString = "N0"
+        Me.payTo.FormattingEnabled = True
+        Me.payTo.Location = New System.Drawing.Point(376, 26)
+        Me.payTo.Name = "payTo"
+        Me.payTo.Size = New System.Drawing.Size(211, 23)
+        Me.payTo.TabIndex = 1757
+        '
+        'Panel1
+        '
+        Me.Panel1.AutoSize = True
+        Me.Panel1.BackColor = System.Drawing.Color.Cyan
+        Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel1.Controls.Add(Me.refr)
+        Me.Panel1.Controls.Add(Me.ti)
+        Me.Panel1.Controls.Add(Me.Button9)
+        Me.Panel1.Controls.Add(Me.lnagrp)
+        Me.Panel1.Controls.Add(Me.Label13)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Margin = New System.Windows.Forms.Padding(4)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(1097, 30)
+        Me.Panel1.TabIndex = 1756
+        '
+        'refr
+        '
+        Me.refr.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.refr.Location = New System.Drawing.Point(497, -5)
+        Me.refr.Margin = New System.Windows.Forms.Padding(4)
+        Me.refr.Name = "refr"
+        Me.refr.Size = New System.Drawing.Size(90, 29)
+        Me.refr.TabIndex = 333
+        Me.refr.Text = "Refresh"
+        Me.refr.UseVisualStyleBackColor = True
+        '
+        'ti
+        '
+        Me.ti.AutoSize = True
+        Me.ti.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ti.ForeColor = System.Drawing.Color.Red
+        Me.ti.Location = New System.Drawing.Point(12, 8)
+        Me.ti.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.ti.Name = "ti"
+        Me.ti.Size = New System.Drawing.Size(206, 20)
+        Me.ti.TabIndex = 0
+        Me.ti.Text = "Payment To Wheat Party"
+        '
+        'lnagrp
+        '
+        Me.lnagrp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lnagrp.FormatString = "N0"
+        Me.lnagrp.FormattingEnabled = True
+        Me.lnagrp.Location = New System.Drawing.Point(767, -1)
+        Me.lnagrp.Name = "lnagrp"
+        Me.lnagrp.Size = New System.Drawing.Size(180, 23)
+        Me.lnagrp.TabIndex = 1772
+        Me.lnagrp.Visible = False
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label13.Location = New System.Drawing.Point(692, 4)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(103, 15)
+        Me.Label13.TabIndex = 1771
+        Me.Label13.Text = "Ledger Group :"
+        Me.Label13.Visible = False
+        '
+        'creaSunCr
+        '
+        Me.creaSunCr.BackColor = System.Drawing.Color.Lime
+        Me.creaSunCr.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.creaSunCr.Location = New System.Drawing.Point(351, 31)
+        Me.creaSunCr.Name = "creaSunCr"
+        Me.creaSunCr.Size = New System.Drawing.Size(211, 32)
+        Me.creaSunCr.TabIndex = 1738
+        Me.creaSunCr.Text = "Create Pay-Through Ledger"
+        Me.creaSunCr.UseVisualStyleBackColor = False
+        Me.creaSunCr.Visible = False
+        '
+        'disp
+        '
+        Me.disp.BackColor = System.Drawing.Color.Yellow
+        Me.disp.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.disp.Location = New System.Drawing.Point(831, 260)
+        Me.disp.Name = "disp"
+        Me.disp.Size = New System.Drawing.Size(98, 41)
+        Me.disp.TabIndex = 1749
+        Me.disp.Text = "Display" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Party Ledger"
+        Me.disp.UseVisualStyleBackColor = False
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.Location = New System.Drawing.Point(237, 68)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(96, 15)
+        Me.Label5.TabIndex = 1746
+        Me.Label5.Text = "Party Ledger :"
+        '
+        'dg1
+        '
+        Me.dg1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dg1.Location = New System.Drawing.Point(6, 476)
+        Me.dg1.Name = "dg1"
+        Me.dg1.Size = New System.Drawing.Size(885, 221)
+        Me.dg1.TabIndex = 1742
+        '
+        'dele
+        '
+        Me.dele.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.dele.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dele.Location = New System.Drawing.Point(694, 322)
+        Me.dele.Name = "dele"
+        Me.dele.Size = New System.Drawing.Size(98, 40)
+        Me.dele.TabIndex = 1739
+        Me.dele.Text = "Delete  Transaction"
+        Me.dele.UseVisualStyleBackColor = False
+        '
+        'lna
+        '
+        Me.lna.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lna.FormatString = "N0"
+        Me.lna.FormattingEnabled = True
+        Me.lna.Location = New System.Drawing.Point(338, 63)
+        Me.lna.Name = "lna"
+        Me.lna.Size = New System.Drawing.Size(262, 23)
+        Me.lna.TabIndex = 1770
+        '
+        'Label15
+        '
+        Me.Label15.AutoSize = True
+        Me.Label15.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label15.Location = New System.Drawing.Point(10, 10)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(85, 16)
+        Me.Label15.TabIndex = 1774
+        Me.Label15.Text = "Voucher No."
+        '
+        'vno
+        '
+        Me.vno.FormattingEnabled = True
+        Me.vno.Location = New System.Drawing.Point(101, 7)
+        Me.vno.Name = "vno"
+        Me.vno.Size = New System.Drawing.Size(83, 21)
+        Me.vno.TabIndex = 1773
+        '
+        'Panel2
+        '
+        Me.Panel2.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.Panel2.Controls.Add(Me.drcr)
+        Me.Panel2.Controls.Add(Me.Label17)
+        Me.Panel2.Controls.Add(Me.vty)
+        Me.Panel2.Controls.Add(Me.Label16)
+        Me.Panel2.Controls.Add(Me.vno)
+        Me.Panel2.Controls.Add(Me.Label15)
+        Me.Panel2.Location = New System.Drawing.Point(6, 382)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(594, 44)
+        Me.Panel2.TabIndex = 1775
+        '
+        'drcr
+        '
+        Me.drcr.Enabled = False
+        Me.drcr.FormattingEnabled = True
+        Me.drcr.Items.AddRange(New Object() {"Dr", "Cr"})
+        Me.drcr.Location = New System.Drawing.Point(299, 10)
+        Me.drcr.Name = "drcr"
+        Me.drcr.Size = New System.Drawing.Size(83, 21)
+        Me.drcr.TabIndex = 1777
+        Me.drcr.Text = "Cr"
+        '
+        'Label17
+        '
+        Me.Label17.AutoSize = True
+        Me.Label17.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label17.Location = New System.Drawing.Point(195, 13)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(99, 16)
+        Me.Label17.TabIndex = 1778
+        Me.Label17.Text = "Debit / Credit :"
+        '
+        'vty
+        '
+        Me.vty.Enabled = False
+        Me.vty.FormattingEnabled = True
+        Me.vty.Items.AddRange(New Object() {"Payment", "Receipt", "Journal", "Contra", "Sale", "Purchase"})
+        Me.vty.Location = New System.Drawing.Point(496, 9)
+        Me.vty.Name = "vty"
+        Me.vty.Size = New System.Drawing.Size(83, 21)
+        Me.vty.TabIndex = 1775
+        Me.vty.Text = "Payment"
+        '
+        'Label16
+        '
+        Me.Label16.AutoSize = True
+        Me.Label16.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label16.Location = New System.Drawing.Point(390, 12)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(98, 16)
+        Me.Label16.TabIndex = 1776
+        Me.Label16.Text = "Voucher Type:"
+        '
+        'rd33
+        '
+        Me.rd33.AutoSize = True
+        Me.rd33.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rd33.Location = New System.Drawing.Point(146, 504)
+        Me.rd33.Name = "rd33"
+        Me.rd33.Size = New System.Drawing.Size(67, 20)
+        Me.rd33.TabIndex = 1777
+        Me.rd33.Text = "Credit"
+        Me.rd33.UseVisualStyleBackColor = True
+        Me.rd33.Visible = False
+        '
+        'PanelBnk
+        '
+        Me.PanelBnk.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.PanelBnk.Controls.Add(Me.Label43)
+        Me.PanelBnk.Controls.Add(Me.payTo)
+        Me.PanelBnk.Controls.Add(Me.head)
+        Me.PanelBnk.Controls.Add(Me.Label1)
+        Me.PanelBnk.Controls.Add(Me.rd2)
+        Me.PanelBnk.Controls.Add(Me.idno)
+        Me.PanelBnk.Controls.Add(Me.rd1)
+        Me.PanelBnk.Controls.Add(Me.toAcno)
+        Me.PanelBnk.Controls.Add(Me.Label19)
+        Me.PanelBnk.Controls.Add(Me.toBan)
+        Me.PanelBnk.Controls.Add(Me.Label20)
+        Me.PanelBnk.Controls.Add(Me.Label2)
+        Me.PanelBnk.Controls.Add(Me.Label8)
+        Me.PanelBnk.Controls.Add(Me.bal)
+        Me.PanelBnk.Controls.Add(Me.Label10)
+        Me.PanelBnk.Controls.Add(Me.dche)
+        Me.PanelBnk.Controls.Add(Me.chDat)
+        Me.PanelBnk.Location = New System.Drawing.Point(7, 237)
+        Me.PanelBnk.Name = "PanelBnk"
+        Me.PanelBnk.Size = New System.Drawing.Size(590, 117)
+        Me.PanelBnk.TabIndex = 1778
+        '
+        'Label43
+        '
+        Me.Label43.AutoSize = True
+        Me.Label43.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label43.Location = New System.Drawing.Point(496, 83)
+        Me.Label43.Name = "Label43"
+        Me.Label43.Size = New System.Drawing.Size(82, 16)
+        Me.Label43.TabIndex = 1803
+        Me.Label43.Text = "Ledger No.:"
+        Me.Label43.Visible = False
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(23, 82)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(42, 16)
+        Me.Label1.TabIndex = 1465
+        Me.Label1.Text = "Type:"
+        Me.Label1.Visible = False
+        '
+        'rd2
+        '
+        Me.rd2.AutoSize = True
+        Me.rd2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rd2.Location = New System.Drawing.Point(125, 81)
+        Me.rd2.Name = "rd2"
+        Me.rd2.Size = New System.Drawing.Size(51, 20)
+        Me.rd2.TabIndex = 1464
+        Me.rd2.TabStop = True
+        Me.rd2.Text = "C/A"
+        Me.rd2.UseVisualStyleBackColor = True
+        Me.rd2.Visible = False
+        '
+        'idno
+        '
+        Me.idno.Enabled = False
+        Me.idno.FormattingEnabled = True
+        Me.idno.Location = New System.Drawing.Point(521, 86)
+        Me.idno.Name = "idno"
+        Me.idno.Size = New System.Drawing.Size(66, 21)
+        Me.idno.TabIndex = 1528
+        Me.idno.Visible = False
+        '
+        'rd1
+        '
+        Me.rd1.AutoSize = True
+        Me.rd1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rd1.Location = New System.Drawing.Point(71, 81)
+        Me.rd1.Name = "rd1"
+        Me.rd1.Size = New System.Drawing.Size(48, 20)
+        Me.rd1.TabIndex = 1463
+        Me.rd1.TabStop = True
+        Me.rd1.Text = "OD"
+        Me.rd1.UseVisualStyleBackColor = True
+        Me.rd1.Visible = False
+        '
+        'toAcno
+        '
+        Me.toAcno.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.toAcno.FormatString = "N0"
+        Me.toAcno.FormattingEnabled = True
+        Me.toAcno.Location = New System.Drawing.Point(71, 52)
+        Me.toAcno.Name = "toAcno"
+        Me.toAcno.Size = New System.Drawing.Size(173, 23)
+        Me.toAcno.TabIndex = 1430
+        '
+        'Label19
+        '
+        Me.Label19.AutoSize = True
+        Me.Label19.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label19.Location = New System.Drawing.Point(250, 60)
+        Me.Label19.Name = "Label19"
+        Me.Label19.Size = New System.Drawing.Size(111, 16)
+        Me.Label19.TabIndex = 1527
+        Me.Label19.Text = "Ref./Cheq. Date:"
+        Me.Label19.Visible = False
+        '
+        'toBan
+        '
+        Me.toBan.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.toBan.FormatString = "N0"
+        Me.toBan.FormattingEnabled = True
+        Me.toBan.Location = New System.Drawing.Point(71, 23)
+        Me.toBan.Name = "toBan"
+        Me.toBan.Size = New System.Drawing.Size(173, 23)
+        Me.toBan.TabIndex = 1428
+        '
+        'Label20
+        '
+        Me.Label20.AutoSize = True
+        Me.Label20.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label20.Location = New System.Drawing.Point(250, 9)
+        Me.Label20.Name = "Label20"
+        Me.Label20.Size = New System.Drawing.Size(103, 16)
+        Me.Label20.TabIndex = 1526
+        Me.Label20.Text = "Ref./Cheq. No.:"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(23, 26)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(44, 16)
+        Me.Label2.TabIndex = 1429
+        Me.Label2.Text = "Bank "
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label8.Location = New System.Drawing.Point(14, 55)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(53, 16)
+        Me.Label8.TabIndex = 1431
+        Me.Label8.Text = "A/c No."
+        '
+        'bal
+        '
+        Me.bal.Enabled = False
+        Me.bal.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bal.Location = New System.Drawing.Point(370, 83)
+        Me.bal.Name = "bal"
+        Me.bal.Size = New System.Drawing.Size(119, 22)
+        Me.bal.TabIndex = 1435
+        Me.bal.Visible = False
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label10.Location = New System.Drawing.Point(367, 60)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(218, 16)
+        Me.Label10.TabIndex = 1434
+        Me.Label10.Text = "After Clearance, Balance will be:"
+        Me.Label10.Visible = False
+        '
+        'dche
+        '
+        Me.dche.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dche.Location = New System.Drawing.Point(253, 26)
+        Me.dche.Name = "dche"
+        Me.dche.Size = New System.Drawing.Size(107, 22)
+        Me.dche.TabIndex = 1483
+        '
+        'chDat
+        '
+        Me.chDat.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.chDat.Location = New System.Drawing.Point(253, 79)
+        Me.chDat.Name = "chDat"
+        Me.chDat.Size = New System.Drawing.Size(105, 20)
+        Me.chDat.TabIndex = 1493
+        Me.chDat.Visible = False
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.Location = New System.Drawing.Point(394, 484)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(89, 16)
+        Me.Label9.TabIndex = 1432
+        Me.Label9.Text = "Cur. Balance"
+        Me.Label9.Visible = False
+        '
+        'toBal
+        '
+        Me.toBal.Enabled = False
+        Me.toBal.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.toBal.Location = New System.Drawing.Point(395, 504)
+        Me.toBal.Name = "toBal"
+        Me.toBal.Size = New System.Drawing.Size(93, 22)
+        Me.toBal.TabIndex = 1433
+        Me.toBal.Visible = False
+        '
+        'gNat
+        '
+        Me.gNat.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.gNat.Location = New System.Drawing.Point(522, 61)
+        Me.gNat.Name = "gNat"
+        Me.gNat.Size = New System.Drawing.Size(41, 22)
+        Me.gNat.TabIndex = 1782
+        Me.gNat.Visible = False
+        '
+        'Label22
+        '
+        Me.Label22.AutoSize = True
+        Me.Label22.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label22.Location = New System.Drawing.Point(458, 66)
+        Me.Label22.Name = "Label22"
+        Me.Label22.Size = New System.Drawing.Size(58, 16)
+        Me.Label22.TabIndex = 1781
+        Me.Label22.Text = "Nature :"
+        Me.Label22.Visible = False
+        '
+        'grp
+        '
+        Me.grp.FormattingEnabled = True
+        Me.grp.Location = New System.Drawing.Point(389, 66)
+        Me.grp.Name = "grp"
+        Me.grp.Size = New System.Drawing.Size(63, 21)
+        Me.grp.TabIndex = 1780
+        Me.grp.Visible = False
+        '
+        'Label21
+        '
+        Me.Label21.AutoSize = True
+        Me.Label21.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label21.Location = New System.Drawing.Point(280, 69)
+        Me.Label21.Name = "Label21"
+        Me.Label21.Size = New System.Drawing.Size(103, 15)
+        Me.Label21.TabIndex = 1784
+        Me.Label21.Text = "Ledger Group :"
+        Me.Label21.Visible = False
+        '
+        'showAll
+        '
+        Me.showAll.BackColor = System.Drawing.Color.Lime
+        Me.showAll.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.showAll.Location = New System.Drawing.Point(530, 606)
+        Me.showAll.Name = "showAll"
+        Me.showAll.Size = New System.Drawing.Size(98, 25)
+        Me.showAll.TabIndex = 1785
+        Me.showAll.Text = "Load Ledgers"
+        Me.showAll.UseVisualStyleBackColor = False
+        Me.showAll.Visible = False
+        '
+        'Label18
+        '
+        Me.Label18.AutoSize = True
+        Me.Label18.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label18.Location = New System.Drawing.Point(4, 454)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(118, 16)
+        Me.Label18.TabIndex = 1789
+        Me.Label18.Text = "Transaction Data:"
+        '
+        'Label23
+        '
+        Me.Label23.AutoSize = True
+        Me.Label23.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Underline, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label23.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Label23.Location = New System.Drawing.Point(124, 456)
+        Me.Label23.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Size = New System.Drawing.Size(206, 14)
+        Me.Label23.TabIndex = 1788
+        Me.Label23.Text = "To Update or Delete Record Double  Click:"
+        Me.Label23.UseWaitCursor = True
+        '
+        'co
+        '
+        Me.co.AutoSize = True
+        Me.co.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.co.ForeColor = System.Drawing.Color.Red
+        Me.co.Location = New System.Drawing.Point(420, 456)
+        Me.co.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.co.Name = "co"
+        Me.co.Size = New System.Drawing.Size(42, 15)
+        Me.co.TabIndex = 1787
+        Me.co.Text = "count"
+        '
+        'Label24
+        '
+        Me.Label24.AutoSize = True
+        Me.Label24.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label24.Location = New System.Drawing.Point(338, 458)
+        Me.Label24.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label24.Name = "Label24"
+        Me.Label24.Size = New System.Drawing.Size(80, 13)
+        Me.Label24.TabIndex = 1786
+        Me.Label24.Text = "No. of Items:"
+        '
+        'totc
+        '
+        Me.totc.AutoSize = True
+        Me.totc.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.totc.ForeColor = System.Drawing.Color.Red
+        Me.totc.Location = New System.Drawing.Point(367, 711)
+        Me.totc.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.totc.Name = "totc"
+        Me.totc.Size = New System.Drawing.Size(15, 15)
+        Me.totc.TabIndex = 1793
+        Me.totc.Text = "0"
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label7.Location = New System.Drawing.Point(276, 711)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(89, 16)
+        Me.Label7.TabIndex = 1792
+        Me.Label7.Text = "Total Credit="
+        '
+        'totD
+        '
+        Me.totD.AutoSize = True
+        Me.totD.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.totD.ForeColor = System.Drawing.Color.Red
+        Me.totD.Location = New System.Drawing.Point(124, 712)
+        Me.totD.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.totD.Name = "totD"
+        Me.totD.Size = New System.Drawing.Size(15, 15)
+        Me.totD.TabIndex = 1791
+        Me.totD.Text = "0"
+        '
+        'Label25
+        '
+        Me.Label25.AutoSize = True
+        Me.Label25.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label25.Location = New System.Drawing.Point(33, 712)
+        Me.Label25.Name = "Label25"
+        Me.Label25.Size = New System.Drawing.Size(84, 16)
+        Me.Label25.TabIndex = 1790
+        Me.Label25.Text = "Total Debit="
+        '
+        'Panel4
+        '
+        Me.Panel4.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.Panel4.Controls.Add(Me.grp)
+        Me.Panel4.Controls.Add(Me.Label22)
+        Me.Panel4.Controls.Add(Me.gNat)
+        Me.Panel4.Controls.Add(Me.Label21)
+        Me.Panel4.Controls.Add(Me.creaSunCr)
+        Me.Panel4.Location = New System.Drawing.Point(245, 519)
+        Me.Panel4.Name = "Panel4"
+        Me.Panel4.Size = New System.Drawing.Size(594, 20)
+        Me.Panel4.TabIndex = 1806
+        Me.Panel4.Visible = False
+        '
+        'common
+        '
+        Me.common.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer))
+        Me.common.Controls.Add(Me.comAmt)
+        Me.common.Controls.Add(Me.Label46)
+        Me.common.Controls.Add(Me.comSingle)
+        Me.common.Controls.Add(Me.comShow)
+        Me.common.Controls.Add(Me.comNote)
+        Me.common.Controls.Add(Me.Label45)
+        Me.common.Controls.Add(Me.comNa)
+        Me.common.Controls.Add(Me.Label3)
+        Me.common.Location = New System.Drawing.Point(617, 395)
+        Me.common.Name = "common"
+        Me.common.Size = New System.Drawing.Size(179, 31)
+        Me.common.TabIndex = 1807
+        Me.common.Visible = False
+        '
+        'comAmt
+        '
+        Me.comAmt.Location = New System.Drawing.Point(69, 98)
+        Me.comAmt.Name = "comAmt"
+        Me.comAmt.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.comAmt.Size = New System.Drawing.Size(97, 20)
+        Me.comAmt.TabIndex = 1818
+        '
+        'Label46
+        '
+        Me.Label46.AutoSize = True
+        Me.Label46.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label46.Location = New System.Drawing.Point(12, 102)
+        Me.Label46.Name = "Label46"
+        Me.Label46.Size = New System.Drawing.Size(53, 13)
+        Me.Label46.TabIndex = 1819
+        Me.Label46.Text = "Amount:"
+        '
+        'comSingle
+        '
+        Me.comSingle.BackColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.comSingle.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.comSingle.Location = New System.Drawing.Point(91, 195)
+        Me.comSingle.Name = "comSingle"
+        Me.comSingle.Size = New System.Drawing.Size(85, 27)
+        Me.comSingle.TabIndex = 1817
+        Me.comSingle.Text = "Show Single"
+        Me.comSingle.UseVisualStyleBackColor = False
+        '
+        'comShow
+        '
+        Me.comShow.BackColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.comShow.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.comShow.Location = New System.Drawing.Point(8, 196)
+        Me.comShow.Name = "comShow"
+        Me.comShow.Size = New System.Drawing.Size(69, 27)
+        Me.comShow.TabIndex = 1816
+        Me.comShow.Text = "Show All"
+        Me.comShow.UseVisualStyleBackColor = False
+        '
+        'comNote
+        '
+        Me.comNote.Location = New System.Drawing.Point(7, 152)
+        Me.comNote.Multiline = True
+        Me.comNote.Name = "comNote"
+        Me.comNote.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.comNote.Size = New System.Drawing.Size(159, 38)
+        Me.comNote.TabIndex = 1815
+        '
+        'Label45
+        '
+        Me.Label45.AutoSize = True
+        Me.Label45.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label45.Location = New System.Drawing.Point(8, 129)
+        Me.Label45.Name = "Label45"
+        Me.Label45.Size = New System.Drawing.Size(135, 13)
+        Me.Label45.TabIndex = 1814
+        Me.Label45.Text = "Description / Purpose:"
+        '
+        'comNa
+        '
+        Me.comNa.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.comNa.FormatString = "N0"
+        Me.comNa.FormattingEnabled = True
+        Me.comNa.Location = New System.Drawing.Point(5, 23)
+        Me.comNa.Name = "comNa"
+        Me.comNa.Size = New System.Drawing.Size(161, 21)
+        Me.comNa.TabIndex = 1395
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.Location = New System.Drawing.Point(10, 5)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(53, 15)
+        Me.Label3.TabIndex = 1394
+        Me.Label3.Text = "Name :"
+        '
+        'comAdd
+        '
+        Me.comAdd.Location = New System.Drawing.Point(184, 565)
+        Me.comAdd.Name = "comAdd"
+        Me.comAdd.Size = New System.Drawing.Size(179, 20)
+        Me.comAdd.TabIndex = 1813
+        Me.comAdd.Visible = False
+        '
+        'Label44
+        '
+        Me.Label44.AutoSize = True
+        Me.Label44.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label44.Location = New System.Drawing.Point(187, 545)
+        Me.Label44.Name = "Label44"
+        Me.Label44.Size = New System.Drawing.Size(66, 15)
+        Me.Label44.TabIndex = 1807
+        Me.Label44.Text = "Address :"
+        Me.Label44.Visible = False
+        '
+        'Button3
+        '
+        Me.Button3.BackColor = System.Drawing.Color.Lime
+        Me.Button3.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button3.Location = New System.Drawing.Point(509, 558)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(172, 27)
+        Me.Button3.TabIndex = 1785
+        Me.Button3.Text = "Create Under-Ledger"
+        Me.Button3.UseVisualStyleBackColor = False
+        Me.Button3.Visible = False
+        '
+        'Button4
+        '
+        Me.Button4.BackColor = System.Drawing.Color.Red
+        Me.Button4.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button4.ForeColor = System.Drawing.Color.White
+        Me.Button4.Location = New System.Drawing.Point(674, 625)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(98, 40)
+        Me.Button4.TabIndex = 1808
+        Me.Button4.Text = "Delete Error"
+        Me.Button4.UseVisualStyleBackColor = False
+        Me.Button4.Visible = False
+        '
+        'dDat
+        '
+        Me.dDat.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dDat.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dDat.Location = New System.Drawing.Point(122, 85)
+        Me.dDat.Name = "dDat"
+        Me.dDat.Size = New System.Drawing.Size(91, 20)
+        Me.dDat.TabIndex = 1493
+        '
+        'exp_excel
+        '
+        Me.exp_excel.BackColor = System.Drawing.Color.Yellow
+        Me.exp_excel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.exp_excel.ForeColor = System.Drawing.Color.Black
+        Me.exp_excel.Location = New System.Drawing.Point(483, 450)
+        Me.exp_excel.Margin = New System.Windows.Forms.Padding(4)
+        Me.exp_excel.Name = "exp_excel"
+        Me.exp_excel.Size = New System.Drawing.Size(117, 24)
+        Me.exp_excel.TabIndex = 2368
+        Me.exp_excel.Text = "Export to Excel"
+        Me.exp_excel.UseVisualStyleBackColor = False
+        Me.exp_excel.UseWaitCursor = True
+        '
+        'PayPrint
+        '
+        Me.PayPrint.BackColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.PayPrint.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.PayPrint.Location = New System.Drawing.Point(793, 418)
+        Me.PayPrint.Name = "PayPrint"
+        Me.PayPrint.Size = New System.Drawing.Size(98, 43)
+        Me.PayPrint.TabIndex = 2369
+        Me.PayPrint.Text = "Print"
+        Me.PayPrint.UseVisualStyleBackColor = False
+        Me.PayPrint.Visible = False
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label6.Location = New System.Drawing.Point(26, 146)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(87, 32)
+        Me.Label6.TabIndex = 2370
+        Me.Label6.Text = "Narration/" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Description :"
+        '
+        'rema
+        '
+        Me.rema.Location = New System.Drawing.Point(119, 147)
+        Me.rema.Multiline = True
+        Me.rema.Name = "rema"
+        Me.rema.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.rema.Size = New System.Drawing.Size(149, 31)
+        Me.rema.TabIndex = 2371
+        '
+        'Button1
+        '
+        Me.Button1.BackColor = System.Drawing.Color.Yellow
+        Me.Button1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button1.Location = New System.Drawing.Point(613, 61)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(68, 40)
+        Me.Button1.TabIndex = 10089
+        Me.Button1.Text = "Already Payment"
+        Me.Button1.UseVisualStyleBackColor = False
+        '
+        'dueAmt
+        '
+        Me.dueAmt.Enabled = False
+        Me.dueAmt.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dueAmt.Location = New System.Drawing.Point(505, 195)
+        Me.dueAmt.Name = "dueAmt"
+        Me.dueAmt.Size = New System.Drawing.Size(92, 22)
+        Me.dueAmt.TabIndex = 10087
+        Me.dueAmt.Text = "0"
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Font = New System.Drawing.Font("Times New Roman", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label4.Location = New System.Drawing.Point(393, 197)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(106, 17)
+        Me.Label4.TabIndex = 10088
+        Me.Label4.Text = "Bill Due Amt. :"
+        '
+        'cdat
+        '
+        Me.cdat.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cdat.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.cdat.Location = New System.Drawing.Point(505, 162)
+        Me.cdat.Name = "cdat"
+        Me.cdat.Size = New System.Drawing.Size(92, 21)
+        Me.cdat.TabIndex = 10085
+        '
+        'Label34
+        '
+        Me.Label34.AutoSize = True
+        Me.Label34.Font = New System.Drawing.Font("Times New Roman", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label34.Location = New System.Drawing.Point(421, 165)
+        Me.Label34.Name = "Label34"
+        Me.Label34.Size = New System.Drawing.Size(75, 17)
+        Me.Label34.TabIndex = 10086
+        Me.Label34.Text = "Bill Date :"
+        '
+        'cNoDue
+        '
+        Me.cNoDue.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cNoDue.FormatString = "N0"
+        Me.cNoDue.Location = New System.Drawing.Point(506, 125)
+        Me.cNoDue.Name = "cNoDue"
+        Me.cNoDue.Size = New System.Drawing.Size(91, 24)
+        Me.cNoDue.TabIndex = 10083
+        '
+        'cNo
+        '
+        Me.cNo.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cNo.FormatString = "N0"
+        Me.cNo.FormattingEnabled = True
+        Me.cNo.Location = New System.Drawing.Point(506, 92)
+        Me.cNo.Name = "cNo"
+        Me.cNo.Size = New System.Drawing.Size(91, 24)
+        Me.cNo.TabIndex = 10081
+        '
+        'Label32
+        '
+        Me.Label32.AutoSize = True
+        Me.Label32.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label32.ForeColor = System.Drawing.Color.Red
+        Me.Label32.Location = New System.Drawing.Point(362, 127)
+        Me.Label32.Name = "Label32"
+        Me.Label32.Size = New System.Drawing.Size(139, 18)
+        Me.Label32.TabIndex = 10080
+        Me.Label32.Text = "Bill-no due to pay :"
+        '
+        'Label31
+        '
+        Me.Label31.AutoSize = True
+        Me.Label31.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label31.Location = New System.Drawing.Point(378, 98)
+        Me.Label31.Name = "Label31"
+        Me.Label31.Size = New System.Drawing.Size(130, 18)
+        Me.Label31.TabIndex = 10079
+        Me.Label31.Text = "Bill for the Party :"
+        '
+        'Panel3
+        '
+        Me.Panel3.BackColor = System.Drawing.Color.Gray
+        Me.Panel3.Controls.Add(Me.dp2)
+        Me.Panel3.Controls.Add(Me.Label27)
+        Me.Panel3.Controls.Add(Me.Label28)
+        Me.Panel3.Controls.Add(Me.dp1)
+        Me.Panel3.Font = New System.Drawing.Font("Times New Roman", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Panel3.Location = New System.Drawing.Point(831, 178)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(166, 66)
+        Me.Panel3.TabIndex = 10090
+        '
+        'dp2
+        '
+        Me.dp2.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dp2.Location = New System.Drawing.Point(80, 38)
+        Me.dp2.Name = "dp2"
+        Me.dp2.Size = New System.Drawing.Size(78, 21)
+        Me.dp2.TabIndex = 10
+        '
+        'Label27
+        '
+        Me.Label27.AutoSize = True
+        Me.Label27.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label27.ForeColor = System.Drawing.Color.White
+        Me.Label27.Location = New System.Drawing.Point(7, 14)
+        Me.Label27.Name = "Label27"
+        Me.Label27.Size = New System.Drawing.Size(69, 13)
+        Me.Label27.TabIndex = 77
+        Me.Label27.Text = "Start Date:"
+        '
+        'Label28
+        '
+        Me.Label28.AutoSize = True
+        Me.Label28.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label28.ForeColor = System.Drawing.Color.White
+        Me.Label28.Location = New System.Drawing.Point(11, 40)
+        Me.Label28.Name = "Label28"
+        Me.Label28.Size = New System.Drawing.Size(64, 13)
+        Me.Label28.TabIndex = 77
+        Me.Label28.Text = "End Date:"
+        '
+        'dp1
+        '
+        Me.dp1.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dp1.Location = New System.Drawing.Point(80, 10)
+        Me.dp1.Name = "dp1"
+        Me.dp1.Size = New System.Drawing.Size(78, 21)
+        Me.dp1.TabIndex = 9
+        '
+        'PayToPartyWheat
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(128, Byte), Integer))
+        Me.ClientSize = New System.Drawing.Size(1097, 732)
+        Me.Controls.Add(Me.Panel3)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.dueAmt)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.cdat)
+        Me.Controls.Add(Me.Label34)
+        Me.Controls.Add(Me.cNoDue)
+        Me.Controls.Add(Me.cNo)
+        Me.Controls.Add(Me.Label32)
+        Me.Controls.Add(Me.Label31)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.rema)
+        Me.Controls.Add(Me.Panel4)
+        Me.Controls.Add(Me.PayPrint)
+        Me.Controls.Add(Me.exp_excel)
+        Me.Controls.Add(Me.Button4)
+        Me.Controls.Add(Me.Button3)
+        Me.Controls.Add(Me.common)
+        Me.Controls.Add(Me.comAdd)
+        Me.Controls.Add(Me.Label44)
+        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.totc)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.totD)
+        Me.Controls.Add(Me.Label9)
+        Me.Controls.Add(Me.Label25)
+        Me.Controls.Add(Me.dDat)
+        Me.Controls.Add(Me.toBal)
+        Me.Controls.Add(Me.Label18)
+        Me.Controls.Add(Me.Label23)
+        Me.Controls.Add(Me.co)
+        Me.Controls.Add(Me.Label24)
+        Me.Controls.Add(Me.showAll)
+        Me.Controls.Add(Me.PanelBnk)
+        Me.Controls.Add(Me.rd33)
+        Me.Controls.Add(Me.lna)
+        Me.Controls.Add(Me.Label11)
+        Me.Controls.Add(Me.rd22)
+        Me.Controls.Add(Me.Label14)
+        Me.Controls.Add(Me.dAmt)
+        Me.Controls.Add(Me.rd11)
+        Me.Controls.Add(Me.save)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.disp)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.dg1)
+        Me.Controls.Add(Me.dele)
+        Me.Name = "PayToPartyWheat"
+        Me.Text = "Payment To Wheat Party"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        CType(Me.dg1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Panel2.ResumeLayout(False)
+        Me.Panel2.PerformLayout()
+        Me.PanelBnk.ResumeLayout(False)
+        Me.PanelBnk.PerformLayout()
+        Me.Panel4.ResumeLayout(False)
+        Me.Panel4.PerformLayout()
+        Me.common.ResumeLayout(False)
+        Me.common.PerformLayout()
+        Me.Panel3.ResumeLayout(False)
+        Me.Panel3.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class

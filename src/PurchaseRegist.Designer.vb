@@ -1,0 +1,164 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class PurchaseRegist
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.dp2 = New System.Windows.Forms.DateTimePicker
+        Me.Panel3 = New System.Windows.Forms.Panel
+        Me.dp1 = New System.Windows.Forms.DateTimePicker
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.Button9 = New System.Windows.Forms.Button
+        Me.ti = New System.Windows.Forms.Label
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.totPeri = New System.Windows.Forms.Button
+        Me.Panel3.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'dp2
+        '
+        Me.dp2.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dp2.Location = New System.Drawing.Point(107, 51)
+        Me.dp2.Name = "dp2"
+        Me.dp2.Size = New System.Drawing.Size(81, 20)
+        Me.dp2.TabIndex = 1543
+        '
+        'Panel3
+        '
+        Me.Panel3.BackColor = System.Drawing.Color.Gray
+        Me.Panel3.Controls.Add(Me.totPeri)
+        Me.Panel3.Controls.Add(Me.dp2)
+        Me.Panel3.Controls.Add(Me.dp1)
+        Me.Panel3.Controls.Add(Me.Label9)
+        Me.Panel3.Controls.Add(Me.Label14)
+        Me.Panel3.Location = New System.Drawing.Point(12, 45)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(348, 101)
+        Me.Panel3.TabIndex = 3006
+        '
+        'dp1
+        '
+        Me.dp1.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.dp1.Location = New System.Drawing.Point(107, 25)
+        Me.dp1.Name = "dp1"
+        Me.dp1.Size = New System.Drawing.Size(81, 20)
+        Me.dp1.TabIndex = 1542
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.ForeColor = System.Drawing.Color.White
+        Me.Label9.Location = New System.Drawing.Point(19, 29)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(69, 13)
+        Me.Label9.TabIndex = 77
+        Me.Label9.Text = "Start Date:"
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label14.ForeColor = System.Drawing.Color.White
+        Me.Label14.Location = New System.Drawing.Point(24, 55)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(64, 13)
+        Me.Label14.TabIndex = 77
+        Me.Label14.Text = "End Date:"
+        '
+        'Button9
+        '
+        Me.Button9.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.Button9.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Button9.Location = New System.Drawing.Point(255, 3)
+        Me.Button9.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button9.Name = "Button9"
+        Me.Button9.Size = New System.Drawing.Size(90, 29)
+        Me.Button9.TabIndex = 324
+        Me.Button9.Text = "Close"
+        Me.Button9.UseVisualStyleBackColor = False
+        '
+        'ti
+        '
+        Me.ti.AutoSize = True
+        Me.ti.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ti.ForeColor = System.Drawing.Color.Red
+        Me.ti.Location = New System.Drawing.Point(12, 8)
+        Me.ti.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.ti.Name = "ti"
+        Me.ti.Size = New System.Drawing.Size(157, 20)
+        Me.ti.TabIndex = 0
+        Me.ti.Text = "Purchase Register"
+        '
+        'Panel1
+        '
+        Me.Panel1.AutoSize = True
+        Me.Panel1.BackColor = System.Drawing.Color.Cyan
+        Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel1.Controls.Add(Me.ti)
+        Me.Panel1.Controls.Add(Me.Button9)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Margin = New System.Windows.Forms.Padding(4)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(366, 38)
+        Me.Panel1.TabIndex = 3005
+        '
+        'totPeri
+        '
+        Me.totPeri.BackColor = System.Drawing.Color.Cyan
+        Me.totPeri.Font = New System.Drawing.Font("Cambria", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.totPeri.Location = New System.Drawing.Point(226, 36)
+        Me.totPeri.Name = "totPeri"
+        Me.totPeri.Size = New System.Drawing.Size(108, 32)
+        Me.totPeri.TabIndex = 1544
+        Me.totPeri.Text = "Display"
+        Me.totPeri.UseVisualStyleBackColor = False
+        '
+        'PurchaseRegist
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(366, 153)
+        Me.Controls.Add(Me.Panel3)
+        Me.Controls.Add(Me.Panel1)
+        Me.Name = "PurchaseRegist"
+        Me.Text = "Purchase Register"
+        Me.Panel3.ResumeLayout(False)
+        Me.Panel3.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents dp2 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents dp1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Public WithEvents ti As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents totPeri As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,4 @@
+Partial Class SaleOthers
+    Inherits System.Windows.Forms.Form
+
+End Class

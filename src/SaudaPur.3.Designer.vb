@@ -1,0 +1,4 @@
+Partial Class SaudaPur
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class SaudaSale
+    Inherits System.Windows.Forms.Form
+
+End Class
