@@ -4,55 +4,6 @@ Imports System.Data.OleDb
 ''' must be set before the form is shown.
 ''' </summary>
 Public Class RepotPRINT
-    ''' <summary>
-    ''' Appends the words for 1 to 99 to w. nct never passes 0 or more than 99.
-    ''' </summary>
-    Sub fun(ByVal n As Int32)
-        If (n > 10 And n < 20) Then
-            w = w + teen(n Mod 10)
-        ElseIf (n > 0 And n < 10) Then
-            w = w + u(n)
-        ElseIf (n Mod 10 = 0) Then
-            w = w + t(Int(n / 10))
-        Else
-            ' Example: 47 gives t(4), a space, then u(7).
-            w = w + t(Int(n / 10)) + " " + u(n Mod 10)
-        End If
-    End Sub 
-
-    ''' <summary>
-    ''' Writes n into w in Indian grouping: crore (10,000,000), lac (100,000), thousand, hundred,
-    ''' then the last two digits. Each group passed to fun lies in 1 to 99, and groups that are zero
-    ''' add no word. Example: 1234567 gives fun(12) Lac, fun(34) Thousand, fun(5) Hundred, fun(67).
-    ''' </summary>
-    Sub nct(ByVal n As Int32)
-        If (n > 9999999 And n < 1000000000) Then
-            fun(Int(n / 10000000))
-            w = w + " Crore "
-            n = n Mod 10000000
-        End If
-        If (n > 99999 And n < 10000000) Then
-            fun(Int(n / 100000))
-            w = w + " Lac "
-            n = n Mod 100000
-        End If
-        If (n > 999 And n < 100000) Then
-            fun(Int(n / 1000))
-            w = w + " Thousand "
-            n = n Mod 1000
-        End If
-        If (n > 99 And n < 1000) Then
-            fun(Int(n / 100))
-            w = w + " Hundred "
-            n = n Mod 100
-        End If
-        ' What is left here is 1 to 99. If it is zero nothing is added, so whole hundreds,
-        ' thousands and so on end with the group word, as 2000 gives fun(2) Thousand.
-        If (n <> 0) Then
-            fun(n)
-        End If
-    End Sub
-
     Private Sub RepotPRINT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try

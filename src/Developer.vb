@@ -1,0 +1,9 @@
+''' <summary>
+''' The support dialog: the caller writes its message into mes and shows it.
+''' </summary>
+Public Class Developer
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,76 @@
+Imports System.IO
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What every test needs: a database file of its own, made from TallaVia.sql as the program makes
+''' it, and the message boxes that the forms raise, closed as they open, their text recorded.
+''' </summary>
+Public Module Harness
+    Public ReadOnly Messages As New List(Of String)
+    ' How a Yes/No question is answered.
+    Public Answer As DialogResult = DialogResult.Yes
+    Private closer As Timer
+    ' The test's database file.
+    Public Database As String
+
+    ''' <summary>Points the program's cn at a new database and starts closing message boxes.</summary>
+    Public Sub FreshDatabase(ByVal name As String)
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "tallavia-tests")
+        Directory.CreateDirectory(dir)
+        Dim exeDir As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim db As String = Path.Combine(dir, name & ".mdb")
+        File.Delete(db)
+        File.Copy(Path.Combine(exeDir, "TallaVia.sql"), Path.Combine(dir, name & ".sql"), True)
+        cn.Close()
+        cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & db
+        Database = db
+        ' The program makes the file from the .sql on first use.
+        cn.Open()
+        cn.Close()
+        initItem()
+        Messages.Clear()
+        Answer = DialogResult.Yes
+        If closer Is Nothing Then
+            closer = New Timer() With {.Interval = 50}
+            AddHandler closer.Tick, AddressOf CloseMessageBoxes
+            closer.Start()
+        End If
+    End Sub
+
+    Private Sub CloseMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(CStr(text.GetValue(f)))
+                Dim buttons = CType(f.GetType().GetField("msgbox_buttons", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), MessageBoxButtons)
+                f.DialogResult = If(buttons = MessageBoxButtons.OK, DialogResult.OK, Answer)
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Runs a query on the test's database.</summary>
+    Public Function Query(ByVal sql As String) As DataTable
+        Dim d As New DataTable
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Database), a As New Mono.Data.Sqlite.SqliteDataAdapter(sql, c)
+            a.Fill(d)
+        End Using
+        Return d
+    End Function
+
+    ''' <summary>Runs a statement on the test's database.</summary>
+    Public Sub Execute(ByVal sql As String)
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Database)
+            c.Open()
+            Using command As New Mono.Data.Sqlite.SqliteCommand(sql, c)
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>The rows that a report viewer shows.</summary>
+    Public Function ViewerRows(ByVal viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer) As DataTable
+        Return CType(viewer.Grid.DataSource, DataTable)
+    End Function
+End Module
