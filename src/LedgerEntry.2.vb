@@ -463,4 +463,30 @@ Partial Public Class LedgerEntry
         dg1.DataMember = "cha"
     End Sub
 
+    ''' <summary>
+    ''' Lists every ledger in legL and leg, and every group in grpL, with their counts in co2 and co1.
+    ''' </summary>
+    Private Sub showall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles showall.Click
+        st = "select LName from Ledger order by LName"
+        adp = New OleDbDataAdapter(st, cn)
+        Dim ds11 As New DataSet
+        r = adp.Fill(ds11, "cha")
+        co2.Text = r
+        legL.Items.Clear()
+        leg.Items.Clear()
+        For i As Integer = 0 To r - 1
+            legL.Items.Add(ds11.Tables("cha").Rows(i).Item(0).ToString)
+            leg.Items.Add(ds11.Tables("cha").Rows(i).Item(0).ToString)
+        Next
+        st = "select gName from Ledger union select LGroup from LGroup order by 1"
+        adp = New OleDbDataAdapter(st, cn)
+        ds11 = New DataSet
+        r = adp.Fill(ds11, "cha")
+        co1.Text = r
+        grpL.Items.Clear()
+        For i As Integer = 0 To r - 1
+            grpL.Items.Add(ds11.Tables("cha").Rows(i).Item(0).ToString)
+        Next
+    End Sub
+
 End Class
