@@ -1,0 +1,6 @@
+''' <summary>
+''' Placeholder: the form's real content is written under its issue.
+''' </summary>
+Public Class SetOpeningBag
+    Inherits System.Windows.Forms.Form
+End Class
