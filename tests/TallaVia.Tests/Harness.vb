@@ -16,7 +16,7 @@ Public Module Harness
 
     ''' <summary>Points the program's cn at a new database and starts closing message boxes.</summary>
     Public Sub FreshDatabase(ByVal name As String)
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "tallavia-tests")
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "tallavia-tests-" & Process.GetCurrentProcess().Id)
         Directory.CreateDirectory(dir)
         Dim exeDir As String = AppDomain.CurrentDomain.BaseDirectory
         Dim db As String = Path.Combine(dir, name & ".mdb")
