@@ -1,5 +1,9 @@
 Public Class BankDepositAttaPartyGST
     Public tnOut As Integer = 0
+    ' The invoices received against and the table of receipts; BankDepositAttaParty reads the
+    ' non-GST pair.
+    Protected saleTable As String = "SaleMasterATTAGST"
+    Protected receTable As String = "SaleMasterATTAReceGST"
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Me.Close()
     End Sub
@@ -19,7 +23,7 @@ Public Class BankDepositAttaPartyGST
         PanelBankFrom.Enabled = False
     End Sub
 
-    Private Sub save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles save.Click
+    Protected Overridable Sub save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles save.Click
         Dim ln As Integer
         If cNoDue.Text = "" Then
             MsgBox("Invoice-No Empty.")
@@ -114,7 +118,7 @@ Public Class BankDepositAttaPartyGST
             ' The summed receipts in this table drive both the invoice due list and the due
             ' amount. Rows are removed by VNo in dele_Click, so the voucher number stored here
             ' must match the one in the ledgers.
-            st = "insert into SaleMasterATTAReceGST values(?,?,?,?,?,?,''" & ")"
+            st = "insert into " & receTable & " values(?,?,?,?,?,?,''" & ")"
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", Val(cNoDue.Text))
             cmd.Parameters.AddWithValue("?", recFrom.Text)
@@ -485,7 +489,7 @@ Public Class BankDepositAttaPartyGST
             cmd.Parameters.AddWithValue("?", CLng(vno.Text))
             cmd.ExecuteNonQuery()
 
-            st = "delete from SaleMasterATTAReceGST where VNo=?"
+            st = "delete from " & receTable & " where VNo=?"
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", CLng(vno.Text))
             cmd.ExecuteNonQuery()
@@ -502,13 +506,13 @@ Public Class BankDepositAttaPartyGST
 
 
     End Sub
-    Sub BankDeposit_Load(ByVal sender As System.Object, _
+    Overridable Sub BankDeposit_Load(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             ' Buyers come from the sale invoices, but saving also needs the same name to exist in
             ' Ledger.
-            st = "select distinct Buyer from SaleMasterATTAGST order by 1"
+            st = "select distinct Buyer from " & saleTable & " order by 1"
             adp = New OleDb.OleDbDataAdapter(st, cn)
             ds1 = New DataSet
             r = adp.Fill(ds1, "cha")
@@ -622,7 +626,7 @@ Public Class BankDepositAttaPartyGST
     Private Sub recFrom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles recFrom.SelectedIndexChanged
         Try
             Dim i As Integer
-            st = "select Invoice  from SaleMasterATTAGST where Buyer=? order by 1"
+            st = "select Invoice  from " & saleTable & " where Buyer=? order by 1"
             adp = New OleDb.OleDbDataAdapter(st, cn)
             adp.SelectCommand.Parameters.AddWithValue("?", recFrom.Text)
             ds1 = New DataSet
@@ -633,7 +637,7 @@ Public Class BankDepositAttaPartyGST
             Next
             Try
                 Me.Cursor = Cursors.WaitCursor
-                st = "select Invoice  from SaleMasterATTAGST where Buyer=? order by 1"
+                st = "select Invoice  from " & saleTable & " where Buyer=? order by 1"
                 adp = New OleDb.OleDbDataAdapter(st, cn)
                 adp.SelectCommand.Parameters.AddWithValue("?", recFrom.Text)
                 ds1 = New DataSet
@@ -645,7 +649,7 @@ Public Class BankDepositAttaPartyGST
                     ' receipts differ from the invoice's NetAmt. For example, with NetAmt 5000 and
                     ' 5000 received, the rows collapse to one. With 3000 received, or none (the
                     ' sum is Null), two rows remain.
-                    st = "select sum(ReceAmt) from SaleMasterATTAReceGST where Invoice=" & invo & " union select NetAmt from SaleMasterATTAGST where Invoice=" & invo
+                    st = "select sum(ReceAmt) from " & receTable & " where Invoice=" & invo & " union select NetAmt from " & saleTable & " where Invoice=" & invo
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     Dim ds As New DataSet
                     Dim r3 As Integer = adp.Fill(ds, "com")
@@ -891,7 +895,7 @@ Public Class BankDepositAttaPartyGST
     ''' </summary>
     Private Sub cNoDue_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cNoDue.SelectedIndexChanged
         Dim ds As DataSet
-        st = "select  * from SaleMasterATTAGST where Invoice=?"
+        st = "select  * from " & saleTable & " where Invoice=?"
         adp = New OleDb.OleDbDataAdapter(st, cn)
         adp.SelectCommand.Parameters.AddWithValue("?", Val(cNoDue.Text))
         ds = New DataSet()
@@ -899,7 +903,7 @@ Public Class BankDepositAttaPartyGST
         ' Column 1 of the invoice row is taken as the invoice date.
         cdat.Text = ds.Tables("cha").Rows(0).Item(1).ToString
         Dim tax As Double = ds.Tables("cha").Rows(0).Item(21).ToString
-        st = "select sum(ReceAmt) from SaleMasterATTAReceGST where Invoice=?"
+        st = "select sum(ReceAmt) from " & receTable & " where Invoice=?"
         adp = New OleDb.OleDbDataAdapter(st, cn)
         adp.SelectCommand.Parameters.AddWithValue("?", Val(cNoDue.Text))
         ds = New DataSet()
@@ -914,7 +918,7 @@ Public Class BankDepositAttaPartyGST
     ''' Lists every receipt already recorded for the selected buyer, ordered by invoice.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        st = "select  * from SaleMasterATTAReceGST where Buyer=? order by Invoice"
+        st = "select  * from " & receTable & " where Buyer=? order by Invoice"
         adp = New OleDb.OleDbDataAdapter(st, cn)
         adp.SelectCommand.Parameters.AddWithValue("?", recFrom.Text)
         dsDepo = New DataSet

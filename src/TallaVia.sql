@@ -15,6 +15,10 @@ INSERT INTO LGroup VALUES('Cash-in-hand', 'Assets');
 CREATE TABLE L1(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text);
 
 -- Bank and cash forms (issue 3)
+CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
+CREATE TABLE BankItem(IdNo number, VNo number, ChequeNo Text, BankName Text, ChequeDate Text);
+CREATE TABLE SaleMasterATTARece(Invoice number, Buyer Text, ReceDate Text, ReceAmt number, Ledger Text, VNo number, Remark Text);
+CREATE TABLE SaleMasterATTAReceGST(Invoice number, Buyer Text, ReceDate Text, ReceAmt number, Ledger Text, VNo number, Remark Text);
 
 -- Masters and registers (issue 4)
 

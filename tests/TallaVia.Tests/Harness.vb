@@ -69,6 +69,12 @@ Public Module Harness
         End Using
     End Sub
 
+    ''' <summary>Clicks a grid cell as a person does: the grid raises CellClick.</summary>
+    Public Sub ClickCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer)
+        Dim raise = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        raise.Invoke(grid, New Object() {New DataGridViewCellEventArgs(column, row)})
+    End Sub
+
     ''' <summary>The rows that a report viewer shows.</summary>
     Public Function ViewerRows(ByVal viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer) As DataTable
         Return CType(viewer.Grid.DataSource, DataTable)
