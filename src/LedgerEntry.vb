@@ -199,7 +199,8 @@ Partial Public Class LedgerEntry
                 End If
 
                 Dim bal As String
-                bal = ""
+                ' The nature comes from the checked nature radio (rLi_CheckedChanged).
+                bal = nature
                 ' The number is recomputed from the table right before use, so it is current
                 ' max(IDno) + 1, e.g. a highest IDno of 12 gives 13.
                 Call nextLedgerNo()

@@ -19,6 +19,16 @@ CREATE TABLE L1(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType
 -- Masters and registers (issue 4)
 
 -- Ledgers and books (issue 6)
+-- Opening balances carried from the previous year (DuePay writes them, LedgerEntry.Button12 reads 0-2).
+CREATE TABLE LedgerBalance(Lname Text, OpenDebit number, OpenCredit number, gName Text);
+-- Shared with other parts (the lead de-duplicates): the bank accounts (BankBook), the salary
+-- items (the books prefix salary rows), the report work table SalePrint (CashBook.printPur),
+-- and the masters that Adjustment lists parties from.
+CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
+CREATE TABLE BonusSalaryItem(vNo number, VDate Text, forMonth Text, PayFor Text, EName Text, Address Text, Amount number, Descrip Text);
+CREATE TABLE SalePrint(Challan number, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE SaleMasterATTA(Invoice number primary key, Invoice_Date Text, Buyer Text, Vehicle Text, VNo number, Ledger Text, Discount number, TaxableAmt number, AmtAfterTax number, NetAmt number, TotalTax number, RoundOff number, Note1 Text, Note2 Text, SaudaNo Text, CGSTAmt number, SGSTAmt number);
+CREATE TABLE WheatMaster(BILL_NO number primary key, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
 
 -- Final accounts (issue 7)
 

@@ -135,7 +135,7 @@ Namespace Global.System.Data.OleDb
 
         ' The SQLite command: the Access text made SQLite text, the parameters in order.
         Friend Function ToSqlite() As SqliteCommand
-            Dim c As New SqliteCommand(AccessSql.Translate(CommandText), Connection.Sqlite)
+            Dim c As New SqliteCommand(AccessSql.NameColumns(AccessSql.Translate(CommandText), Connection.Sqlite), Connection.Sqlite)
             For Each p As OleDbParameter In Parameters
                 Dim v As Object = p.Value
                 If v Is Nothing Then
@@ -232,6 +232,24 @@ Namespace Global.System.Data.OleDb
                 End If
             Next
             Return out.ToString()
+        End Function
+
+        ' Access appends "insert into T select * from S" by column name; SQLite by position, all
+        ' columns. So the target gets the source's column names: insert into T(a,b,..) select * ...
+        Function NameColumns(ByVal sql As String, ByVal con As SqliteConnection) As String
+            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(sql, "^\s*insert\s+into\s+(\w+)\s+(select\s+\*\s+from\s+(\w+)\b.*)$", Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline)
+            If Not m.Success Then Return sql
+            Dim cols As New List(Of String)
+            Dim wasClosed As Boolean = con.State = ConnectionState.Closed
+            If wasClosed Then con.Open()
+            Using c As New SqliteCommand("pragma table_info(" & m.Groups(3).Value & ")", con), rd As SqliteDataReader = c.ExecuteReader()
+                While rd.Read()
+                    cols.Add(rd("name").ToString())
+                End While
+            End Using
+            If wasClosed Then con.Close()
+            If cols.Count = 0 Then Return sql
+            Return "insert into " & m.Groups(1).Value & "(" & String.Join(",", cols) & ") " & m.Groups(2).Value
         End Function
 
         ' dd-MM-yyyy text (the short date that all stored dates use) as a Date.
