@@ -353,11 +353,13 @@ Partial Public Class LedgerEntry
             adp = New OleDbDataAdapter(st, cn)
             ds = New DataSet
             n = adp.Fill(ds, "cha")
-            ' A voucher is removed only when no table in tables has a row with its VNo.
+            ' A voucher is removed only when no table in tables, other than Voucher itself, has a
+            ' row with its VNo.
             For k = 0 To n - 1
                 vnum = ds.Tables("cha").Rows(k).Item(0).ToString
                 j = 0
                 For idm = 0 To tables.Length - 1
+                    If tables(idm).ToLower = "voucher" Then Continue For
                     Try
                         st = "select * from " & tables(idm) & " where VNo=" & vnum
                         adp = New OleDbDataAdapter(st, cn)
