@@ -28,7 +28,6 @@ CREATE TABLE LedgerBalance(Lname Text, OpenDebit number, OpenCredit number, gNam
 -- Shared with other parts (the lead de-duplicates): the bank accounts (BankBook), the salary
 -- items (the books prefix salary rows), the report work table SalePrint (CashBook.printPur),
 -- and the masters that Adjustment lists parties from.
-CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
 CREATE TABLE BonusSalaryItem(vNo number, VDate Text, forMonth Text, PayFor Text, EName Text, Address Text, Amount number, Descrip Text);
 CREATE TABLE SalePrint(Challan number, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
 CREATE TABLE SaleMasterATTA(Invoice number primary key, Invoice_Date Text, Buyer Text, Vehicle Text, VNo number, Ledger Text, Discount number, TaxableAmt number, AmtAfterTax number, NetAmt number, TotalTax number, RoundOff number, Note1 Text, Note2 Text, SaudaNo Text, CGSTAmt number, SGSTAmt number);
