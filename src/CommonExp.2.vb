@@ -167,6 +167,7 @@ Partial Public Class CommonExp
                 End If
                 calBalance(payTo.Text)
                 If Val(bal.Text) < 0 Then
+                    MsgBox("Insufficient Fund in the Account.")
                 End If
             End If
 

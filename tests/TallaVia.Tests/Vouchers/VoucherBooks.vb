@@ -1,0 +1,37 @@
+''' <summary>Ledgers as LedgerEntry leaves them: a Ledger row and its L&lt;id&gt; table.</summary>
+Public Module VoucherBooks
+    ''' <summary>
+    ''' Mono throws when a form names a printer that CUPS does not know (Windows only marks the
+    ''' settings invalid). The forms that print set PrinterName in their Load, so the tests run as
+    ''' on a machine without a printing system: Mono's own "no CUPS" path.
+    ''' </summary>
+    Public Sub NoPrintingSystem()
+        Dim t = GetType(System.Drawing.Printing.PrintDocument).Assembly.GetType("System.Drawing.Printing.PrintingServicesUnix")
+        If t Is Nothing Then Return
+        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(t.TypeHandle)
+        t.GetField("cups_installed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, False)
+    End Sub
+
+    Public Sub AddLedger(ByVal id As Integer, ByVal name As String, ByVal group As String, Optional ByVal openDebit As Double = 0, Optional ByVal head As String = "")
+        Execute("insert into Ledger values(" & id & ",'" & name & "','" & group & "','','','" & head & "','','01-04-2025'," & openDebit & ",0,'')")
+        Execute("create table L" & id & "(vNo number primary key,vDate Text,DrCr Text,Lname Text,vType Text,Debit Number,Credit Number,Remark Text)")
+    End Sub
+
+    ''' <summary>The rows of L&lt;id&gt; as "vNo DrCr Lname vType Debit Credit".</summary>
+    Public Function Book(ByVal id As Integer) As List(Of String)
+        Return Query("select vNo,DrCr,Lname,vType,Debit,Credit from L" & id & " order by vNo").Rows.Cast(Of DataRow)() _
+            .Select(Function(x) String.Join(" ", x.ItemArray.Select(Function(v) v.ToString()))).ToList()
+    End Function
+
+    Public Function Count(ByVal sql As String) As Integer
+        Return CInt(Query(sql).Rows(0)(0))
+    End Function
+
+    ''' <summary>The report window that a job opened, closed after its rows are read.</summary>
+    Public Function ReportRows() As DataTable
+        Dim f = Application.OpenForms.OfType(Of RepotPRINT)().Last()
+        Dim rows = ViewerRows(f.CRV1)
+        f.Close()
+        Return rows
+    End Function
+End Module
