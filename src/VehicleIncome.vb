@@ -249,10 +249,10 @@ Public Class VehicleIncome
                 End If
 
                 Try
-                    ' Values are positional: VNo, VDate, side 'Cr', Particular, narration, amount,
-                    ' 0, through. The L table's column order must match. If the insert throws, the
-                    ' catch below updates Debit on rows with the same vNo instead.
-                    st = "insert into L" & hid & " values(?,?,'Cr',?,'Receive Cash',?,0,'Cash')"
+                    ' Values are positional: VNo, VDate, side 'Dr', Particular, narration, 0,
+                    ' amount (credit), through. The L table's column order must match. If the insert
+                    ' throws, the catch below updates Credit on rows with the same vNo instead.
+                    st = "insert into L" & hid & " values(?,?,'Dr',?,'Receive Cash',0,?,'Cash')"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@VNo", CLng(vno.Text))
                     cmd.Parameters.AddWithValue("@VDate", pDat.Text)
@@ -262,7 +262,7 @@ Public Class VehicleIncome
 
 
                 Catch ex As Exception
-                    st = "Update L" & hid & " set Debit=? where vNo=?"
+                    st = "Update L" & hid & " set Credit=? where vNo=?"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@Amount", CDbl(pAmt.Text))
                     cmd.Parameters.AddWithValue("@VNo", CLng(vno.Text))
@@ -292,7 +292,7 @@ Public Class VehicleIncome
 
                 hid = LedgerId(lna.Text)
                 Try
-                    st = "insert into L" & hid & " values(?,?,'Cr',?,'Receive Cash',?,0,'Cash')"
+                    st = "insert into L" & hid & " values(?,?,'Dr',?,'Receive Cash',0,?,'Cash')"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@VNo", CLng(vno.Text))
                     cmd.Parameters.AddWithValue("@VDate", pDat.Text)
@@ -302,7 +302,7 @@ Public Class VehicleIncome
                     cmd.Parameters.AddWithValue("@Amount", CDbl(pAmt.Text))
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-                    st = "Update L" & hid & " set Debit=? where vNo=?"
+                    st = "Update L" & hid & " set Credit=? where vNo=?"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@Amount", CDbl(pAmt.Text))
                     cmd.Parameters.AddWithValue("@VNo", CLng(vno.Text))

@@ -1,5 +1,10 @@
 ''' <summary>Ledgers as LedgerEntry leaves them: a Ledger row and its L&lt;id&gt; table.</summary>
 Public Module VoucherBooks
+    ''' <summary>A control the form keeps private, found by its name.</summary>
+    Public Function Field(ByVal f As Form, ByVal name As String) As Control
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
     ''' <summary>
     ''' Mono throws when a form names a printer that CUPS does not know (Windows only marks the
     ''' settings invalid). The forms that print set PrinterName in their Load, so the tests run as
