@@ -37,18 +37,14 @@ CREATE TABLE WheatMaster(BILL_NO number primary key, BILL_Dat Text, Supplier Tex
 
 -- Payments, receipts, expenses and salaries (issue 8)
 -- BankMaster and BankItem are shared with the bank forms (issue 3); SalePrint with the sale parts.
-CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
-CREATE TABLE BankItem(IdNo number, VNo number, ChequeNo Text, BankName Text, ChequeDate Text);
 CREATE TABLE FualItem(VNo number, FualItem Text, Quantity Text, UsedFor Text);
 CREATE TABLE LoanInterestItem(VNo number, VDate Text, LoanLedger Text, Amount number);
-CREATE TABLE BonusSalaryItem(vNo number, VDate Text, forMonth Text, PayFor Text, EName Text, Address Text, Amount number, Descrip Text);
 CREATE TABLE DepreItem(VNo number, AssetName Text, CurrValue number, DepreValue number, ValueAfter number, Notes Text);
 CREATE TABLE CommonItem(VNo number, VDate Text, UnderLedger Text, RecName Text, Address Text, Amount number, Note Text);
 CREATE TABLE RepairItem(VNo number, AssetName Text, RepairNote Text, RepairBy Text);
 CREATE TABLE DepositsMaster(AssetName Text, AssetNo Text, vNo number, Amount number, DepositDat Text, MaturityDat Text, AtName Text, AtAddress Text, Remark Text);
 CREATE TABLE Mill_Owner(VNo number, VDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text, Category Text);
 CREATE TABLE ExpMonthTemp(Ledger Text, JAN number default 0, FEB number default 0, MAR number default 0, APRIL number default 0, MAY number default 0, JUNE number default 0, JULY number default 0, AUG number default 0, SEPT number default 0, OCT number default 0, NOV number default 0, DEC number default 0, TOTAL number default 0);
-CREATE TABLE SalePrint(Challan number, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
 
 -- Daily sheets and sauda (issue 9)
 

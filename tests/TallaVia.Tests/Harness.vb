@@ -29,6 +29,7 @@ Public Module Harness
         cn.Open()
         cn.Close()
         initItem()
+        NoPrintingSystem()
         Messages.Clear()
         Answer = DialogResult.Yes
         If closer Is Nothing Then
@@ -36,6 +37,18 @@ Public Module Harness
             AddHandler closer.Tick, AddressOf CloseMessageBoxes
             closer.Start()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Mono throws when a form names a printer that CUPS does not know (Windows only marks the
+    ''' settings invalid). The forms that print set PrinterName in their Load, so the tests run as
+    ''' on a machine without a printing system: Mono's own "no CUPS" path.
+    ''' </summary>
+    Public Sub NoPrintingSystem()
+        Dim t = GetType(System.Drawing.Printing.PrintDocument).Assembly.GetType("System.Drawing.Printing.PrintingServicesUnix")
+        If t Is Nothing Then Return
+        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(t.TypeHandle)
+        t.GetField("cups_installed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, False)
     End Sub
 
     Private Sub CloseMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)

@@ -5,18 +5,6 @@ Public Module VoucherBooks
         Return f.Controls.Find(name, True)(0)
     End Function
 
-    ''' <summary>
-    ''' Mono throws when a form names a printer that CUPS does not know (Windows only marks the
-    ''' settings invalid). The forms that print set PrinterName in their Load, so the tests run as
-    ''' on a machine without a printing system: Mono's own "no CUPS" path.
-    ''' </summary>
-    Public Sub NoPrintingSystem()
-        Dim t = GetType(System.Drawing.Printing.PrintDocument).Assembly.GetType("System.Drawing.Printing.PrintingServicesUnix")
-        If t Is Nothing Then Return
-        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(t.TypeHandle)
-        t.GetField("cups_installed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, False)
-    End Sub
-
     Public Sub AddLedger(ByVal id As Integer, ByVal name As String, ByVal group As String, Optional ByVal openDebit As Double = 0, Optional ByVal head As String = "")
         Execute("insert into Ledger values(" & id & ",'" & name & "','" & group & "','','','" & head & "','','01-04-2025'," & openDebit & ",0,'')")
         Execute("create table L" & id & "(vNo number primary key,vDate Text,DrCr Text,Lname Text,vType Text,Debit Number,Credit Number,Remark Text)")
