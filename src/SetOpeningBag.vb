@@ -1,6 +1,11 @@
 ''' <summary>
-''' Placeholder: the form's real content is written under its issue.
+''' SetOpening for bags: the master rows are in CommoBag and each bag's register is
+''' stock&lt;Bag&gt;, which BagHandle and stockBag read.
 ''' </summary>
 Public Class SetOpeningBag
-    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        InitializeComponent()
+        commoTab = "CommoBag"
+    End Sub
 End Class

@@ -17,6 +17,11 @@ CREATE TABLE L1(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType
 -- Bank and cash forms (issue 3)
 
 -- Masters and registers (issue 4)
+-- Commo / CommoBag: 0 Commodity, 1 Rate, 2 OpeningQty, 3 OpeningDate (the start date), 4 OpeningBag.
+-- Each commodity's register stock<Commodity>(SDate, Opening, Production, Delivered, Closing) and
+-- its stock<Commodity>Temp are made by SetOpening / SetOpeningBag.
+CREATE TABLE Commo(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
+CREATE TABLE CommoBag(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
 
 -- Ledgers and books (issue 6)
 
