@@ -23,6 +23,12 @@ CREATE TABLE L1(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType
 CREATE TABLE Commo(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
 CREATE TABLE CommoBag(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
 
+-- Workers (WorkerStaff, WorkerDriver, WorkerLabour, WorkerSalesman forms): WName is the fourth column.
+CREATE TABLE WorkerStaff(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerDriver(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerLabour(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerSales(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+
 -- Ledgers and books (issue 6)
 
 -- Final accounts (issue 7)
