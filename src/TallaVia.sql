@@ -29,6 +29,9 @@ CREATE TABLE WorkerDriver(IdNo number primary key, JoinDate Text, Mobile Text, W
 CREATE TABLE WorkerLabour(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
 CREATE TABLE WorkerSales(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
 
+-- DueRecePrint: the bills receivable/payable print table (DueRece, DuePay), 10 columns as DuePay inserts them.
+CREATE TABLE DueRecePrint(Invoice Text, InvDate Text, Buyer Text, NetAmt number, RecAmt number, PendingAmt number, DueDate Text, OverDays Text, Period Text, Note Text);
+
 -- Ledgers and books (issue 6)
 
 -- Final accounts (issue 7)
