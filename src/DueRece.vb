@@ -3,8 +3,7 @@ Imports System.Data.OleDb
 ''' <summary>
 ''' Bills Receivable (menu): DuePay's receivable twin. Bill-wise, each GST sale invoice of the
 ''' period with its receipts (SaleMasterATTAReceGST) and what is still due ("billrec"); the summary
-''' is DuePay's ledger summary run on the Sundry Debtors, turned to the debtor's side
-''' ("billrecSumm"). Both fill DueRecePrint.
+''' is DuePay's ledger summary run on the Sundry Debtors ("billrecSumm"). Both fill DueRecePrint.
 ''' </summary>
 Public Class DueRece
 
@@ -85,13 +84,13 @@ Public Class DueRece
     End Sub
 
     ''' <summary>
-    ''' DuePay's summary (dueFuncSumm) on the Sundry Debtors gives credits in NetAmt and debits in
-    ''' RecAmt; for a debtor the bill side is the debit, so the two are swapped and the pending
-    ''' amount is debit minus credit.
+    ''' DuePay's ledger summary (dueFuncSumm) run on the Sundry Debtors: per buyer the sales
+    ''' (the L table's sixth value column), the receipts (its fifth) and what is pending.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim dp As New DuePay
         Try
+            Dim h As IntPtr = dp.dp1.Handle : h = dp.dp2.Handle
             dp.dp1.Value = dp1.Value
             dp.dp2.Value = dp2.Value
             dp.dueFuncSumm("select Lname from Ledger where gName='Sundry Debtors' order by 1")
@@ -102,9 +101,6 @@ Public Class DueRece
                 cmd.Parameters.AddWithValue("?", rBuy.Text)
                 cmd.ExecuteNonQuery()
             End If
-            st = "update DueRecePrint set NetAmt=RecAmt, RecAmt=NetAmt, PendingAmt=RecAmt-NetAmt"
-            cmd = New OleDbCommand(st, cn)
-            cmd.ExecuteNonQuery()
             showDue()
             Type = "billrecSumm"
             stPrint = "select * from DueRecePrint order by Buyer,Invoice"

@@ -135,7 +135,20 @@ Namespace Global.System.Data.OleDb
 
         ' The SQLite command: the Access text made SQLite text, the parameters in order.
         Friend Function ToSqlite() As SqliteCommand
-            Dim c As New SqliteCommand(AccessSql.Translate(CommandText), Connection.Sqlite)
+            Dim sql As String = AccessSql.Translate(CommandText)
+            ' Access fills "insert into T select * from S" by field name; SQLite needs the names.
+            Dim m = System.Text.RegularExpressions.Regex.Match(sql, "^\s*insert\s+into\s+(\[?\w+\]?)\s+select\s+\*\s+from\s+(\[?\w+\]?)", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            If m.Success Then
+                Dim names As New List(Of String)
+                Using info As New SqliteCommand("pragma table_info(" & m.Groups(2).Value & ")", Connection.Sqlite), rd = info.ExecuteReader()
+                    While rd.Read()
+                        names.Add("[" & rd.GetString(1) & "]")
+                    End While
+                End Using
+                Dim at As Integer = m.Groups(1).Index + m.Groups(1).Length
+                sql = sql.Substring(0, at) & "(" & String.Join(",", names) & ")" & sql.Substring(at)
+            End If
+            Dim c As New SqliteCommand(sql, Connection.Sqlite)
             For Each p As OleDbParameter In Parameters
                 Dim v As Object = p.Value
                 If v Is Nothing Then
