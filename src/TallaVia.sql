@@ -21,6 +21,20 @@ CREATE TABLE SaleMasterATTARece(Invoice number, Buyer Text, ReceDate Text, ReceA
 CREATE TABLE SaleMasterATTAReceGST(Invoice number, Buyer Text, ReceDate Text, ReceAmt number, Ledger Text, VNo number, Remark Text);
 
 -- Masters and registers (issue 4)
+-- Commo / CommoBag: 0 Commodity, 1 Rate, 2 OpeningQty, 3 OpeningDate (the start date), 4 OpeningBag.
+-- Each commodity's register stock<Commodity>(SDate, Opening, Production, Delivered, Closing) and
+-- its stock<Commodity>Temp are made by SetOpening / SetOpeningBag.
+CREATE TABLE Commo(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
+CREATE TABLE CommoBag(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
+
+-- Workers (WorkerStaff, WorkerDriver, WorkerLabour, WorkerSalesman forms): WName is the fourth column.
+CREATE TABLE WorkerStaff(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerDriver(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerLabour(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerSales(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+
+-- DueRecePrint: the bills receivable/payable print table (DueRece, DuePay), 10 columns as DuePay inserts them.
+CREATE TABLE DueRecePrint(Invoice Text, InvDate Text, Buyer Text, NetAmt number, RecAmt number, PendingAmt number, DueDate Text, OverDays Text, Period Text, Note Text);
 
 -- Ledgers and books (issue 6)
 -- Opening balances carried from the previous year (DuePay writes them, LedgerEntry.Button12 reads 0-2).

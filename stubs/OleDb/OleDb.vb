@@ -244,7 +244,7 @@ Namespace Global.System.Data.OleDb
         ' Access appends "insert into T select * from S" by column name; SQLite by position, all
         ' columns. So the target gets the source's column names: insert into T(a,b,..) select * ...
         Function NameColumns(ByVal sql As String, ByVal con As SqliteConnection) As String
-            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(sql, "^\s*insert\s+into\s+(\w+)\s+(select\s+\*\s+from\s+(\w+)\b.*)$", Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline)
+            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(sql, "^\s*insert\s+into\s+(\[?\w+\]?)\s+(select\s+\*\s+from\s+(\[?\w+\]?)(?!\w).*)$", Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline)
             If Not m.Success Then Return sql
             Dim cols As New List(Of String)
             Dim wasClosed As Boolean = con.State = ConnectionState.Closed
