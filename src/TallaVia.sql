@@ -29,6 +29,20 @@ CREATE TABLE L1(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType
 -- Wheat purchases (issue 10)
 
 -- Rice and bag purchases, mill work (issue 11)
+CREATE TABLE PurchaseRiceMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE PurchaseRiceItem(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE PurchaseRiceMasterRetu(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE PurchaseRiceItemRetu(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE PurchaseBagMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE PurchaseBagItem(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE MillWorkMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE MillWorkItem(Challan number, WorkName Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE MillWorkPrint(Challan number, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, WorkName Text, Bags number, Qty number, Rate number, Amount number, BrandName Text);
+CREATE TABLE MillWorkBng(WorkName Text primary key, Rate number);
+-- shared with other parts (defined here until their sections have them)
+CREATE TABLE Commo(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text);
+CREATE TABLE CommoBag(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text);
+CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
 
 -- Stock, bags and milling (issue 12)
 
