@@ -244,11 +244,11 @@ Partial Public Class MillWork
             Dim i As Integer
             Dim amt As Double = 0
             Dim tq As Double = 0
-            ' Column 3 is summed as quantity and column 11 as amount. An empty or non-numeric cell
+            ' Column 2 (the number of works) is summed as quantity and column 11 as amount. An empty or non-numeric cell
             ' fails the conversion to Double, so the totals are not updated and the error is
             ' shown.
             For i = 0 To r - 1
-                tq += dsDepo.Tables("cha").Rows(i).Item(3).ToString
+                tq += dsDepo.Tables("cha").Rows(i).Item(2).ToString
                 amt += dsDepo.Tables("cha").Rows(i).Item(11).ToString
             Next
 
@@ -418,7 +418,7 @@ Partial Public Class MillWork
             ff = ds1.Tables("cha").Rows(0).Item(13).ToString
             oiP = ds1.Tables("cha").Rows(0).Item(14).ToString
             oiR = ds1.Tables("cha").Rows(0).Item(15).ToString
-            ffR = ds1.Tables("cha").Rows(0).Item(16).ToString
+            ' The master has 16 columns (0-15): there is no column 16 to read ffR from.
             OthAmt = ds1.Tables("cha").Rows(0).Item(7).ToString
             OthChar = ds1.Tables("cha").Rows(0).Item(9).ToString
 

@@ -220,7 +220,7 @@ Partial Public Class PurchaseRiceRetu
             ff = ds1.Tables("cha").Rows(0).Item(13).ToString     'ff%
             oiP = ds1.Tables("cha").Rows(0).Item(14).ToString    'oiP
             oiR = ds1.Tables("cha").Rows(0).Item(15).ToString    'oiR
-            ffR = ds1.Tables("cha").Rows(0).Item(16).ToString     'ffR
+            ' The master has 16 columns (0-15): there is no column 16 to read ffR from.
 
             OthAmt = ds1.Tables("cha").Rows(0).Item(7).ToString
             OthChar = ds1.Tables("cha").Rows(0).Item(9).ToString
