@@ -20,4 +20,10 @@ Public Module RiceMemoSeed
         Dim m = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         m.Invoke(dg, New Object() {New DataGridViewCellEventArgs(0, row)})
     End Sub
+
+    ''' <summary>The user leaves the box (its Leave event).</summary>
+    Public Sub LeaveBox(ByVal c As Control)
+        Dim m = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        m.Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
 End Module
