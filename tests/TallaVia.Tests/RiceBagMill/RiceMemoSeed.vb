@@ -26,4 +26,16 @@ Public Module RiceMemoSeed
         Dim m = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         m.Invoke(c, New Object() {EventArgs.Empty})
     End Sub
+
+    ''' <summary>
+    ''' Mono with libcups but no print server throws on setting a PrinterName that no printer has
+    ''' (Windows takes it): tell Mono's printing that there is no CUPS, as on a machine without it.
+    ''' </summary>
+    Public Sub NoPrintServer()
+        Dim t = GetType(System.Drawing.Printing.PrinterSettings).Assembly.GetType("System.Drawing.Printing.PrintingServicesUnix")
+        If t IsNot Nothing Then
+            Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(t.TypeHandle)
+            t.GetField("cups_installed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, False)
+        End If
+    End Sub
 End Module

@@ -1,0 +1,114 @@
+''' <summary>The mill labour work memo (MillWork), opened as the menu's Button51 opens it.</summary>
+Public Class MillWorkTests
+    Public Sub New()
+        FreshDatabase("MillWork")
+        NoPrintServer()
+        AddLedger(2, "Ramu Agent", "Sundry Creditors")
+        AddLedger(3, "Loading", "Direct Expenses")
+        AddLedger(4, "Stitching", "Direct Expenses")
+        AddLedger(5, "Kalu Agent", "Sundry Creditors")
+        Execute("insert into MillWorkBng values('Loading',2.5)")
+        Execute("insert into MillWorkBng values('Stitching',1.5)")
+    End Sub
+
+    Private Function Memo(ByVal agent As String, ByVal day As Integer) As MillWork
+        Dim f As New MillWork
+        f.Show()
+        f.cdat.Value = New Date(2026, 3, day)
+        f.rd33.PerformClick()
+        f.cBuy.Text = agent
+        f.saveMaster.PerformClick()
+        Work(f, "Loading", "200", "500.00")
+        Work(f, "Stitching", "100", "150.00")
+        Return f
+    End Function
+
+    ''' <summary>Picks the work (its rate comes with it) and types the number of works.</summary>
+    Private Sub Work(ByVal f As MillWork, ByVal w As String, ByVal n As String, ByVal amount As String)
+        f.comm.Text = w
+        f.bag.Text = n
+        Assert.Equal(amount, f.amt.Text)
+        LeaveBox(f.amt)
+        f.TyNa.Text = "Bag"
+        f.bsave_1.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SavedWorkHoldsItsItemsAndPostings()
+        Dim f = Memo("Ramu Agent", 2)
+        Assert.Equal("300", f.totQ.Text)
+        Assert.Equal("650", f.totB.Text)
+        f.Close()
+        Assert.Equal({" Successfully Saved Data.", " Successfully Saved Data."}, Messages.ToArray)
+        Assert.Equal("Ramu Agent|1", Scalar("select Buyer||'|'||vNo from MillWorkMaster where Challan=1"))
+        Assert.Equal("Loading|200|2.5|500|Bag", Scalar("select WorkName||'|'||Bags||'|'||Rate||'|'||Amount||'|'||BrandName from MillWorkItem where WorkName='Loading'"))
+        Assert.Equal("Cr|Ramu Agent|Payment Journal", Scalar("select DrCr||'|'||Lname||'|'||vType from L3"))
+        Assert.Equal(150.0, CDbl(Scalar("select Debit from L4")))
+    End Sub
+
+    <Fact>
+    Public Sub WorkNeedsAKnownAgentAndAWorkWithALedger()
+        Dim f As New MillWork
+        f.Show()
+        f.rd33.PerformClick()
+        f.cBuy.Text = "Nobody"
+        f.saveMaster.PerformClick()
+        f.cBuy.Text = "Ramu Agent"
+        f.saveMaster.PerformClick()
+        Execute("insert into MillWorkBng values('Sweeping',1)")
+        f.comm.Items.Add("Sweeping")
+        f.comm.Text = "Sweeping"
+        f.bag.Text = "10"
+        f.bsave_1.PerformClick()
+        f.Close()
+        Assert.Equal({"Agent is New One. At first Create its Ledger.", "Sweeping Invalid Ledger. Create New Ledger."}, Messages.ToArray)
+        Assert.Equal(1L, Scalar("select count(*) from MillWorkMaster"))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteItemThenMemo()
+        Dim f = Memo("Ramu Agent", 2)
+        DoubleClickRow(f.dg1, 0)
+        f.delete_item.PerformClick()
+        Assert.Equal("150", f.totB.Text)
+        Assert.Equal(0L, Scalar("select count(*) from L3"))
+        f.cDELETE.PerformClick()
+        f.Close()
+        For Each tb As String In {"MillWorkMaster", "MillWorkItem", "Voucher"}
+            Assert.Equal(0L, Scalar("select count(*) from " & tb))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ReportsOfWorksAgentsCostRatesAndSummary()
+        Memo("Ramu Agent", 2).Close()
+        Memo("Kalu Agent", 9).Close()
+        Dim f As New MillWork
+        f.Show()
+        f.dp1.Value = New Date(2026, 3, 1)
+        f.dp2.Value = New Date(2026, 3, 31)
+        Dim rows = Report(Sub() f.totPeri.PerformClick(), "MillWork")
+        Assert.Equal(4, rows.Rows.Count)
+        Assert.Equal("", rows.Rows(0)("Buyer"))
+        Assert.Equal("01-03-2026 To 31-03-2026", rows.Rows(0)("InvoiceDetails"))
+        f.cBuy.Text = "Kalu Agent"
+        Assert.Equal(2, Report(Sub() f.totSeller.PerformClick(), "MillWork").Rows.Count)
+        f.comm1.Text = "Loading"
+        Assert.Equal(2, Report(Sub() f.totType.PerformClick(), "MillWork").Rows.Count)
+        rows = Report(Sub() f.Button5.PerformClick(), "MillWorkRate")
+        Assert.Equal("Loading|2.5|400|1000", String.Join("|", rows.Rows(0)("WorkName"), rows.Rows(0)("Rate"), rows.Rows(0)("Bags"), rows.Rows(0)("Amount")))
+        rows = Report(Sub() f.Button6.PerformClick(), "MillWorkSumm")
+        Assert.Equal("Kalu Agent|650;Ramu Agent|650", String.Join(";", rows.Rows.Cast(Of DataRow).Select(Function(x) x("Buyer") & "|" & x("Amount"))))
+        f.Close()
+    End Sub
+
+    ''' <summary>Runs the click and returns the rows of the report window it opened.</summary>
+    Private Function Report(ByVal click As Action, ByVal typ As String) As DataTable
+        click()
+        Assert.Equal(typ, Module1.Type)
+        Dim p = Application.OpenForms.OfType(Of RepotPRINT).Last
+        Dim rows = ViewerRows(p.CRV1)
+        p.Close()
+        Return rows
+    End Function
+End Class
