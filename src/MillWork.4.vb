@@ -444,7 +444,7 @@ Partial Public Class MillWork
                 MsgBox(" Empty Field Data.")
                 Exit Sub
             End If
-            vno.Text = VoucherSave(cdat.Text)
+            vno.Text = NewVoucher(cdat.Text)
             If cn.State = ConnectionState.Closed Then cn.Open()
             st = "INSERT INTO MillWorkMaster VALUES(?,?,?,?,?,?,?,?,?,?,?,?,'',0,'',0)"
             cmd = New OleDbCommand(st, cn)

@@ -232,7 +232,7 @@ Partial Public Class PurchaseBag
                 MsgBox(" Empty Field Data.")
                 Exit Sub
             End If
-            vno.Text = VoucherSave(cdat.Text)
+            vno.Text = NewVoucher(cdat.Text)
             If cn.State = ConnectionState.Closed Then cn.Open()
             st = "INSERT INTO PurchaseBagMaster VALUES(?,?,?,?,?,?,?,?,?,?,?,?,'',0,'',0)"
             cmd = New OleDbCommand(st, cn)

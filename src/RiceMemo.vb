@@ -13,7 +13,7 @@ Module RiceMemo
     ''' Takes the next voucher number (max + 1, or 1 on an empty table), writes it with the date to
     ''' Voucher and returns it. cn is closed afterwards (as PurchaseRiceRetu.VoucherSave).
     ''' </summary>
-    Function VoucherSave(ByVal vDate As String) As Long
+    Function NewVoucher(ByVal vDate As String) As Long
         Try
             If cn.State = ConnectionState.Closed Then cn.Open()
             st = "select max(vNo) from Voucher"
@@ -21,13 +21,13 @@ Module RiceMemo
             Dim ds As New DataSet
             r = adp.Fill(ds, "cha")
             If ds.Tables("cha").Rows(0).Item(0).ToString() = "" Then
-                VoucherSave = 1
+                NewVoucher = 1
             Else
-                VoucherSave = ds.Tables("cha").Rows(0).Item(0) + 1
+                NewVoucher = ds.Tables("cha").Rows(0).Item(0) + 1
             End If
             st = "insert into Voucher values(?,?)"
             cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", VoucherSave)
+            cmd.Parameters.AddWithValue("?", NewVoucher)
             cmd.Parameters.AddWithValue("?", vDate)
             r = cmd.ExecuteNonQuery()
         Catch ex As Exception
