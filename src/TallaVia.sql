@@ -76,9 +76,6 @@ CREATE TABLE MillWorkItem(Challan number, WorkName Text, Bags number, Kg number,
 CREATE TABLE MillWorkPrint(Challan number, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, WorkName Text, Bags number, Qty number, Rate number, Amount number, BrandName Text);
 CREATE TABLE MillWorkBng(WorkName Text primary key, Rate number);
 -- shared with other parts (defined here until their sections have them)
-CREATE TABLE Commo(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text);
-CREATE TABLE CommoBag(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text);
-CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
 
 -- Stock, bags and milling (issue 12)
 

@@ -2,11 +2,10 @@
 Public Class MillWorkTests
     Public Sub New()
         FreshDatabase("MillWork")
-        NoPrintServer()
-        AddLedger(2, "Ramu Agent", "Sundry Creditors")
-        AddLedger(3, "Loading", "Direct Expenses")
-        AddLedger(4, "Stitching", "Direct Expenses")
-        AddLedger(5, "Kalu Agent", "Sundry Creditors")
+        AddTraderLedger(2, "Ramu Agent", "Sundry Creditors")
+        AddTraderLedger(3, "Loading", "Direct Expenses")
+        AddTraderLedger(4, "Stitching", "Direct Expenses")
+        AddTraderLedger(5, "Kalu Agent", "Sundry Creditors")
         Execute("insert into MillWorkBng values('Loading',2.5)")
         Execute("insert into MillWorkBng values('Stitching',1.5)")
     End Sub
@@ -40,8 +39,8 @@ Public Class MillWorkTests
         Assert.Equal("650", f.totB.Text)
         f.Close()
         Assert.Equal({" Successfully Saved Data.", " Successfully Saved Data."}, Messages.ToArray)
-        Assert.Equal("Ramu Agent|1", Scalar("select Buyer||'|'||vNo from MillWorkMaster where Challan=1"))
-        Assert.Equal("Loading|200|2.5|500|Bag", Scalar("select WorkName||'|'||Bags||'|'||Rate||'|'||Amount||'|'||BrandName from MillWorkItem where WorkName='Loading'"))
+        Assert.Equal("Ramu Agent|1", Scalar("select printf('%s|%g', Buyer, vNo) from MillWorkMaster where Challan=1"))
+        Assert.Equal("Loading|200|2.5|500|Bag", Scalar("select printf('%s|%g|%g|%g|%s', WorkName, Bags, Rate, Amount, BrandName) from MillWorkItem where WorkName='Loading'"))
         Assert.Equal("Cr|Ramu Agent|Payment Journal", Scalar("select DrCr||'|'||Lname||'|'||vType from L3"))
         Assert.Equal(150.0, CDbl(Scalar("select Debit from L4")))
     End Sub

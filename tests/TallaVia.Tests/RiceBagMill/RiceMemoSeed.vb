@@ -1,7 +1,7 @@
 ''' <summary>Ledgers, commodities and stock tables that the rice-memo forms post to.</summary>
 Public Module RiceMemoSeed
     ''' <summary>A ledger and its L table, as the ledger entry makes them.</summary>
-    Public Sub AddLedger(ByVal id As Integer, ByVal name As String, ByVal grp As String, Optional ByVal openDebit As Double = 0)
+    Public Sub AddTraderLedger(ByVal id As Integer, ByVal name As String, ByVal grp As String, Optional ByVal openDebit As Double = 0)
         Execute("insert into Ledger values(" & id & ",'" & name & "','" & grp & "','','','" & name & "','Town " & id & "','01-04-2025'," & openDebit & ",0,'')")
         Execute("create table L" & id & "(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text)")
     End Sub
@@ -25,17 +25,5 @@ Public Module RiceMemoSeed
     Public Sub LeaveBox(ByVal c As Control)
         Dim m = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         m.Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>
-    ''' Mono with libcups but no print server throws on setting a PrinterName that no printer has
-    ''' (Windows takes it): tell Mono's printing that there is no CUPS, as on a machine without it.
-    ''' </summary>
-    Public Sub NoPrintServer()
-        Dim t = GetType(System.Drawing.Printing.PrinterSettings).Assembly.GetType("System.Drawing.Printing.PrintingServicesUnix")
-        If t IsNot Nothing Then
-            Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(t.TypeHandle)
-            t.GetField("cups_installed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, False)
-        End If
     End Sub
 End Module

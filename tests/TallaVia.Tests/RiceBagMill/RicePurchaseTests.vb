@@ -2,11 +2,11 @@
 Public Class RicePurchaseTests
     Public Sub New()
         FreshDatabase("RicePurchase")
-        AddLedger(2, "Ram Traders", "Sundry Creditors")
-        AddLedger(3, "RICE_A", "Purchase Accounts")
-        AddLedger(4, "RICE_B", "Purchase Accounts")
-        Execute("insert into Commo values('RICE_A',3000,0,'01-04-2025')")
-        Execute("insert into Commo values('RICE_B',2500,0,'01-04-2025')")
+        AddTraderLedger(2, "Ram Traders", "Sundry Creditors")
+        AddTraderLedger(3, "RICE_A", "Purchase Accounts")
+        AddTraderLedger(4, "RICE_B", "Purchase Accounts")
+        Execute("insert into Commo values('RICE_A',3000,0,'01-04-2025',0)")
+        Execute("insert into Commo values('RICE_B',2500,0,'01-04-2025',0)")
         AddStock("RICE_A")
         AddStock("RICE_B")
     End Sub
@@ -60,7 +60,7 @@ Public Class RicePurchaseTests
 
     <Fact>
     Public Sub CashMemoCreditsCashAndFinalizingAgainKeepsOneEntry()
-        AddLedger(5, "Direct Purchase", "Sundry Creditors")
+        AddTraderLedger(5, "Direct Purchase", "Sundry Creditors")
         Dim f As New PurchaseRice
         f.Show()
         f.cdat.Value = New Date(2026, 1, 6)
