@@ -185,7 +185,8 @@ Partial Public Class BSdisplay
                 tnm = ds1.Tables("cha").Rows(av2).Item(1).ToString
                 adate = 0
                 Try
-                    st = "select sum(Debit) from L" & lcode & " order by cdate(VDate),VNo"
+                    ' An income ledger's figure is its credit, as Indirect reads it.
+                    st = "select sum(Credit) from L" & lcode & " order by cdate(VDate),VNo"
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     Dim ds11 As New DataSet
                     Dim ra As Integer

@@ -259,14 +259,14 @@ Partial Public Class BSdisplay
             st = "delete from LedgerPrint"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            Dim k As Integer = 0
+            Dim k As Integer = 1
             Dim p As Integer = 1
             Dim deBal As Double = 0
             Dim paunBal As Double = 0
             ' Writes expenses and income side by side, one pair per row. The two loops after this
-            ' one write the leftover entries of the longer list against a blank, zero side. For
-            ' example, with Den read from index 0 to 3 and Paun from 1 to 5, four paired rows are
-            ' written, then one income-only row.
+            ' one write the leftover entries of the longer list against a blank, zero side. Both
+            ' lists are filled from index 1. For example, with Den 1 to 3 and Paun 1 to 5, three
+            ' paired rows are written, then two income-only rows.
             Do While (k <= CR1) And (p <= CR2)
                 st = "insert into LedgerPrint(Lname,Debit,vType,Credit) values(?,?,?,?)"
                 cmd = New OleDbCommand(st, cn)

@@ -73,7 +73,8 @@ Partial Public Class PLdisplay
                 lname1 = ds1.Tables("cha").Rows(i1).Item(1).ToString
                 llbal1 = 0
                 Try
-                    st = "select sum(Debit) from L" & lno1 & " order by cdate(VDate),VNo"
+                    ' An income ledger's figure is its credit, as Indirect reads it.
+                    st = "select sum(Credit) from L" & lno1 & " order by cdate(VDate),VNo"
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     Dim ds As DataSet = New DataSet
                     Dim r1 As Integer = adp.Fill(ds, "cha")

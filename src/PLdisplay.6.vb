@@ -210,6 +210,11 @@ Partial Public Class PLdisplay
     End Sub
 
     Private Sub LoanShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoanShow.Click
-
+        st = "select * from PLCost"
+        adp = New OleDbDataAdapter(st, cn)
+        Dim Ds As New DataSet
+        adp.Fill(Ds, "cha")
+        dg2.DataSource = Ds
+        dg2.DataMember = "cha"
     End Sub
 End Class

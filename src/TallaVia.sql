@@ -21,6 +21,31 @@ CREATE TABLE L1(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType
 -- Ledgers and books (issue 6)
 
 -- Final accounts (issue 7)
+-- BSdisplay's hand lists (ledger, amount) and the saved balance sheet: BSpint's 84 columns are
+-- 42 (head, amount) pairs; reset_Click reads 1 capital, 2-9 loans, 11 sundry creditors, 12-23
+-- liabilities, 62-69 security deposits, 71 GST, 73 closing, 75 sundry debtors, 76-83 banks.
+CREATE TABLE BSLoan(Ledger Text, Amount number);
+CREATE TABLE BSLiability(Ledger Text, Amount number);
+CREATE TABLE BSSecurity(Ledger Text, Amount number);
+CREATE TABLE BSBank(Ledger Text, Amount number);
+CREATE TABLE BSpint(Capital Text, CapitalAmt number, Loan1 Text, Loan1Amt number, Loan2 Text, Loan2Amt number, Loan3 Text, Loan3Amt number, Loan4 Text, Loan4Amt number, SCName Text, SCAmt number, Liab1 Text, Liab1Amt number, Liab2 Text, Liab2Amt number, Liab3 Text, Liab3Amt number, Liab4 Text, Liab4Amt number, Liab5 Text, Liab5Amt number, Liab6 Text, Liab6Amt number, Head24 Text, Head24Amt number, Head26 Text, Head26Amt number, Head28 Text, Head28Amt number, Head30 Text, Head30Amt number, Head32 Text, Head32Amt number, Head34 Text, Head34Amt number, Head36 Text, Head36Amt number, Head38 Text, Head38Amt number, Head40 Text, Head40Amt number, Head42 Text, Head42Amt number, Head44 Text, Head44Amt number, Head46 Text, Head46Amt number, Head48 Text, Head48Amt number, Head50 Text, Head50Amt number, Head52 Text, Head52Amt number, Head54 Text, Head54Amt number, Head56 Text, Head56Amt number, Head58 Text, Head58Amt number, Head60 Text, Head60Amt number, Sec1 Text, Sec1Amt number, Sec2 Text, Sec2Amt number, Sec3 Text, Sec3Amt number, Sec4 Text, Sec4Amt number, GSTName Text, GSTAmt number, CloseName Text, CloseAmt number, SDName Text, SDAmt number, Bank1 Text, Bank1Amt number, Bank2 Text, Bank2Amt number, Bank3 Text, Bank3Amt number, Bank4 Text, Bank4Amt number);
+-- The P&L: one master row of to/by slots, the indirect lines, and their join for the report.
+CREATE TABLE PLToByMaster(PLid number, to1 Text, to1amt number, to2 Text, to2amt number, to3 Text, to3amt number, to4 Text, to4amt number, to5 Text, to5amt number, to6 Text, to6amt number, to7 Text, to7amt number, by1 Text, by1amt number, by2 Text, by2amt number, by3 Text, by3amt number, by4 Text, by4amt number, by5 Text, by5amt number, by6 Text, by6amt number, by7 Text, by7amt number, Period Text);
+CREATE TABLE PLToByItem(PLid number, toLeg Text, toLegamt number, ByLeg Text, ByLegamt number);
+CREATE TABLE PLpint(PLid number, to1 Text, to1amt number, to2 Text, to2amt number, to3 Text, to3amt number, to4 Text, to4amt number, to5 Text, to5amt number, to6 Text, to6amt number, to7 Text, to7amt number, by1 Text, by1amt number, by2 Text, by2amt number, by3 Text, by3amt number, by4 Text, by4amt number, by5 Text, by5amt number, by6 Text, by6amt number, by7 Text, by7amt number, Period Text, toLeg Text, toLegamt number, ByLeg Text, ByLegamt number);
+-- PLdisplay's lists: direct expenses, capital accounts, indirect expenses (with the head).
+CREATE TABLE PLCost(Ledger Text, Amount number);
+CREATE TABLE PLSalary(Ledger Text, Amount number);
+CREATE TABLE PLExp(Ledger Text, Amount number, Head Text);
+-- Shared tables that the final accounts read (other parts write them).
+CREATE TABLE SaleMaster(Challan number primary key, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE SaleItem(Challan number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE SalePrint(Challan number, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE WheatMaster(BILL_NO number primary key, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
+CREATE TABLE PaddyMaster(Receipt_NO number primary key, Receipt_Dat Text, Seller Text, Address Text, Vehicle Text, Remark Text, vNo number, Qty number, Rate number, Amount number, Note Text, Ledger Text, NetAmount number);
+CREATE TABLE PurchaseRiceMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE PurchaseRiceItem(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE Commo(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
 
 -- Payments, receipts, expenses and salaries (issue 8)
 
