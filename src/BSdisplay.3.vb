@@ -176,8 +176,9 @@ Partial Public Class BSdisplay
         dg1.DataMember = "INV"
         dg1.Columns(0).Width = 200
         dg1.Columns(2).Width = 200
-        ' Columns 1 and 3 are shown with two decimals, so blank amounts appear as 0.00.
-        For i = 0 To dg1.RowCount - 1
+        ' Columns 1 and 3 are shown with two decimals, so blank amounts appear as 0.00. The last
+        ' row is the blank new-row line, which holds no values.
+        For i = 0 To dg1.RowCount - 2
             dg1.Rows(i).Cells(1).Value = Format(Val(dg1.Rows(i).Cells(1).Value), "0.00")
             dg1.Rows(i).Cells(3).Value = Format(Val(dg1.Rows(i).Cells(3).Value), "0.00")
         Next

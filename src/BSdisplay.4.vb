@@ -197,7 +197,6 @@ Partial Public Class BSdisplay
             st = "select * from BSLoan"
             adp = New OleDbDataAdapter(st, cn)
             Dim rs As New DataSet
-            dg2.DataSource = rs
             r = adp.Fill(rs, "cha")
             dg2.DataSource = rs
             ' "cha" is the table name given to Fill, and the grid needs it to pick that table from
@@ -345,7 +344,6 @@ Partial Public Class BSdisplay
         st = "select * from BSLoan"
         adp = New OleDbDataAdapter(st, cn)
         Dim rs As New DataSet
-        dg2.DataSource = rs
         r = adp.Fill(rs, "cha")
         dg2.DataSource = rs
         dg2.DataMember() = "cha"
@@ -353,7 +351,6 @@ Partial Public Class BSdisplay
         st = "select * from BSLiability"
         adp = New OleDbDataAdapter(st, cn)
         Dim rs1 As New DataSet
-        dg3.DataSource = rs1
         r = adp.Fill(rs1, "cha")
         dg3.DataSource = rs1
         dg3.DataMember() = "cha"
@@ -361,7 +358,6 @@ Partial Public Class BSdisplay
         st = "select * from BSSecurity"
         adp = New OleDbDataAdapter(st, cn)
         Dim rs11 As New DataSet
-        dg4.DataSource = rs11
         r = adp.Fill(rs11, "cha")
         dg4.DataSource = rs11
         dg4.DataMember() = "cha"
@@ -369,7 +365,6 @@ Partial Public Class BSdisplay
         st = "select * from BSBank"
         adp = New OleDbDataAdapter(st, cn)
         Dim rs12 As New DataSet
-        dg5.DataSource = rs12
         r = adp.Fill(rs12, "cha")
         dg5.DataSource = rs12
         dg5.DataMember() = "cha"
@@ -549,7 +544,6 @@ Partial Public Class BSdisplay
             st = "select * from BSBank"
             adp = New OleDbDataAdapter(st, cn)
             Dim rs As New DataSet
-            dg5.DataSource = rs
             r = adp.Fill(rs, "cha")
             dg5.DataSource = rs
             dg5.DataMember() = "cha"
@@ -565,7 +559,6 @@ Partial Public Class BSdisplay
             st = "select * from BSLiability"
             adp = New OleDbDataAdapter(st, cn)
             Dim rs As New DataSet
-            dg3.DataSource = rs
             r = adp.Fill(rs, "cha")
             dg3.DataSource = rs
             dg3.DataMember() = "cha"
@@ -581,7 +574,6 @@ Partial Public Class BSdisplay
             st = "select * from BSSecurity"
             adp = New OleDbDataAdapter(st, cn)
             Dim rs As New DataSet
-            dg4.DataSource = rs
             r = adp.Fill(rs, "cha")
             dg4.DataSource = rs
             dg4.DataMember() = "cha"

@@ -344,8 +344,9 @@ Partial Public Class BSdisplay
             dg1.DataMember = "INV"
             dg1.Columns(0).Width = 200
             dg1.Columns(2).Width = 300
-            ' Makes every amount cell show two decimals, including the zeros on blank sides.
-            For k = 0 To dg1.RowCount - 1
+            ' Makes every amount cell show two decimals, including the zeros on blank sides. The
+            ' last row is the blank new-row line, which holds no values.
+            For k = 0 To dg1.RowCount - 2
                 dg1.Rows(k).Cells(1).Value = Format(Val(dg1.Rows(k).Cells(1).Value), "0.00")
                 dg1.Rows(k).Cells(3).Value = Format(Val(dg1.Rows(k).Cells(3).Value), "0.00")
             Next

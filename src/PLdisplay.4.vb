@@ -125,7 +125,6 @@ Partial Public Class PLdisplay
                 st = "select * from PLCost"
                 adp = New OleDbDataAdapter(st, cn)
                 ds = New DataSet
-                dg2.DataSource = ds
 
                 adp.Fill(ds, "cha")
 
@@ -169,7 +168,6 @@ Partial Public Class PLdisplay
                 st = "select * from PLExp"
                 adp = New OleDbDataAdapter(st, cn)
                 ds = New DataSet
-                dg4.DataSource = ds
 
                 ct = adp.Fill(ds, "cha")
                 ' Shows how many indirect-expense rows were stored.
@@ -257,7 +255,6 @@ Partial Public Class PLdisplay
                 st = "select * from PLSalary"
                 adp = New OleDbDataAdapter(st, cn)
                 ds = New DataSet
-                dg3.DataSource = ds
 
                 adp.Fill(ds, "cha")
 

@@ -190,7 +190,6 @@ Partial Public Class PLdisplay
         st = "select * from PLExp"
         adp = New OleDbDataAdapter(st, cn)
         Dim Ds As New DataSet
-        dg4.DataSource = Ds
         Dim r As Integer
         r = adp.Fill(Ds, "cha")
         ' co2 shows the number of PLExp rows loaded.

@@ -63,7 +63,7 @@ Namespace Global.System.Data.OleDb
                         Dim script As String = IO.Path.ChangeExtension(file, ".sql")
                         inner.Open()
                         If IO.File.Exists(script) Then
-                            Using c As New SqliteCommand(IO.File.ReadAllText(script), inner)
+                            Using c As New SqliteCommand(AccessSql.NumberAsDouble(IO.File.ReadAllText(script)), inner)
                                 c.ExecuteNonQuery()
                             End Using
                         End If
@@ -135,7 +135,7 @@ Namespace Global.System.Data.OleDb
 
         ' The SQLite command: the Access text made SQLite text, the parameters in order.
         Friend Function ToSqlite() As SqliteCommand
-            Dim c As New SqliteCommand(AccessSql.Translate(CommandText), Connection.Sqlite)
+            Dim c As New SqliteCommand(AccessSql.NameColumns(AccessSql.NumberAsDouble(AccessSql.Translate(CommandText)), Connection.Sqlite), Connection.Sqlite)
             For Each p As OleDbParameter In Parameters
                 Dim v As Object = p.Value
                 If v Is Nothing Then
@@ -232,6 +232,31 @@ Namespace Global.System.Data.OleDb
                 End If
             Next
             Return out.ToString()
+        End Function
+
+        ' An Access Number column holds a Double. SQLite's own "number" type is read back by
+        ' Mono.Data.Sqlite as the type of the first row's value (0 makes the whole column Int64 and
+        ' cuts 100.5 to 100), so in CREATE and ALTER TABLE statements the type becomes double.
+        Function NumberAsDouble(ByVal sql As String) As String
+            Return Text.RegularExpressions.Regex.Replace(sql, "^\s*(create|alter)\s+table\b[^;]*", Function(m) Text.RegularExpressions.Regex.Replace(m.Value, "\bnumber\b", "double", Text.RegularExpressions.RegexOptions.IgnoreCase), Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Multiline)
+        End Function
+
+        ' Access appends "insert into T select * from S" by column name; SQLite by position, all
+        ' columns. So the target gets the source's column names: insert into T(a,b,..) select * ...
+        Function NameColumns(ByVal sql As String, ByVal con As SqliteConnection) As String
+            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(sql, "^\s*insert\s+into\s+(\w+)\s+(select\s+\*\s+from\s+(\w+)\b.*)$", Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline)
+            If Not m.Success Then Return sql
+            Dim cols As New List(Of String)
+            Dim wasClosed As Boolean = con.State = ConnectionState.Closed
+            If wasClosed Then con.Open()
+            Using c As New SqliteCommand("pragma table_info(" & m.Groups(3).Value & ")", con), rd As SqliteDataReader = c.ExecuteReader()
+                While rd.Read()
+                    cols.Add(rd("name").ToString())
+                End While
+            End Using
+            If wasClosed Then con.Close()
+            If cols.Count = 0 Then Return sql
+            Return "insert into " & m.Groups(1).Value & "(" & String.Join(",", cols) & ") " & m.Groups(2).Value
         End Function
 
         ' dd-MM-yyyy text (the short date that all stored dates use) as a Date.

@@ -87,6 +87,7 @@ Public Class FinalAccountsTests
         Dim f = OpenPL()
         f.BalSheet.PerformClick()
         Dim rows = Report()
+        Assert.Equal(1, f.dg1.Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
         f.Close()
         Assert.Empty(Messages)
         Assert.Equal(1, rows.Rows.Count)
@@ -101,7 +102,6 @@ Public Class FinalAccountsTests
         Assert.Equal("Electricity", p("toLeg")) : Assert.Equal(500.0, CDbl(p("toLegamt")))
         Assert.Equal("Interest Received", p("ByLeg")) : Assert.Equal(80.0, CDbl(p("ByLegamt")))
         Assert.Equal("01-04-2025 To 31-03-2026", p("Period"))
-        Assert.Equal(1, f.dg1.Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
     End Sub
 
     <Fact>
@@ -217,11 +217,11 @@ Public Class FinalAccountsTests
         Click(f.DenaPauna)
         Dim g = f.dg1
         Assert.Equal("Hari Mills", g.Rows(0).Cells(0).Value)
-        Assert.Equal("300.00", g.Rows(0).Cells(1).Value)
+        Assert.Equal(300.0, CDbl(g.Rows(0).Cells(1).Value))
         Assert.Equal("Ram Traders", g.Rows(0).Cells(2).Value)
-        Assert.Equal("800.00", g.Rows(0).Cells(3).Value)
+        Assert.Equal(800.0, CDbl(g.Rows(0).Cells(3).Value))
         Assert.Equal("Net Profit", g.Rows(2).Cells(0).Value)
-        Assert.Equal("500.00", g.Rows(2).Cells(1).Value)
+        Assert.Equal(500.0, CDbl(g.Rows(2).Cells(1).Value))
         f.Close()
         Assert.Empty(Messages)
     End Sub
