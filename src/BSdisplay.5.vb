@@ -259,14 +259,14 @@ Partial Public Class BSdisplay
             st = "delete from LedgerPrint"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            Dim k As Integer = 0
+            Dim k As Integer = 1
             Dim p As Integer = 1
             Dim deBal As Double = 0
             Dim paunBal As Double = 0
             ' Writes expenses and income side by side, one pair per row. The two loops after this
-            ' one write the leftover entries of the longer list against a blank, zero side. For
-            ' example, with Den read from index 0 to 3 and Paun from 1 to 5, four paired rows are
-            ' written, then one income-only row.
+            ' one write the leftover entries of the longer list against a blank, zero side. Both
+            ' lists are filled from index 1. For example, with Den 1 to 3 and Paun 1 to 5, three
+            ' paired rows are written, then two income-only rows.
             Do While (k <= CR1) And (p <= CR2)
                 st = "insert into LedgerPrint(Lname,Debit,vType,Credit) values(?,?,?,?)"
                 cmd = New OleDbCommand(st, cn)
@@ -344,8 +344,9 @@ Partial Public Class BSdisplay
             dg1.DataMember = "INV"
             dg1.Columns(0).Width = 200
             dg1.Columns(2).Width = 300
-            ' Makes every amount cell show two decimals, including the zeros on blank sides.
-            For k = 0 To dg1.RowCount - 1
+            ' Makes every amount cell show two decimals, including the zeros on blank sides. The
+            ' last row is the blank new-row line, which holds no values.
+            For k = 0 To dg1.RowCount - 2
                 dg1.Rows(k).Cells(1).Value = Format(Val(dg1.Rows(k).Cells(1).Value), "0.00")
                 dg1.Rows(k).Cells(3).Value = Format(Val(dg1.Rows(k).Cells(3).Value), "0.00")
             Next
