@@ -30,7 +30,7 @@ Partial Public Class MillingProcess
     Private Sub exp_excel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles exp_excel.Click
         Dim exapp As New Excel.Application
 
-        Dim exbook As Excel.Workbook = exapp.Workbooks.Add(Type.Missing)
+        Dim exbook As Excel.Workbook = exapp.Workbooks.Add(System.Type.Missing)
 
         Dim exsheet As Excel.Worksheet = CType(exbook.Sheets("sheet1"), Excel.Worksheet)
 
