@@ -491,7 +491,7 @@ Public Class stock
                     Dim dss As DataSet
                     Dim rr As Integer
                     Dim chh As String = ds.Tables("cha").Rows(c).Item(0).ToString
-                    st = "select * from Stock" & chh & "Temp where cdate(SDate) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') order by cdate(SDate)"
+                    st = "select * from StockNew" & chh & "Temp where cdate(SDate) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') order by cdate(SDate)"
 
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     dss = New DataSet
@@ -625,7 +625,7 @@ lp1:
 
                 Me.Cursor = Cursors.WaitCursor
                 Try
-                    st = "CREATE TABLE Stock" & chh & _
+                    st = "CREATE TABLE StockNew" & chh & _
                     "(SDate text primary key," & _
                     "OpeBag number," & _
                     "OpeQty number," & _
@@ -642,10 +642,10 @@ lp1:
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-                    st = "Drop Table Stock" & chh
+                    st = "Drop Table StockNew" & chh
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
-                    st = "CREATE TABLE Stock" & chh & _
+                    st = "CREATE TABLE StockNew" & chh & _
                     "(SDate text primary key," & _
                     "OpeBag number," & _
                     "OpeQty number," & _
@@ -663,7 +663,7 @@ lp1:
                     cmd.ExecuteNonQuery()
                 End Try
 
-                st = "insert into Stock" & chh & " values('" & startDat & "'," & oa & "," & op & "," & oq & "," & oq * op & ",0,0,0,0,0,0,0,0)"
+                st = "insert into StockNew" & chh & " values('" & startDat & "'," & oa & "," & op & "," & oq & "," & oq * op & ",0,0,0,0,0,0,0,0)"
                 cmd = New OleDb.OleDbCommand(st, cn)
                 j = cmd.ExecuteNonQuery
                 If chh.Contains("WHEAT") And Not chh.Contains("BROKEN_WHEAT") Then
@@ -685,11 +685,11 @@ lp1:
                     Dim q1 As String = dss1.Tables("cha").Rows(c1).Item(2).ToString
                     Dim a1 As String = dss1.Tables("cha").Rows(c1).Item(3).ToString
                     Dim t1 As String = dss1.Tables("cha").Rows(c1).Item(4).ToString
-                    st = "Update Stock" & chh & " set PurBag=" & b1 & ",PurQty=" & q1 & ",PurRat=" & a1 & ",PurAmt=" & t1 & " where  SDate='" & da1 & "'"
+                    st = "Update StockNew" & chh & " set PurBag=" & b1 & ",PurQty=" & q1 & ",PurRat=" & a1 & ",PurAmt=" & t1 & " where  SDate='" & da1 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & da1 & "',0,0,0,0," & b1 & "," & q1 & "," & a1 & "," & t1 & ",0,0,0,0)"
+                        st = "insert into StockNew" & chh & " values('" & da1 & "',0,0,0,0," & b1 & "," & q1 & "," & a1 & "," & t1 & ",0,0,0,0)"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -727,11 +727,11 @@ lp1:
                         Dim t1, a1 As String
                         t1 = 0
                         a1 = 0
-                        st = "Update Stock" & chh & " set PurBag=PurBag+" & b1 & ",PurQty=PurQty+" & q1 & ",PurRat=PurRat+" & a1 & ",PurAmt=PurAmt+" & t1 & " where  SDate='" & da1 & "'"
+                        st = "Update StockNew" & chh & " set PurBag=PurBag+" & b1 & ",PurQty=PurQty+" & q1 & ",PurRat=PurRat+" & a1 & ",PurAmt=PurAmt+" & t1 & " where  SDate='" & da1 & "'"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         j = cmd.ExecuteNonQuery
                         If j = 0 Then
-                            st = "insert into Stock" & chh & " values('" & da1 & "',0,0,0,0," & b1 & "," & q1 & "," & a1 & "," & t1 & ",0,0,0,0)"
+                            st = "insert into StockNew" & chh & " values('" & da1 & "',0,0,0,0," & b1 & "," & q1 & "," & a1 & "," & t1 & ",0,0,0,0)"
                             cmd = New OleDb.OleDbCommand(st, cn)
                             cmd.ExecuteNonQuery()
                         End If
@@ -749,11 +749,11 @@ lp1:
                     Dim t1, a1 As String
                     t1 = 0
                     a1 = 0
-                    st = "Update Stock" & chh & " set PurBag=PurBag+" & b1 & ",PurQty=PurQty+" & q1 & ",PurRat=PurRat+" & a1 & ",PurAmt=PurAmt+" & t1 & " where  SDate='" & da1 & "'"
+                    st = "Update StockNew" & chh & " set PurBag=PurBag+" & b1 & ",PurQty=PurQty+" & q1 & ",PurRat=PurRat+" & a1 & ",PurAmt=PurAmt+" & t1 & " where  SDate='" & da1 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & da1 & "',0,0,0,0," & b1 & "," & q1 & "," & a1 & "," & t1 & ",0,0,0,0)"
+                        st = "insert into StockNew" & chh & " values('" & da1 & "',0,0,0,0," & b1 & "," & q1 & "," & a1 & "," & t1 & ",0,0,0,0)"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -770,11 +770,11 @@ lp1:
                     Dim t1, a1 As String
                     t1 = 0
                     a1 = 0
-                    st = "Update Stock" & chh & " set PurBag=PurBag+" & b1 & ",PurQty=PurQty+" & q1 & ",PurRat=PurRat+" & a1 & ",PurAmt=PurAmt+" & t1 & " where  SDate='" & da1 & "'"
+                    st = "Update StockNew" & chh & " set PurBag=PurBag+" & b1 & ",PurQty=PurQty+" & q1 & ",PurRat=PurRat+" & a1 & ",PurAmt=PurAmt+" & t1 & " where  SDate='" & da1 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & da1 & "',0,0,0,0," & b1 & "," & q1 & "," & a1 & "," & t1 & ",0,0,0,0)"
+                        st = "insert into StockNew" & chh & " values('" & da1 & "',0,0,0,0," & b1 & "," & q1 & "," & a1 & "," & t1 & ",0,0,0,0)"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -791,11 +791,11 @@ lp1:
                     Dim t2, a2 As String
                     t2 = 0
                     a2 = 0
-                    st = "Update Stock" & chh & " set IssBag=IssBag+" & b2 & ",IssQty=IssQty+" & q2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & da2 & "'"
+                    st = "Update StockNew" & chh & " set IssBag=IssBag+" & b2 & ",IssQty=IssQty+" & q2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & da2 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & da2 & "',0,0,0,0,0,0,0,0," & b2 & "," & q2 & "," & t2 & "," & a2 & ")"
+                        st = "insert into StockNew" & chh & " values('" & da2 & "',0,0,0,0,0,0,0,0," & b2 & "," & q2 & "," & t2 & "," & a2 & ")"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -812,11 +812,11 @@ lp1:
                     Dim t2, a2 As String
                     t2 = 0
                     a2 = 0
-                    st = "Update Stock" & chh & " set IssBag=IssBag+" & bo2 & ",IssQty=IssQty+" & qo2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & dao2 & "'"
+                    st = "Update StockNew" & chh & " set IssBag=IssBag+" & bo2 & ",IssQty=IssQty+" & qo2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & dao2 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & dao2 & "',0,0,0,0,0,0,0,0," & bo2 & "," & qo2 & "," & t2 & "," & a2 & ")"
+                        st = "insert into StockNew" & chh & " values('" & dao2 & "',0,0,0,0,0,0,0,0," & bo2 & "," & qo2 & "," & t2 & "," & a2 & ")"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -835,11 +835,11 @@ lp1:
                     Dim t2, a2 As String
                     t2 = 0
                     a2 = 0
-                    st = "Update Stock" & chh & " set IssBag=IssBag+" & b2 & ",IssQty=IssQty+" & q2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & da2 & "'"
+                    st = "Update StockNew" & chh & " set IssBag=IssBag+" & b2 & ",IssQty=IssQty+" & q2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & da2 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & da2 & "',0,0,0,0,0,0,0,0," & b2 & "," & q2 & "," & t2 & "," & a2 & ")"
+                        st = "insert into StockNew" & chh & " values('" & da2 & "',0,0,0,0,0,0,0,0," & b2 & "," & q2 & "," & t2 & "," & a2 & ")"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -855,11 +855,11 @@ lp1:
                     Dim t2, a2 As String
                     t2 = 0
                     a2 = 0
-                    st = "Update Stock" & chh & " set IssBag=IssBag+" & b2 & ",IssQty=IssQty+" & q2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & da2 & "'"
+                    st = "Update StockNew" & chh & " set IssBag=IssBag+" & b2 & ",IssQty=IssQty+" & q2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & da2 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & da2 & "',0,0,0,0,0,0,0,0," & b2 & "," & q2 & "," & t2 & "," & a2 & ")"
+                        st = "insert into StockNew" & chh & " values('" & da2 & "',0,0,0,0,0,0,0,0," & b2 & "," & q2 & "," & t2 & "," & a2 & ")"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -879,11 +879,11 @@ lp1:
                     Dim t3, a3 As String
                     t3 = 0
                     a3 = 0
-                    st = "Update Stock" & chh & " set IssBag=IssBag+" & b3 & ",IssQty=IssQty+" & q3 & ",IssRat=" & t3 & ",IssAmt=" & a3 & " where  SDate='" & da3 & "'"
+                    st = "Update StockNew" & chh & " set IssBag=IssBag+" & b3 & ",IssQty=IssQty+" & q3 & ",IssRat=" & t3 & ",IssAmt=" & a3 & " where  SDate='" & da3 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & da3 & "',0,0,0,0,0,0,0,0," & b3 & "," & q3 & "," & t3 & "," & a3 & ")"
+                        st = "insert into StockNew" & chh & " values('" & da3 & "',0,0,0,0,0,0,0,0," & b3 & "," & q3 & "," & t3 & "," & a3 & ")"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -902,11 +902,11 @@ lp1:
                     Dim t2, a2 As String
                     t2 = 0
                     a2 = 0
-                    st = "Update Stock" & chh & " set IssBag=IssBag+" & b2 & ",IssQty=IssQty+" & q2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & da2 & "'"
+                    st = "Update StockNew" & chh & " set IssBag=IssBag+" & b2 & ",IssQty=IssQty+" & q2 & ",IssRat=" & t2 & ",IssAmt=" & a2 & " where  SDate='" & da2 & "'"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     j = cmd.ExecuteNonQuery
                     If j = 0 Then
-                        st = "insert into Stock" & chh & " values('" & da2 & "',0,0,0,0,0,0,0,0," & b2 & "," & q2 & "," & t2 & "," & a2 & ")"
+                        st = "insert into StockNew" & chh & " values('" & da2 & "',0,0,0,0,0,0,0,0," & b2 & "," & q2 & "," & t2 & "," & a2 & ")"
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
                     End If
@@ -925,11 +925,11 @@ lp1:
                             Dim art As String = drt.Tables("cha").Rows(crt).Item(3).ToString
                             Dim trt As String = drt.Tables("cha").Rows(crt).Item(4).ToString
 
-                            st = "Update Stock" & chh & " set IssBag=IssBag+" & brt & ",IssQty=IssQty+" & qrt & ",IssRat=IssRat+" & art & ",IssAmt=IssAmt+" & trt & " where  SDate='" & dart & "'"
+                            st = "Update StockNew" & chh & " set IssBag=IssBag+" & brt & ",IssQty=IssQty+" & qrt & ",IssRat=IssRat+" & art & ",IssAmt=IssAmt+" & trt & " where  SDate='" & dart & "'"
                             cmd = New OleDb.OleDbCommand(st, cn)
                             j = cmd.ExecuteNonQuery
                             If j = 0 Then
-                                st = "insert into Stock" & chh & " values('" & dart & "',0,0,0,0,0,0,0,0," & brt & "," & qrt & "," & art & "," & trt & ")"
+                                st = "insert into StockNew" & chh & " values('" & dart & "',0,0,0,0,0,0,0,0," & brt & "," & qrt & "," & art & "," & trt & ")"
                                 cmd = New OleDb.OleDbCommand(st, cn)
                                 cmd.ExecuteNonQuery()
                             End If
@@ -992,7 +992,7 @@ lp1:
                 If cn.State = ConnectionState.Closed Then cn.Open()
 
                 Try
-                    st = "CREATE TABLE Stock" & chh & _
+                    st = "CREATE TABLE StockNew" & chh & _
                     "Temp (SDate text ," & _
                     "OpeBag number," & _
                     "OpeQty number," & _
@@ -1014,15 +1014,15 @@ lp1:
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-                    st = "delete from Stock" & chh & "Temp"
+                    st = "delete from StockNew" & chh & "Temp"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 End Try
 
                 If startDat = "" Then
-                    st = "select * from stock" & chh & " order by cdate(SDate)"
+                    st = "select * from StockNew" & chh & " order by cdate(SDate)"
                 Else
-                    st = "select * from stock" & chh & " where cdate(SDate)>=cdate('" & startDat & "') and cdate(SDate)<=cdate('" & dp.Text & "')   order by cdate(SDate)"
+                    st = "select * from StockNew" & chh & " where cdate(SDate)>=cdate('" & startDat & "') and cdate(SDate)<=cdate('" & dp.Text & "')   order by cdate(SDate)"
                 End If
 
                 adp = New OleDb.OleDbDataAdapter(st, cn)
@@ -1147,7 +1147,7 @@ lp1:
 
             For e As Integer = 0 To th - 1
                 Try
-                    st = "insert into Stock" & chh & "Temp values('" & RS(e).sdat & "'," & RS(e).opeBag & "," & RS(e).opeQty & "," & RS(e).opeRat & "," & RS(e).opeAmt & _
+                    st = "insert into StockNew" & chh & "Temp values('" & RS(e).sdat & "'," & RS(e).opeBag & "," & RS(e).opeQty & "," & RS(e).opeRat & "," & RS(e).opeAmt & _
                     "," & RS(e).purBag & "," & RS(e).purQty & "," & RS(e).purRat & "," & RS(e).purAmt & _
                     "," & RS(e).issBag & "," & RS(e).issQty & "," & RS(e).issRat & "," & RS(e).issAmt & _
                     "," & RS(e).cloBag & "," & RS(e).cloQty & "," & RS(e).cloRat & "," & RS(e).cloAmt & _
@@ -1188,7 +1188,7 @@ lp1:
                     Dim rr As Integer
                     Dim chh As String
                     chh = arr(c)
-                    st = "select * from Stock" & chh & "Temp where cdate(SDate) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') order by cdate(SDate)"
+                    st = "select * from StockNew" & chh & "Temp where cdate(SDate) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') order by cdate(SDate)"
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     dss = New DataSet
                     rr = adp.Fill(dss, "cha")
@@ -1300,7 +1300,7 @@ lp1:
 
             Dim chh As String
             chh = cnam.Text
-            st = "select * from " & tableName("Stock" & cnam.Text & "Temp") & " where cdate(SDate) between cdate(?) and cdate(?) order by cdate(SDate)"
+            st = "select * from " & tableName("StockNew" & cnam.Text & "Temp") & " where cdate(SDate) between cdate(?) and cdate(?) order by cdate(SDate)"
             adp = New OleDb.OleDbDataAdapter(st, cn)
             adp.SelectCommand.Parameters.AddWithValue("@FromDate", dp1.Text)
             adp.SelectCommand.Parameters.AddWithValue("@ToDate", dp2.Text)

@@ -31,7 +31,7 @@ Partial Public Class stockBag
 
                     ' Each bag has its own Stock<name>Temp table. Rows are sorted by date so row 0
                     ' is the first day in the range and supplies the opening figures.
-                    st = "select * from Stock" + commmName + "Temp where cdate(SDate) between cdate(?) and cdate(?) order by cdate(SDate)"
+                    st = "select * from StockNew" + commmName + "Temp where cdate(SDate) between cdate(?) and cdate(?) order by cdate(SDate)"
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     ' OLE DB binds ? by position, so dp1 must be added before dp2.
                     adp.SelectCommand.Parameters.AddWithValue("?", dp1.Text)

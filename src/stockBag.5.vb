@@ -43,11 +43,11 @@ Partial Public Class stockBag
                 ' CREATE fails when the table already exists. The table is then emptied instead,
                 ' so every run starts from an empty temp table.
                 Try
-                    st = "CREATE TABLE Stock" & chh & "Temp (SDate text ,OpeBag number,OpeQty number,OpeRat number,OpeAmt number,PurBag number,PurQty number,PurRat number,PurAmt number,IssBag number,IssQty number,IssRat number,IssAmt number,CloBag number,CloQty number,CloRat number,CloAmt number)"
+                    st = "CREATE TABLE StockNew" & chh & "Temp (SDate text ,OpeBag number,OpeQty number,OpeRat number,OpeAmt number,PurBag number,PurQty number,PurRat number,PurAmt number,IssBag number,IssQty number,IssRat number,IssAmt number,CloBag number,CloQty number,CloRat number,CloAmt number)"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
-                    st = "delete from Stock" & chh & "Temp"
+                    st = "delete from StockNew" & chh & "Temp"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 End Try
@@ -55,9 +55,9 @@ Partial Public Class stockBag
                 ' An empty startDat selects every stored row. Otherwise only rows up to the date
                 ' in dp are selected.
                 If startDat = "" Then
-                    st = "select * from stock" & chh & " order by cdate(SDate)"
+                    st = "select * from StockNew" & chh & " order by cdate(SDate)"
                 Else
-                    st = "select * from stock" & chh & " where cdate(SDate)>=cdate(?) and cdate(SDate)<=cdate(?)   order by cdate(SDate)"
+                    st = "select * from StockNew" & chh & " where cdate(SDate)>=cdate(?) and cdate(SDate)<=cdate(?)   order by cdate(SDate)"
                 End If
                 adp = New OleDbDataAdapter(st, cn)
                 If startDat <> "" Then
@@ -202,7 +202,7 @@ Partial Public Class stockBag
             ' on with the next day.
             For i = 0 To noDay - 1
                 Try
-                    st = "insert into Stock" + chh + "Temp values(?," & arr(i).opeBag & "," & arr(i).opeQty & "," & arr(i).opeRat & "," & arr(i).opeAmt & "," & arr(i).purBag & "," & arr(i).purQty & "," & arr(i).purRat & "," & arr(i).purAmt & "," & arr(i).issBag & "," & arr(i).issQty & "," & arr(i).issRat & "," & arr(i).issAmt & "," & arr(i).cloBag & "," & arr(i).cloQty & "," & arr(i).cloRat & "," & arr(i).cloAmt & ")"
+                    st = "insert into StockNew" + chh + "Temp values(?," & arr(i).opeBag & "," & arr(i).opeQty & "," & arr(i).opeRat & "," & arr(i).opeAmt & "," & arr(i).purBag & "," & arr(i).purQty & "," & arr(i).purRat & "," & arr(i).purAmt & "," & arr(i).issBag & "," & arr(i).issQty & "," & arr(i).issRat & "," & arr(i).issAmt & "," & arr(i).cloBag & "," & arr(i).cloQty & "," & arr(i).cloRat & "," & arr(i).cloAmt & ")"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@sdat", arr(i).sdat)
                     cmd.ExecuteNonQuery()
@@ -268,7 +268,7 @@ Partial Public Class stockBag
 
                     namm = arr(i)
 
-                    st = "select * from Stock" + namm + "Temp" + " where cdate(SDate) between cdate(?) and cdate(?) order by cdate(SDate)"
+                    st = "select * from StockNew" + namm + "Temp" + " where cdate(SDate) between cdate(?) and cdate(?) order by cdate(SDate)"
                     adp = New OleDbDataAdapter(st, cn)
                     adp.SelectCommand.Parameters.AddWithValue("@fromDate", dp1.Text)
                     adp.SelectCommand.Parameters.AddWithValue("@toDate", dp2.Text)

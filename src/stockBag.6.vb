@@ -19,7 +19,7 @@ Partial Public Class stockBag
                 cmd.ExecuteNonQuery()
                 Dim nam, dat As String
                 nam = cnam.Text
-                st = "select * from Stock" & cnam.Text & "Temp where cdate(SDate) between cdate(?) and cdate(?) order by cdate(SDate)"
+                st = "select * from StockNew" & cnam.Text & "Temp where cdate(SDate) between cdate(?) and cdate(?) order by cdate(SDate)"
                 adp = New OleDbDataAdapter(st, cn)
                 ' OleDb fills the ? markers by position, not by name, so these two must stay in
                 ' this order.
