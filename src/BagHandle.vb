@@ -116,6 +116,7 @@ Public Class BagHandle
             cmd.Parameters.AddWithValue("?", Val(drat.Text))
             cmd.Parameters.AddWithValue("?", Val(damt.Text))
             cmd.ExecuteNonQuery()
+            If trn = "Receive" Then GunnyPur("save", cnam.Text, Val(bag.Text)) Else GunnySale("save", cnam.Text, Val(bag.Text))
             If trn = "Sale" Then
                 no1 = 0
                 ' "Credit Sale" is the entry Load appends to lna. Choosing it skips the
@@ -187,7 +188,7 @@ Public Class BagHandle
     End Sub
     ''' <summary>
     ''' Adds or removes qn in the Production column of the table named stock followed by chh, for
-    ''' the rdat date. Saving with no row for that date inserts one with qn in the fourth column.
+    ''' the rdat date. Saving with no row for that date inserts one with qn in Production.
     ''' Deleting with no row for the date does nothing. Any error is reported as a missing opening
     ''' balance.
     ''' </summary>
@@ -201,7 +202,7 @@ Public Class BagHandle
                 ds1 = New DataSet
                 r = adp.Fill(ds1, "cha")
                 If r = 0 Then
-                    st = "insert into stock" & chh & " values(?,0,0,?,0)"
+                    st = "insert into stock" & chh & " values(?,0,?,0,0)"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", rdat.Text)
                     cmd.Parameters.AddWithValue("?", qn)
@@ -466,6 +467,7 @@ Public Class BagHandle
             cmd = New OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", Val(rNo.Text))
             cmd.ExecuteNonQuery()
+            If Trd2.Checked Then GunnyPur("delete", cnam.Text, Val(bag.Text)) Else GunnySale("delete", cnam.Text, Val(bag.Text))
             ' The grid is refreshed here, before the voucher-linked rows below are removed.
             st = "select  * from  Bag"
             Call showItem(st)

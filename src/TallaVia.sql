@@ -98,6 +98,34 @@ CREATE TABLE MillWorkBng(WorkName Text primary key, Rate number);
 -- shared with other parts (defined here until their sections have them)
 
 -- Stock, bags and milling (issue 12)
+-- stock<Commodity> (SDate, Opening, Production, Delivered, Closing) and its 8-column Temp stay the
+-- live registers (SetOpening, the purchase, sale, bag and mill forms); the register that
+-- stock/stockBag "Create Stock Data" rebuild from the transactions is StockNew<Commodity> (13
+-- columns) with StockNew<Commodity>Temp (17); StockReg's site registers are Stock<Site>_<Item>.
+-- stock: the commodity list of the last rebuild. Bag: 14 columns as BagHandle inserts them.
+CREATE TABLE stock(Item_Name Text, Unit Text, Qty number, Rate number, Amount number);
+CREATE TABLE stockPrint(SDate Text, Opening number, Production number, Total number, Delivered number, Closing number, Remark Text, Period Text, Commodity Text);
+CREATE TABLE CommoStockTemp(Commodity Text, SDate Text, Opening number, Received number, Total number, Sale number, Production number, Closing number, FromDate Text, ToDate Text, Received2 number, Total2 Text, Sale2 number, Closing2 Text);
+CREATE TABLE RateAmtTempNew(Commodity Text, Location Text, OpeBag number, OpeKg number, OpeRat number, OpeAmt number, PurBag number, PurKg number, PurRat number, PurAmt number, IssBag number, IssKg number, IssRat number, IssAmt number, CloBag number, CloKg number, CloRat number, CloAmt number, FromDate Text, ToDate Text, Remark Text, Note1 Text, Note2 Text, Note3 Text, Note4 Text);
+CREATE TABLE RateAmtTemp(iName Text, Qty number, Amount number, Rate number, Title Text, Remark Text, Note1 Text, FromDate Text, ToDate Text);
+CREATE TABLE Bag(TranNo number primary key, TranDate Text, TranType Text, Bags number, VNo number, Buyer Text, Remark Text, BagName Text, Note1 Text, PayThrough Text, Note2 Text, Rate number, Amount number, Note3 Text);
+-- MillingMaster: the 20 columns that lsave/lupdate write and bNo reads back (the wheat-to-ATTA
+-- mill); MillingMasterPrint is its copy for the report.
+CREATE TABLE MillingMaster(BatchNo number primary key, SDate Text, RiceName Text, WheatQty number, WheatBag number, ATTAQty number, BHUQty number, BHU40Bag number, REJQty number, REJ30Bag number, Bag1Pkt number, Bag1 number, Bag5 number, Bag10 number, Bag26 number, Bag50 number, BroWQty number, BroW40Bag number, ATTABag number, Remark Text);
+CREATE TABLE MillingMasterPrint(BatchNo number, SDate Text, RiceName Text, WheatQty number, WheatBag number, ATTAQty number, BHUQty number, BHU40Bag number, REJQty number, REJ30Bag number, Bag1Pkt number, Bag1 number, Bag5 number, Bag10 number, Bag26 number, Bag50 number, BroWQty number, BroW40Bag number, ATTABag number, Remark Text);
+CREATE TABLE MillingItem(BatchNo number, PaddyName Text, Qty number, Bags number);
+-- MutiaEntry (nothing opens it): work rates and the day-by-day work.
+CREATE TABLE Mutia(WorkName Text primary key, Rate number, RateDate Text);
+CREATE TABLE MutiaWork(WorkDate Text, WorkName Text, Rate number, Bags number, Amount number, Remark Text);
+-- StockReg's sites: commodity openings per site, purchases, transfers, issues and shortages.
+CREATE TABLE CommoLocation(Commodity Text, SiteName Text, OpeningQty number, OpeningDate Text);
+CREATE TABLE PurchaseItemPost(Purchase_Date Text, Commodity Text, SiteName Text, Qty number);
+CREATE TABLE SiteToSiteMaster(Id number primary key, TransferDate Text, FromSite Text, ToSite Text);
+CREATE TABLE SiteToSiteItem(Id number, Commodity Text, Qty number);
+CREATE TABLE Issue_Master(Issue_Id number primary key, Issue_Date Text, SiteName Text);
+CREATE TABLE Issue_Item(Issue_Id number, Commodity Text, Qty number);
+CREATE TABLE ShortageMaster(Id number primary key, tDate Text, FromSite Text);
+CREATE TABLE ShortageItem(Id number, Commodity Text, Qty number);
 
 -- Sales without GST (issue 13)
 

@@ -27,7 +27,7 @@ Partial Public Class stockBag
                 Try
 
                     commmName = ds.Tables("cha").Rows(i)(0).ToString
-                    Dim commBhav As String = ds.Tables("cha").Rows(i)(5).ToString
+                    Dim commBhav As String = ds.Tables("cha").Rows(i)(1).ToString
 
                     ' Each bag has its own Stock<name>Temp table. Rows are sorted by date so row 0
                     ' is the first day in the range and supplies the opening figures.
