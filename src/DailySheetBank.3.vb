@@ -113,10 +113,8 @@ Partial Public Class DailySheetBank
 
     Private Sub rat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles rat.Leave
         Try
-            Dim x As Long
-            ' The product is stored in a Long, so it is rounded to a whole number before
-            ' formatting. A rate of 12.5 and a quantity of 3.3 give 41.25, which is shown as
-            ' "41.00".
+            Dim x As Double
+            ' A rate of 12.5 and a quantity of 3.3 give 41.25, shown as "41.25".
             x = rat.Text * qt.Text
             amt.Text = Format(x, "0.00")
         Catch ex As Exception
@@ -129,9 +127,8 @@ Partial Public Class DailySheetBank
 
     Private Sub lessRat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lessRat.Leave
         Try
-            Dim x As Long
-            ' The discount is rounded to a whole number. Bad input is ignored and leaves the
-            ' previous value in place.
+            Dim x As Double
+            ' Bad input is ignored and leaves the previous value in place.
             x = amt.Text * lessRat.Text / 100
             less.Text = x
         Catch ex As Exception
@@ -150,7 +147,7 @@ Partial Public Class DailySheetBank
 
     Sub netCalcu()
         Try
-            Dim x As Long
+            Dim x As Double
             ' Net is amount plus tax plus net1 minus discount. "+ 0" and "* 1" turn the text into
             ' numbers so "+" adds instead of joining strings. 1000 + 50 + 0 - 20 gives "1030.00".
             x = amt.Text + 0 + CGSTamt.Text * 1 + 0 + (net1.Text * 1) - (less.Text * 1)
@@ -175,11 +172,11 @@ Partial Public Class DailySheetBank
 
     ''' <summary>
     ''' This also runs when the tax amount box is clicked, so clicking it recomputes tax from the
-    ''' current amount and rate. 5% of 1030 is 51.5, which is stored in a Long as 52.
+    ''' current amount and rate. 5% of 1030 is 51.5.
     ''' </summary>
     Private Sub CGSTrat_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CGSTrat.Leave, CGSTamt.Click
         Try
-            Dim x As Long
+            Dim x As Double
             x = amt.Text * CGSTrat.Text / 100
             CGSTamt.Text = x
         Catch ex As Exception

@@ -365,7 +365,20 @@ Public Class DashPurSauda
         DashSaleSauda_Load(sender, e)
     End Sub
 
+    ''' <summary>
+    ''' As DashSaleSauda's Summary: today's receivable valid saudas in dg1, then all saudas in dg2,
+    ''' each with its deliveries and payments (SaudaPurTemp).
+    ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-
+        Dim dd As String
+        dd = Format(Now.Day, "00") & "-" & Format(Now.Month, "00") & "-" & Format(Now.Year, "0000")
+        st = "select *  from SaudaPurMaster where Status='Valid' and  ReceiveDate='" & dd & "'"
+        ShowsaudaPur(st)
+        st = "select SaudaNo,Broker,Seller,Commodity,SaudaBag,ReceiveBag,DueBag,ValidityDate,BroPerQtl from SaudaPurTemp order by Seller,SaudaNo"
+        showItemDue(st)
+        st = "select *  from SaudaPurMaster"
+        ShowsaudaPur(st)
+        st = "select SaudaNo,Broker,Seller,Commodity,SaudaBag,ReceiveBag,DueBag,ValidityDate,BroPerQtl,PurchaseAmt,AmtPaid,AmtDue from SaudaPurTemp order by Seller,SaudaNo"
+        showItemSouda(st)
     End Sub
 End Class

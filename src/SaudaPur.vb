@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Partial Public Class SaudaPur
     Inherits System.Windows.Forms.Form
 
-    Private Sub totType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub totType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles totType.Click
         Try
 
             ' Checked before the temp table is cleared, so the previous list survives an empty
@@ -80,8 +80,20 @@ Partial Public Class SaudaPur
 
                         ' Each delivery date gets its own numbered column pair: the first date
                         ' fills ReceiveDate1 and Qty1, the second fills ReceiveDate2 and Qty2, and
-                        ' so on. SaudaPurTemp needs one such pair for as many dates as an
-                        ' agreement can have.
+                        ' so on. A missing pair is added to SaudaPurTemp first (the dashboards
+                        ' drop the numbered columns).
+                        Try
+                            st = "Alter table SaudaPurTemp ADD COLUMN ReceiveDate" & (s + 1) & " Text"
+                            cmd = New OleDbCommand(st, cn)
+                            cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                        End Try
+                        Try
+                            st = "Alter table SaudaPurTemp ADD COLUMN Qty" & (s + 1) & " number"
+                            cmd = New OleDbCommand(st, cn)
+                            cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                        End Try
                         st = "update SaudaPurTemp set ReceiveDate" & (s + 1) & "=?, Qty" & (s + 1) & "=" & DeliveryQuantity & _
                         "  where  SaudaNo=" & SaudaNo & " and Commodity=?"
                         cmd = New OleDbCommand(st, cn)
@@ -119,7 +131,7 @@ Partial Public Class SaudaPur
 
    
 
-    Private Sub totSeller_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub totSeller_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles totSeller.Click
         pur_gb1.Visible = False
         ' Filters on receive date between the two pickers and includes every status. The Status
         ' column is shown rather than filtered.
@@ -127,7 +139,7 @@ Partial Public Class SaudaPur
         showItem(st)
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click, Button2.Click
         Try
 
             If cn.State = ConnectionState.Closed Then cn.Open()
@@ -186,6 +198,18 @@ Partial Public Class SaudaPur
                         Dim DeliveryQuantity As Long = CType(dsDepo.Tables("cha").Rows(s).Item(1).ToString, Long)
                         opq = opq + DeliveryQuantity
 
+                        Try
+                            st = "Alter table SaudaPurTemp ADD COLUMN ReceiveDate" & (s + 1) & " Text"
+                            cmd = New OleDbCommand(st, cn)
+                            cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                        End Try
+                        Try
+                            st = "Alter table SaudaPurTemp ADD COLUMN Qty" & (s + 1) & " number"
+                            cmd = New OleDbCommand(st, cn)
+                            cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                        End Try
                         st = "update SaudaPurTemp set ReceiveDate" & (s + 1) & "=?, Qty" & (s + 1) & "=" & DeliveryQuantity & _
                         "  where  SaudaNo=" & SaudaNo & " and Commodity=?"
                         cmd = New OleDbCommand(st, cn)
@@ -245,7 +269,7 @@ Partial Public Class SaudaPur
             MsgBox("Error present." & ex.ToString)
         End Try
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ' Opens ledger entry preset to the ledger chosen in bro, under Sundry Creditors, with
         ' updat and remov hidden.
         Dim lch As New LedgerEntry
@@ -257,7 +281,7 @@ Partial Public Class SaudaPur
         lch.Show()
     End Sub
 
-    Private Sub bro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub bro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bro.Click
         ' Lists only ledgers in the Sundry Creditors group.
         st = "select Lname from Ledger where gname='Sundry Creditors'"
         adp = New OleDbDataAdapter(st, cn)
@@ -270,7 +294,7 @@ Partial Public Class SaudaPur
         Next
     End Sub
 
-    Private Sub bro_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub bro_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bro.SelectedIndexChanged
 
     End Sub
 

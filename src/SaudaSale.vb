@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Partial Public Class SaudaSale
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click, Button2.Click
 
         Try
             If cn.State = ConnectionState.Closed Then
@@ -68,8 +68,20 @@ Partial Public Class SaudaSale
                         DispQty = dsDepo.Tables("cha").Rows(nc).Item(1).ToString
                         gpSum = gpSum + DispQty
                         ' Each invoice date fills its own numbered pair of columns, counted from 1
-                        ' (DispatchDate1/Qty1, then DispatchDate2/Qty2 and so on). SaudaSaleTemp
-                        ' needs one such pair for every invoice date a contract can have.
+                        ' (DispatchDate1/Qty1, then DispatchDate2/Qty2 and so on). A missing pair is
+                        ' added to SaudaSaleTemp first.
+                        Try
+                            st = "Alter table SaudaSaleTemp ADD COLUMN DispatchDate" & nc + 1 & " Text"
+                            cmd = New OleDbCommand(st, cn)
+                            cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                        End Try
+                        Try
+                            st = "Alter table SaudaSaleTemp ADD COLUMN Qty" & nc + 1 & " number"
+                            cmd = New OleDbCommand(st, cn)
+                            cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                        End Try
                         st = "update SaudaSaleTemp set DispatchDate" & nc + 1 & "='" & Invno & "', Qty" & nc + 1 & "=" & DispQty & "  where  SaudaNo=" & sno & " and Commodity='" & Replace(STItemName, "'", "''") & "'"
                         cmd = New OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
@@ -117,7 +129,7 @@ Partial Public Class SaudaSale
         End Try
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click, cdisp.Click
         Try
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
@@ -185,6 +197,18 @@ Partial Public Class SaudaSale
                         gpSum = gpSum + DispQty
                         ' Same numbered DispatchDateN/QtyN layout as the valid-only report. The
                         ' first invoice date goes to DispatchDate1/Qty1.
+                        Try
+                            st = "Alter table SaudaSaleTemp ADD COLUMN DispatchDate" & nc + 1 & " Text"
+                            cmd = New OleDbCommand(st, cn)
+                            cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                        End Try
+                        Try
+                            st = "Alter table SaudaSaleTemp ADD COLUMN Qty" & nc + 1 & " number"
+                            cmd = New OleDbCommand(st, cn)
+                            cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                        End Try
                         st = "update SaudaSaleTemp set DispatchDate" & nc + 1 & "='" & Invno & "', Qty" & nc + 1 & "=" & DispQty & "  where  SaudaNo=" & sno & " and Commodity='" & Replace(STItemName, "'", "''") & "'"
                         cmd = New OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
@@ -257,7 +281,7 @@ Partial Public Class SaudaSale
 
     End Sub
 
-    Private Sub Button5_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim obj As New LedgerEntry
         ' Opens ledger entry preset to create a Sundry Debtors account under the chosen name.
         ' Update and remove are hidden so that only creation is possible.
@@ -269,7 +293,7 @@ Partial Public Class SaudaSale
         obj.Show()
     End Sub
 
-    Private Sub bro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub bro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bro.Click
         ' order by 1 sorts the debtor names alphabetically by the first selected column.
         st = "select Lname from Ledger where gname='Sundry Debtors'  order by 1"
         adp = New OleDbDataAdapter(st, cn)
@@ -281,11 +305,11 @@ Partial Public Class SaudaSale
         Next
     End Sub
 
-    Private Sub bro_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub bro_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bro.SelectedIndexChanged
 
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         If rBuy.Text = "" Then
             MsgBox("Party not Selected.")
         Else

@@ -61,6 +61,33 @@ CREATE TABLE Mill_Owner(VNo number, VDate Text, DrCr Text, Lname Text, vType Tex
 CREATE TABLE ExpMonthTemp(Ledger Text, JAN number default 0, FEB number default 0, MAR number default 0, APRIL number default 0, MAY number default 0, JUNE number default 0, JULY number default 0, AUG number default 0, SEPT number default 0, OCT number default 0, NOV number default 0, DEC number default 0, TOTAL number default 0);
 
 -- Daily sheets and sauda (issue 9)
+-- Daily sheets (DailySheetCash, DailySheetBank): the cash/bank sale memo. SaleMaster/SaleItem as
+-- issue 7 defines them (shared; the lead de-duplicates). Bag: 14 values (TranNo, date, type, bags,
+-- vNo, buyer, remark, bag or commodity, brand, ledger, lock, rate, amount, note), as BagHandle and
+-- the daily sheets insert them.
+CREATE TABLE SaleMaster(Challan number primary key, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE SaleItem(Challan number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE Bag(TranNo number primary key, TranDate Text, TranType Text, Bags number, VNo number, Buyer Text, Remark Text, BagName Text, BrandName Text, Ledger Text, Lock Text, Rate number, Amount number, Note Text);
+-- Sauda contracts. Master columns 0-8 are read by position in the dashboards (DashPurSauda,
+-- DashSaleSauda, DashBoardSelect); item column 4 is bags, 6 the rate per kg (also the sale forms).
+CREATE TABLE SaudaPurMaster(SaudaNo number primary key, SaudaDate Text, ReceiveDate Text, ValidityDate Text, Seller Text, Broker Text, CDRate number, Status Text, BroPerQtl number, Remark Text);
+CREATE TABLE SaudaPurItem(SaudaNo number, Commodity Text, HSN Text, BagType Text, Bag number, Qty number, Rate number, Amount number);
+CREATE TABLE SaudaSaleMaster(SaudaNo number primary key, SaudaDate Text, DespatchDate Text, ValidityDate Text, Buyer Text, Broker Text, CDRate number, Status Text, BroPerQtl number, Remark Text);
+CREATE TABLE SaudaSaleItem(SaudaNo number, Commodity Text, HSN Text, BagType Text, Bag number, Qty number, Rate number, Amount number);
+-- Work tables of the sauda lists. SaudaPur sums column 8 (due quantity) and 17 (amount). The
+-- numbered ReceiveDateN/DespatchDateN/DispatchDateN, BagN and QtyN columns are added at run time.
+CREATE TABLE SaudaPurTemp(SaudaNo number, SaudaDate Text, ReceiveDate Text, ValidityDate Text, Seller Text, Commodity Text, SaudaQty number, ReceiveQty number, DueQuantity number, Broker Text, BroPerQtl number, SaudaRate number, SaudaBag number, CDRate number, Status Text, ReceiveBag number, DueBag number, SaudaAmount number, BrokerageAmt number, PurchaseAmt number, AmtAfterCD number, AmtPaid number, AmtDue number);
+CREATE TABLE SaudaSaleTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, ValidityDate Text, Buyer Text, Commodity Text, SaudaQty number, SaudaAmount number, Status Text, CDRate number, AmtAfterCD number, AmtReceive number, AmtDue number, DespatchQty number, DueQuantity number);
+CREATE TABLE SaudaSalTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, ValidityDate Text, Buyer Text, Broker Text, BroPerQtl number, Commodity Text, SaudaRate number, SaudaBag number, CDRate number, Status Text, DespatchBag number, DueBag number, BrokerageAmt number, SaleAmt number, AmtAfterCD number, AmtReceive number, AmtDue number);
+-- Shared with the wheat purchase and sale parts (defined here until their sections have them;
+-- only the columns this part's SQL names): the payments against wheat bills (7 values as
+-- PayToPartyWheat inserts them) and the sale invoices' items.
+CREATE TABLE WheatMasterPay(BILL_NO number, Supplier Text, PayDate Text, PayAmt number, PayThrough Text, VNo number, Remark Text);
+CREATE TABLE SaleItemATTA(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
+CREATE TABLE SaleMasterATTAGST(Invoice number primary key, Invoice_Date Text, Buyer Text, SaudaNo Text, NetAmt number);
+CREATE TABLE SaleItemATTAGST(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
+CREATE TABLE SaleMasterATTAGSTBoS(Invoice number primary key, Invoice_Date Text, Buyer Text, SaudaNo Text, NetAmt number);
+CREATE TABLE SaleItemATTAGSTBoS(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
 
 -- Wheat purchases (issue 10)
 
