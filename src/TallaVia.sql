@@ -82,6 +82,9 @@ CREATE TABLE SaudaSalTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, Val
 -- Shared with the wheat purchase and sale parts (defined here until their sections have them;
 -- only the columns this part's SQL names): the payments against wheat bills (7 values as
 -- PayToPartyWheat inserts them) and the sale invoices' items.
+-- The sauda dashboards sum WheatMaster's Bag column (the bags of a bill), which the WheatMaster
+-- defined above lacks.
+ALTER TABLE WheatMaster ADD COLUMN Bag number;
 CREATE TABLE WheatMasterPay(BILL_NO number, Supplier Text, PayDate Text, PayAmt number, PayThrough Text, VNo number, Remark Text);
 CREATE TABLE SaleItemATTA(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
 CREATE TABLE SaleMasterATTAGST(Invoice number primary key, Invoice_Date Text, Buyer Text, SaudaNo Text, NetAmt number);

@@ -1,0 +1,94 @@
+''' <summary>Sauda contracts (Purchase Sauda, Sale) and their dashboards.</summary>
+Public Class SaudaTests
+    Public Sub New()
+        FreshDatabase("SaudaTests")
+        AddLedger(2, "Ram Traders", "Sundry Creditors")
+        AddLedger(3, "Shyam Stores", "Sundry Debtors")
+        AddLedger(4, "Mohan Mills", "Sundry Creditors")
+        Execute("insert into Commo values('WHEAT',2400,0,'01-04-2025',0)")
+    End Sub
+
+    Private Function Today() As String
+        Return Date.Today.ToString("dd-MM-yyyy")
+    End Function
+
+    <Fact>
+    Public Sub PurchaseSaudaIsSavedUpdatedBrowsedAndListedWithDeliveries()
+        Dim f As New SaudaPur
+        f.Show()
+        Assert.Equal("1", f.rNo.Text)
+        f.saveMaster.PerformClick()
+        f.rBuy.Text = "Ram Traders" : f.bro.Text = "Ram Traders" : f.broRat.Text = "0.5" : f.cdRate.Text = "2"
+        f.saveMaster.PerformClick()
+        f.comm.Text = "WHEAT" : f.sBag.Text = "100" : f.sqt.Text = "5000" : f.srat.Text = "24.5"
+        f.bsave_1.PerformClick()
+        Assert.Equal("1 WHEAT 100 5000 24.5 122500", String.Join(" ", Query("select SaudaNo,Commodity,Bag,Qty,Rate,Amount from SaudaPurItem").Rows(0).ItemArray))
+        f.cnew.PerformClick()
+        f.rBuy.Text = "Mohan Mills" : f.saveMaster.PerformClick()
+        f.comm.Text = "WHEAT" : f.sBag.Text = "10" : f.sqt.Text = "500" : f.srat.Text = "25" : f.bsave_1.PerformClick()
+        f.rrem.Text = "by rail" : f.cupdat.PerformClick()
+        f.downMemo.PerformClick()
+        Assert.Equal("1", f.rNo.Text) : Assert.Equal("0.5", f.broRat.Text) : Assert.Equal("Valid", f.L1.Text)
+        Assert.Equal("by rail", Query("select Remark from SaudaPurMaster where SaudaNo=2").Rows(0)(0))
+        ' Two deliveries against sauda 1, one paid in part.
+        Execute("insert into WheatMaster(BILL_NO,BILL_Dat,Supplier,SaudaNo,Commodity,Bag,Qty,NetAmt) values(1,'02-04-2025','Ram Traders','1','WHEAT',40,2000,49000)")
+        Execute("insert into WheatMaster(BILL_NO,BILL_Dat,Supplier,SaudaNo,Commodity,Bag,Qty,NetAmt) values(2,'05-04-2025','Ram Traders','1','WHEAT',20,1000,24500)")
+        Execute("insert into WheatMasterPay values(1,'Ram Traders','03-04-2025',30000,'Cash',9,'')")
+        f.Button2.PerformClick()
+        Assert.Equal("2", f.co.Text)
+        Assert.Equal("2500", f.totQ.Text)
+        Assert.Equal("2000 1000 3000 2000", String.Join(" ", Query("select Qty1,Qty2,ReceiveQty,DueQuantity from SaudaPurTemp where SaudaNo=1").Rows(0).ItemArray))
+        f.Close()
+        ' The dashboard: all saudas with deliveries, brokerage and payments.
+        Dim d As New DashPurSauda
+        d.Show()
+        d.Button1.PerformClick()
+        Assert.Equal("2", d.co2.Text)
+        Dim row = Query("select Bag1,Bag2,ReceiveBag,DueBag,BrokerageAmt,PurchaseAmt,AmtAfterCD,AmtPaid,AmtDue from SaudaPurTemp where SaudaNo=1").Rows(0)
+        Assert.Equal("40 20 60 40 1500 73500 72030 30000 42030", String.Join(" ", row.ItemArray))
+        d.Close()
+        ' The purchase lists still run after the dashboard dropped the numbered columns.
+        Dim g As New SaudaPur
+        g.Show()
+        g.Button2.PerformClick()
+        Assert.Equal("2", g.co.Text)
+        g.bro.Text = "Ram Traders" : g.Button1.PerformClick()
+        Dim b = Application.OpenForms.OfType(Of DashBoardSelect)().Last()
+        Assert.Equal("1", b.co1.Text)
+        b.Close()
+        g.rNo.Text = "2" : g.cdele.PerformClick()
+        g.Close()
+        Assert.Equal(0, Count("select count(*) from SaudaPurItem where SaudaNo=2"))
+        Assert.Equal(" Empty Field Data.", Messages(0))
+    End Sub
+
+    <Fact>
+    Public Sub SaleSaudaIsSavedAndListedWithDespatchesAndReceipts()
+        Dim f As New SaudaSale
+        f.Show()
+        f.rBuy.Text = "Shyam Stores" : f.bro.Text = "Shyam Stores" : f.broRat.Text = "1" : f.cdRate.Text = "1"
+        f.rDatS.Text = Today()
+        f.saveMaster.PerformClick()
+        f.comm.Text = "WHEAT" : f.sBag.Text = "50" : f.sqt.Text = "2500" : f.srat.Text = "30"
+        f.bsave_1.PerformClick()
+        Execute("insert into SaleMasterATTA(Invoice,Invoice_Date,Buyer,SaudaNo,NetAmt) values(1,'02-04-2025','Shyam Stores','1',30000)")
+        Execute("insert into SaleItemATTA values(1,'WHEAT',20,1000,30)")
+        Execute("insert into SaleMasterATTARece values(1,'Shyam Stores','03-04-2025',10000,'Cash',7,'')")
+        Execute("insert into L3 values(7,'03-04-2025','Dr','Cash','Receipt',0,10000,'')")
+        f.cdisp.PerformClick()
+        Assert.Equal("1", f.co.Text)
+        Assert.Equal("2500 75000 1000 1500 74250 10000 64250", String.Join(" ", Query("select SaudaQty,SaudaAmount,Qty1,DueQuantity,AmtAfterCD,AmtReceive,AmtDue from SaudaSaleTemp").Rows(0).ItemArray))
+        f.Button6.PerformClick()
+        Assert.Equal("1", f.co.Text)
+        f.comm1.Text = "WHEAT" : f.totType.PerformClick()
+        Assert.Equal("1", f.co.Text)
+        f.Close()
+        Dim d As New DashSaleSauda
+        d.Show()
+        d.Button1.PerformClick()
+        Assert.Equal("1", d.co.Text)
+        Assert.Equal("20 30 1000 29700 10000 19700", String.Join(" ", Query("select DespatchBag,DueBag,BrokerageAmt,AmtAfterCD,AmtReceive,AmtDue from SaudaSalTemp").Rows(0).ItemArray))
+        d.Close()
+        Assert.Empty(Messages.Where(Function(m) m.StartsWith("Error")))
+    End Sub
+End Class
