@@ -81,15 +81,16 @@ CREATE TABLE SaudaSaleTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, Va
 CREATE TABLE SaudaSalTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, ValidityDate Text, Buyer Text, Broker Text, BroPerQtl number, Commodity Text, SaudaRate number, SaudaBag number, CDRate number, Status Text, DespatchBag number, DueBag number, BrokerageAmt number, SaleAmt number, AmtAfterCD number, AmtReceive number, AmtDue number);
 -- Shared with the wheat purchase and sale parts (defined here until their sections have them;
 -- only the columns this part's SQL names): the payments against wheat bills (7 values as
--- PayToPartyWheat inserts them) and the sale invoices' items.
+-- PayToPartyWheat inserts them), the sale invoices' items (only the columns named here) and the
+-- GST invoice masters (as SaleMasterATTA above).
 -- The sauda dashboards sum WheatMaster's Bag column (the bags of a bill), which the WheatMaster
 -- defined above lacks.
 ALTER TABLE WheatMaster ADD COLUMN Bag number;
 CREATE TABLE WheatMasterPay(BILL_NO number, Supplier Text, PayDate Text, PayAmt number, PayThrough Text, VNo number, Remark Text);
 CREATE TABLE SaleItemATTA(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
-CREATE TABLE SaleMasterATTAGST(Invoice number primary key, Invoice_Date Text, Buyer Text, SaudaNo Text, NetAmt number);
+CREATE TABLE SaleMasterATTAGST(Invoice number primary key, Invoice_Date Text, Buyer Text, Vehicle Text, VNo number, Ledger Text, Discount number, TaxableAmt number, AmtAfterTax number, NetAmt number, TotalTax number, RoundOff number, Note1 Text, Note2 Text, SaudaNo Text, CGSTAmt number, SGSTAmt number);
 CREATE TABLE SaleItemATTAGST(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
-CREATE TABLE SaleMasterATTAGSTBoS(Invoice number primary key, Invoice_Date Text, Buyer Text, SaudaNo Text, NetAmt number);
+CREATE TABLE SaleMasterATTAGSTBoS(Invoice number primary key, Invoice_Date Text, Buyer Text, Vehicle Text, VNo number, Ledger Text, Discount number, TaxableAmt number, AmtAfterTax number, NetAmt number, TotalTax number, RoundOff number, Note1 Text, Note2 Text, SaudaNo Text, CGSTAmt number, SGSTAmt number);
 CREATE TABLE SaleItemATTAGSTBoS(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
 
 -- Wheat purchases (issue 10)
