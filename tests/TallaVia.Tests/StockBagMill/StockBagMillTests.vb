@@ -17,14 +17,14 @@ Public Class StockBagMillTests
     ''' <summary>The sale and return tables that the rebuild reads (their parts define them in full).</summary>
     Private Sub SaleTables()
         For Each tb As String In {"SaleMasterATTARetu", "SaleMasterATTARetuGST"}
-            Execute("create table " & tb & "(ReturnNo number, Return_Date Text)")
-            Execute("create table " & tb.Replace("Master", "Item") & "(ReturnNo number, Commodity Text, Bags number, Qty number)")
+            Execute("create table if not exists " & tb & "(ReturnNo number, Return_Date Text)")
+            Execute("create table if not exists " & tb.Replace("Master", "Item") & "(ReturnNo number, Commodity Text, Bags number, Qty number)")
         Next
         For Each tb As String In {"SaleMasterATTA", "SaleMasterOthers", "SaleMasterATTAGST", "SaleMasterATTAGSTBoS", "SaleMasterATTAComp"}
-            If tb <> "SaleMasterATTA" Then Execute("create table " & tb & "(Invoice number, Invoice_Date Text)")
-            Execute("create table " & tb.Replace("Master", "Item") & "(Invoice number, Commodity Text, Bags number, Qty number, KgBag Text)")
+            Execute("create table if not exists " & tb & "(Invoice number, Invoice_Date Text)")
+            Execute("create table if not exists " & tb.Replace("Master", "Item") & "(Invoice number, Commodity Text, Bags number, Qty number, KgBag Text)")
         Next
-        Execute("create table WheatMasterRetu(Return_NO number, Return_Dat Text, Qty number)")
+        Execute("create table if not exists WheatMasterRetu(Return_NO number, Return_Dat Text, Qty number)")
     End Sub
 
     Private Function Day(ByVal n As Integer) As String
