@@ -72,7 +72,7 @@ Partial Public Class PurchasePaddys
         TextToPrint &= st & Environment.NewLine
         st = "----------------------------------------^--"
         TextToPrint &= st & Environment.NewLine
-        st = "select  BILL_NO, Receipt_Dat, Seller, SellerAddress, Vehicle, Remark, TotalBag, BagIssued, TRqty, KhadLess, BagLess, NetQty, NetAmount  from WheatMaster mm where BILL_NO=?"
+        st = "select  BILL_NO, BILL_Dat, Supplier, Address, Vehicle, Remark, TotalBag, '' as BagIssued, TRqty, KhadLess, BagLess, Qty, Amount  from WheatMaster mm where BILL_NO=?"
         adp = New OleDbDataAdapter(st, cn)
         ' OLE DB binds "?" parameters by position, not by name.
         adp.SelectCommand.Parameters.AddWithValue("?", rNo.Text)

@@ -56,10 +56,10 @@ Partial Public Class PurchasePaddys
             End If
             ' No column list is given, so values fill the table's columns in table order, with two
             ' middle columns set to empty strings; adding or reordering a column in WheatMaster
-            ' shifts every value after it.
+            ' shifts every value after it. The last two are the commodity and its bags.
             st = "INSERT INTO WheatMaster VALUES(?,?,?,?,?,?,?,?,?,?,?,?,?,?,'','',?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
             cmd = New OleDbCommand(st, cn)
-            AddParams(cmd, CDbl(rNo.Text), rdat.Text, rBuy.Text.Trim, rAdd.Text.Trim, tno.Text.Trim, rrem.Text, rGst.Text, CDbl(pQty.Text), CDbl(pRat.Text), CDbl(pAmt.Text), CDbl(vno.Text), CDbl(pUn.Text), CDbl(pFri.Text), CDbl(pCom.Text), OtherCh.Text, OtherAmt.Text, CDbl(trwt.Text), CDbl(kless.Text), CDbl(advAmt.Text), CDbl(Bjut.Text), CDbl(Bpp.Text), CDbl(Btot.Text), sNo.Text, CDbl(pLess.Text), CDbl(pBak.Text), inv.Text, invDate.Text)
+            AddParams(cmd, CDbl(rNo.Text), rdat.Text, rBuy.Text.Trim, rAdd.Text.Trim, tno.Text.Trim, rrem.Text, rGst.Text, CDbl(pQty.Text), CDbl(pRat.Text), CDbl(pAmt.Text), CDbl(vno.Text), CDbl(pUn.Text), CDbl(pFri.Text), CDbl(pCom.Text), OtherCh.Text, OtherAmt.Text, CDbl(trwt.Text), CDbl(kless.Text), CDbl(advAmt.Text), CDbl(Bjut.Text), CDbl(Bpp.Text), CDbl(Btot.Text), sNo.Text, CDbl(pLess.Text), CDbl(pBak.Text), inv.Text, invDate.Text, pNam.Text, CDbl(cbag.Text))
             cmd.ExecuteNonQuery()
             st = "select * from WheatMaster order by BILL_NO desc "
             showItem(st)

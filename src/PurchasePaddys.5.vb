@@ -42,7 +42,7 @@ Partial Public Class PurchasePaddys
         Else
             ' OleDb binds the ? markers by position, not by name, so the two AddWithValue calls
             ' must stay in Seller, Commodity order.
-            st = "select m.BILL_NO,Receipt_Dat,Seller,i.Commodity,format(NetAmount,'0') as Net_Amount,format(TRqty,'0.00') as TR_QTY,format(NetQty,'0.00') as Neq_QTY,i.UnderPaddy from WheatMaster m,PaddyItem i where m.BILL_NO=i.BILL_NO and Seller=? and Commodity=? and cdate(Receipt_Dat) between cdate('" + dp1.Text + "') and cdate('" + dp2.Text + "') order by cdate(Receipt_Dat),m.BILL_NO"
+            st = "select m.BILL_NO,BILL_Dat,Supplier,i.Commodity,format(m.Amount,'0') as Net_Amount,format(TRqty,'0.00') as TR_QTY,format(m.Qty,'0.00') as Neq_QTY,i.UnderPaddy from WheatMaster m,PaddyItem i where m.BILL_NO=i.BILL_NO and Supplier=? and i.Commodity=? and cdate(BILL_Dat) between cdate('" + dp1.Text + "') and cdate('" + dp2.Text + "') order by cdate(BILL_Dat),m.BILL_NO"
             adp = New OleDbDataAdapter(st, cn)
             adp.SelectCommand.Parameters.AddWithValue("@Seller", rBuy.Text)
             adp.SelectCommand.Parameters.AddWithValue("@Commodity", cNam1.Text)
@@ -87,7 +87,7 @@ Partial Public Class PurchasePaddys
             cmd.ExecuteNonQuery()
             ' One row per seller with purchases in the period; each row is then overwritten with
             ' ledger totals below.
-            st = "insert into SalePrint(Buyer,NetAmt) select Seller,sum(NetAmount) from WheatMaster where  cdate(Receipt_Dat) between cdate('" + dp1.Text + "') and cdate('" + dp2.Text + "') group by Seller"
+            st = "insert into SalePrint(Buyer,NetAmt) select Supplier,sum(Amount) from WheatMaster where  cdate(BILL_Dat) between cdate('" + dp1.Text + "') and cdate('" + dp2.Text + "') group by Supplier"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
             st = "select Buyer,NetAmt from SalePrint order by 1"
@@ -236,7 +236,7 @@ Partial Public Class PurchasePaddys
             MsgBox(" Empty Paddy.")
         Else
             ' Only Commodity is a ? parameter; the dates are placed inside cdate as text.
-            st = "select m.BILL_NO,Receipt_Dat,Seller,Commodity,Bags,Qty,Rate,Amount,UnderPaddy from WheatMaster m,PaddyItem i where m.BILL_NO=i.BILL_NO and Commodity=? and cdate(Receipt_Dat) between cdate('" + dp1.Text + "') and cdate('" + dp2.Text + "') order by cdate(Receipt_Dat),m.BILL_NO"
+            st = "select m.BILL_NO,BILL_Dat,Supplier,i.Commodity,i.Bags,i.Qty,i.Rate,i.Amount,UnderPaddy from WheatMaster m,PaddyItem i where m.BILL_NO=i.BILL_NO and i.Commodity=? and cdate(BILL_Dat) between cdate('" + dp1.Text + "') and cdate('" + dp2.Text + "') order by cdate(BILL_Dat),m.BILL_NO"
             adp = New OleDbDataAdapter(st, cn)
             adp.SelectCommand.Parameters.AddWithValue("@Commodity", cNam1.Text)
             dsDepo = New DataSet

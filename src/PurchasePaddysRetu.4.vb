@@ -35,7 +35,7 @@ Partial Public Class PurchasePaddysRetu
         st = "----------------------------------------^--"
         TextToPrint = TextToPrint + st + Environment.NewLine
 
-        st = "select  Return_NO, Receipt_Dat, Seller, SellerAddress, Vehicle, Remark, TotalBag, BagIssued, TRqty, KhadLess, BagLess, NetQty, NetAmount  from WheatMasterRetu mm where Return_NO=?"
+        st = "select  Return_NO, Return_Dat, Supplier, Address, Vehicle, Remark, TotalBag, '' as BagIssued, TRqty, KhadLess, BagLess, Qty, Amount  from WheatMasterRetu mm where Return_NO=?"
 
         adp = New OleDbDataAdapter(st, cn)
         ' OLE DB ignores parameter names and binds by position, so the order of AddWithValue calls
@@ -584,7 +584,7 @@ Partial Public Class PurchasePaddysRetu
             Exit Sub
         End If
 
-        st = "select m.Return_NO,Receipt_Dat,Seller,i.Commodity,format(NetAmount,'0') as Net_Amount,format(TRqty,'0.00') as TR_QTY,format(NetQty,'0.00') as Neq_QTY,i.UnderPaddy from WheatMasterRetu m,PaddyItem i where m.Return_NO=i.Return_NO and Seller=? and Commodity=? and cdate(Receipt_Dat) between cdate(?) and cdate(?) order by cdate(Receipt_Dat),m.Return_NO"
+        st = "select m.Return_NO,Return_Dat,Supplier,i.Commodity,format(m.Amount,'0') as Net_Amount,format(TRqty,'0.00') as TR_QTY,format(m.Qty,'0.00') as Neq_QTY,i.UnderPaddy from WheatMasterRetu m,PaddyItem i where m.Return_NO=i.Return_NO and Supplier=? and i.Commodity=? and cdate(Return_Dat) between cdate(?) and cdate(?) order by cdate(Return_Dat),m.Return_NO"
 
         adp = New OleDbDataAdapter(st, cn)
         adp.SelectCommand.Parameters.AddWithValue("?", rBuy.Text)

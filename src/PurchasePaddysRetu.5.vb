@@ -19,7 +19,7 @@ Partial Public Class PurchasePaddysRetu
             st = "delete from SalePrint"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            st = "insert into SalePrint(Buyer,NetAmt) select Seller,sum(NetAmount) from WheatMasterRetu where  cdate(Receipt_Dat) between cdate(?) and cdate(?) group by Seller"
+            st = "insert into SalePrint(Buyer,NetAmt) select Supplier,sum(Amount) from WheatMasterRetu where  cdate(Return_Dat) between cdate(?) and cdate(?) group by Supplier"
             cmd = New OleDbCommand(st, cn)
             ' OLE DB binds "?" by position, not by name, so parameters must be added in the order
             ' they appear in the SQL.
@@ -226,7 +226,7 @@ Partial Public Class PurchasePaddysRetu
         End If
         ' Dates are passed as picker text and converted with cdate inside the query, so the range
         ' is inclusive at both ends.
-        st = "select m.Return_NO,Receipt_Dat,Seller,Commodity,Bags,Qty,Rate,Amount,UnderPaddy from WheatMasterRetu m,PaddyItem i where m.Return_NO=i.Return_NO and Commodity=? and cdate(Receipt_Dat) between cdate(?) and cdate(?) order by cdate(Receipt_Dat),m.Return_NO"  'master table.
+        st = "select m.Return_NO,Return_Dat,Supplier,i.Commodity,i.Bags,i.Qty,i.Rate,i.Amount,UnderPaddy from WheatMasterRetu m,PaddyItem i where m.Return_NO=i.Return_NO and i.Commodity=? and cdate(Return_Dat) between cdate(?) and cdate(?) order by cdate(Return_Dat),m.Return_NO"  'master table.
 
         adp = New OleDbDataAdapter(st, cn)
         adp.SelectCommand.Parameters.AddWithValue("?", Me.cNam1.Text)
@@ -284,7 +284,8 @@ Partial Public Class PurchasePaddysRetu
             st = "delete from WheatPrint"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            st = "insert into WheatPrint SELECT * from WheatMasterRetu where Return_NO=?"
+            ' WheatPrint has WheatMaster's 31 columns; a return fills the first 27.
+            st = "insert into WheatPrint SELECT *,'','','','',0 from WheatMasterRetu where Return_NO=?"
             cmd = New OleDbCommand(st, cn)
             ' Val gives 0 for non-numeric text, which matches no return, so WheatPrint stays
             ' empty.

@@ -1,0 +1,199 @@
+Imports System.Data.OleDb
+Partial Public Class PurchasePaddys
+    Inherits System.Windows.Forms.Form
+
+    ' The handlers the designer joins and no code had, written after PurchasePaddysRetu's.
+
+    '=============Save Voucher================
+    Sub VoucherSave()
+        Try
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            vno.Text = VoucherNo()
+            st = "insert into Voucher values(?,?)"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", vno.Text)
+            cmd.Parameters.AddWithValue("?", rdat.Text)
+            r = cmd.ExecuteNonQuery
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    Private Sub rNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rNo.SelectedIndexChanged
+        Try
+            st = "select  * from WheatMaster where BILL_NO=?"
+            adp = New OleDbDataAdapter(st, cn)
+            adp.SelectCommand.Parameters.AddWithValue("?", CDbl(rNo.Text))
+            Dim ds As New DataSet
+            r = adp.Fill(ds, "cha")
+            If r = 0 Then
+                MsgBox(" Invalid BILL_NO.")
+                Exit Sub
+            End If
+            Dim row As DataRow = ds.Tables("cha").Rows(0)
+            rdat.Text = row.Item(1).ToString
+            rBuy.Text = row.Item(2).ToString
+            rAdd.Text = row.Item(3).ToString
+            tno.Text = row.Item(4).ToString
+            rrem.Text = row.Item(5).ToString
+            rGst.Text = row.Item(6).ToString
+            pQty.Text = row.Item(7).ToString
+            pRat.Text = row.Item(8).ToString
+            pAmt.Text = row.Item(9).ToString
+            vno.Text = row.Item(10).ToString
+            pUn.Text = row.Item(11).ToString
+            pFri.Text = row.Item(12).ToString
+            pCom.Text = row.Item(13).ToString
+            OtherCh.Text = row.Item(16).ToString
+            OtherAmt.Text = row.Item(17).ToString
+            trwt.Text = row.Item(18).ToString
+            kless.Text = row.Item(19).ToString
+            advAmt.Text = row.Item(20).ToString
+            Bjut.Text = row.Item(21).ToString
+            Bpp.Text = row.Item(22).ToString
+            Btot.Text = row.Item(23).ToString
+            sNo.Text = row.Item(24).ToString
+            pLess.Text = row.Item(25).ToString
+            pBak.Text = row.Item(26).ToString
+            inv.Text = row.Item(27).ToString
+            invDate.Text = row.Item(28).ToString
+            pNam.Text = row.Item(29).ToString
+            cbag.Text = row.Item(30).ToString
+        Catch ex As Exception
+            MsgBox(" Selection Error" & ex.ToString)
+        End Try
+    End Sub
+
+    Private Sub rShExAmt_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rShExAmt.Click
+        Try
+            rShExAmt.Text = Format((CDbl(rShExRat.Text) * (rShExQt.Text)), "0.00")
+        Catch ex As Exception
+            MsgBox("Wrond Data Input.")
+        End Try
+    End Sub
+
+    Private Sub rShExAmt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rShExAmt.TextChanged
+
+    End Sub
+
+    Private Sub dele_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dele.Click
+        If System.Windows.Forms.MessageBox.Show("Confirm Delete The Bill?", "Delete", MessageBoxButtons.YesNo, _
+               MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
+            Exit Sub
+        End If
+        Try
+            st = "select  * from WheatMaster where BILL_NO=?"
+            adp = New OleDbDataAdapter(st, cn)
+            adp.SelectCommand.Parameters.AddWithValue("?", CDbl(rNo.Text))
+            Dim ds As New DataSet
+            r = adp.Fill(ds, "cha")
+            If r = 0 Then
+                MsgBox(" Invalid BILL_NO.")
+                Exit Sub
+            End If
+            Dim vnn As Long = CLng(ds.Tables("cha").Rows(0).Item(10).ToString)
+            Dim ID As Integer = LedgerId(ds.Tables("cha").Rows(0).Item(2).ToString)
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            st = "delete from WheatMaster where BILL_NO=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", CDbl(rNo.Text))
+            cmd.ExecuteNonQuery()
+            st = "delete from L" & ID & " where vNo=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", vnn)
+            cmd.ExecuteNonQuery()
+            st = "delete from Voucher Where VNo=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", vnn)
+            cmd.ExecuteNonQuery()
+            showItem("select * from WheatMaster order by BILL_NO desc ")
+            MsgBox(" Successfully Bill Deleted.")
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    Private Sub dg1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg1.CellClick
+        Try
+            If e.RowIndex < 0 Or e.RowIndex = dg1.RowCount - 1 Then
+                MsgBox("Selection is wrong. Double click on cell")
+                Exit Sub
+            End If
+            rNo.Text = CStr(dg1.Rows.Item(e.RowIndex).Cells(0).Value)
+        Catch ex As Exception
+            MsgBox(" Database error.")
+        End Try
+    End Sub
+
+    Private Sub crat_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pRat.Leave, pRat.TextChanged, pAmt.Click
+        Try
+            pAmt.Text = Format((CDbl(pQty.Text) * (pRat.Text)), "0.00")
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub totPeri_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles totPeri.Click
+        Try
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            Button2_Click(sender, e)
+            st = "delete from WheatPrint"
+            cmd = New OleDbCommand(st, cn)
+            cmd.ExecuteNonQuery()
+            st = "insert into WheatPrint select * from WheatMaster where cdate(BILL_Dat) between cdate(?) and cdate(?)"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", dp1.Text)
+            cmd.Parameters.AddWithValue("?", dp2.Text)
+            cmd.ExecuteNonQuery()
+            st = "update WheatPrint set note1=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", " " & dp1.Text & "  To  " & dp2.Text)
+            cmd.ExecuteNonQuery()
+            st = "select * from WheatPrint  order by cdate(BILL_Dat),BILL_NO"
+            stPrint = st
+            Module1.Type = "PurchaseReg"
+            Dim s As New RepotPRINT
+            s.Show()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    Private Sub tno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tno.Click
+        st = "select distinct Vehicle from WheatMaster order by 1"
+        adp = New OleDbDataAdapter(st, cn)
+        ds1 = New DataSet
+        r = adp.Fill(ds1, "cha")
+        tno.Items.Clear()
+        For i As Integer = 0 To r - 1
+            tno.Items.Add(ds1.Tables("cha").Rows(i).Item(0).ToString)
+        Next
+    End Sub
+
+    Private Sub tno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tno.SelectedIndexChanged
+
+    End Sub
+
+    Private Sub cun_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cun.TextChanged
+
+    End Sub
+
+    Private Sub creaSunCr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles creaSunCr.Click
+        Dim ss As New LedgerEntry
+        ss.rLi.Checked = True
+        ss.leg.Text = rBuy.Text
+        ss.grp.Text = "Sundry Creditors"
+        ss.updat.Visible = False
+        ss.remov.Visible = False
+        ss.Show()
+    End Sub
+End Class
