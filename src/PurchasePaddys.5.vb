@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Partial Public Class PurchasePaddys
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Try
             Type = "PaddySumm"
             If cn.State = ConnectionState.Closed Then cn.Open()
@@ -17,7 +17,7 @@ Partial Public Class PurchasePaddys
 
             ' Drops every row whose name is not a seller in WheatMaster, so only paddy suppliers
             ' stay in the summary.
-            st = "delete from SalePrint where  Buyer not in (select Seller from WheatMaster)"
+            st = "delete from SalePrint where  Buyer not in (select Supplier from WheatMaster)"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
             ' No WHERE clause, so every remaining row gets the same captions and the period text.
@@ -42,7 +42,7 @@ Partial Public Class PurchasePaddys
         Else
             ' OleDb binds the ? markers by position, not by name, so the two AddWithValue calls
             ' must stay in Seller, Commodity order.
-            st = "select m.BILL_NO,BILL_Dat,Supplier,i.Commodity,format(m.Amount,'0') as Net_Amount,format(TRqty,'0.00') as TR_QTY,format(m.Qty,'0.00') as Neq_QTY,i.UnderPaddy from WheatMaster m,PaddyItem i where m.BILL_NO=i.BILL_NO and Supplier=? and i.Commodity=? and cdate(BILL_Dat) between cdate('" + dp1.Text + "') and cdate('" + dp2.Text + "') order by cdate(BILL_Dat),m.BILL_NO"
+            st = "select m.BILL_NO,BILL_Dat,Supplier,i.Commodity,format(m.Amount,'0') as Net_Amount,format(TruckWt,'0.00') as TR_QTY,format(m.Qty,'0.00') as Neq_QTY,i.UnderPaddy from WheatMaster m,PaddyItem i where m.BILL_NO=i.BILL_NO and Supplier=? and i.Commodity=? and cdate(BILL_Dat) between cdate('" + dp1.Text + "') and cdate('" + dp2.Text + "') order by cdate(BILL_Dat),m.BILL_NO"
             adp = New OleDbDataAdapter(st, cn)
             adp.SelectCommand.Parameters.AddWithValue("@Seller", rBuy.Text)
             adp.SelectCommand.Parameters.AddWithValue("@Commodity", cNam1.Text)

@@ -60,8 +60,7 @@ Partial Public Class PurchasePaddys
             inv.Text = row.Item(27).ToString
             invDate.Text = row.Item(28).ToString
             pNam.Text = row.Item(29).ToString
-            cbag.Text = row.Item(30).ToString
-        Catch ex As Exception
+                    Catch ex As Exception
             MsgBox(" Selection Error" & ex.ToString)
         End Try
     End Sub

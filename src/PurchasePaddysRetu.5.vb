@@ -285,7 +285,7 @@ Partial Public Class PurchasePaddysRetu
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
             ' WheatPrint has WheatMaster's 31 columns; a return fills the first 27.
-            st = "insert into WheatPrint SELECT *,'','','','',0 from WheatMasterRetu where Return_NO=?"
+            st = "insert into WheatPrint SELECT *,'','','',0 from WheatMasterRetu where Return_NO=?"
             cmd = New OleDbCommand(st, cn)
             ' Val gives 0 for non-numeric text, which matches no return, so WheatPrint stays
             ' empty.

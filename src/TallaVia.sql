@@ -15,40 +15,101 @@ INSERT INTO LGroup VALUES('Cash-in-hand', 'Assets');
 CREATE TABLE L1(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text);
 
 -- Bank and cash forms (issue 3)
+CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
+CREATE TABLE BankItem(IdNo number, VNo number, ChequeNo Text, BankName Text, ChequeDate Text);
+CREATE TABLE SaleMasterATTARece(Invoice number, Buyer Text, ReceDate Text, ReceAmt number, Ledger Text, VNo number, Remark Text);
+CREATE TABLE SaleMasterATTAReceGST(Invoice number, Buyer Text, ReceDate Text, ReceAmt number, Ledger Text, VNo number, Remark Text);
 
 -- Masters and registers (issue 4)
+-- Commo / CommoBag: 0 Commodity, 1 Rate, 2 OpeningQty, 3 OpeningDate (the start date), 4 OpeningBag.
+-- Each commodity's register stock<Commodity>(SDate, Opening, Production, Delivered, Closing) and
+-- its stock<Commodity>Temp are made by SetOpening / SetOpeningBag.
+CREATE TABLE Commo(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
+CREATE TABLE CommoBag(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text, OpeningBag number);
+
+-- Workers (WorkerStaff, WorkerDriver, WorkerLabour, WorkerSalesman forms): WName is the fourth column.
+CREATE TABLE WorkerStaff(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerDriver(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerLabour(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+CREATE TABLE WorkerSales(IdNo number primary key, JoinDate Text, Mobile Text, WName Text unique, Address Text);
+
+-- DueRecePrint: the bills receivable/payable print table (DueRece, DuePay), 10 columns as DuePay inserts them.
+CREATE TABLE DueRecePrint(Invoice Text, InvDate Text, Buyer Text, NetAmt number, RecAmt number, PendingAmt number, DueDate Text, OverDays Text, Period Text, Note Text);
 
 -- Ledgers and books (issue 6)
+-- Opening balances carried from the previous year (DuePay writes them, LedgerEntry.Button12 reads 0-2).
+CREATE TABLE LedgerBalance(Lname Text, OpenDebit number, OpenCredit number, gName Text);
+-- Shared with other parts (the lead de-duplicates): the bank accounts (BankBook), the salary
+-- items (the books prefix salary rows), the report work table SalePrint (CashBook.printPur),
+-- and the masters that Adjustment lists parties from.
+CREATE TABLE BonusSalaryItem(vNo number, VDate Text, forMonth Text, PayFor Text, EName Text, Address Text, Amount number, Descrip Text);
+CREATE TABLE SalePrint(Challan number, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE SaleMasterATTA(Invoice number primary key, Invoice_Date Text, Buyer Text, Vehicle Text, VNo number, Ledger Text, Discount number, TaxableAmt number, AmtAfterTax number, NetAmt number, TotalTax number, RoundOff number, Note1 Text, Note2 Text, SaudaNo Text, CGSTAmt number, SGSTAmt number);
+CREATE TABLE WheatMaster(BILL_NO number primary key, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
 
 -- Final accounts (issue 7)
+-- BSdisplay's hand lists (ledger, amount) and the saved balance sheet: BSpint's 84 columns are
+-- 42 (head, amount) pairs; reset_Click reads 1 capital, 2-9 loans, 11 sundry creditors, 12-23
+-- liabilities, 62-69 security deposits, 71 GST, 73 closing, 75 sundry debtors, 76-83 banks.
+CREATE TABLE BSLoan(Ledger Text, Amount number);
+CREATE TABLE BSLiability(Ledger Text, Amount number);
+CREATE TABLE BSSecurity(Ledger Text, Amount number);
+CREATE TABLE BSBank(Ledger Text, Amount number);
+CREATE TABLE BSpint(Capital Text, CapitalAmt number, Loan1 Text, Loan1Amt number, Loan2 Text, Loan2Amt number, Loan3 Text, Loan3Amt number, Loan4 Text, Loan4Amt number, SCName Text, SCAmt number, Liab1 Text, Liab1Amt number, Liab2 Text, Liab2Amt number, Liab3 Text, Liab3Amt number, Liab4 Text, Liab4Amt number, Liab5 Text, Liab5Amt number, Liab6 Text, Liab6Amt number, Head24 Text, Head24Amt number, Head26 Text, Head26Amt number, Head28 Text, Head28Amt number, Head30 Text, Head30Amt number, Head32 Text, Head32Amt number, Head34 Text, Head34Amt number, Head36 Text, Head36Amt number, Head38 Text, Head38Amt number, Head40 Text, Head40Amt number, Head42 Text, Head42Amt number, Head44 Text, Head44Amt number, Head46 Text, Head46Amt number, Head48 Text, Head48Amt number, Head50 Text, Head50Amt number, Head52 Text, Head52Amt number, Head54 Text, Head54Amt number, Head56 Text, Head56Amt number, Head58 Text, Head58Amt number, Head60 Text, Head60Amt number, Sec1 Text, Sec1Amt number, Sec2 Text, Sec2Amt number, Sec3 Text, Sec3Amt number, Sec4 Text, Sec4Amt number, GSTName Text, GSTAmt number, CloseName Text, CloseAmt number, SDName Text, SDAmt number, Bank1 Text, Bank1Amt number, Bank2 Text, Bank2Amt number, Bank3 Text, Bank3Amt number, Bank4 Text, Bank4Amt number);
+-- The P&L: one master row of to/by slots, the indirect lines, and their join for the report.
+CREATE TABLE PLToByMaster(PLid number, to1 Text, to1amt number, to2 Text, to2amt number, to3 Text, to3amt number, to4 Text, to4amt number, to5 Text, to5amt number, to6 Text, to6amt number, to7 Text, to7amt number, by1 Text, by1amt number, by2 Text, by2amt number, by3 Text, by3amt number, by4 Text, by4amt number, by5 Text, by5amt number, by6 Text, by6amt number, by7 Text, by7amt number, Period Text);
+CREATE TABLE PLToByItem(PLid number, toLeg Text, toLegamt number, ByLeg Text, ByLegamt number);
+CREATE TABLE PLpint(PLid number, to1 Text, to1amt number, to2 Text, to2amt number, to3 Text, to3amt number, to4 Text, to4amt number, to5 Text, to5amt number, to6 Text, to6amt number, to7 Text, to7amt number, by1 Text, by1amt number, by2 Text, by2amt number, by3 Text, by3amt number, by4 Text, by4amt number, by5 Text, by5amt number, by6 Text, by6amt number, by7 Text, by7amt number, Period Text, toLeg Text, toLegamt number, ByLeg Text, ByLegamt number);
+-- PLdisplay's lists: direct expenses, capital accounts, indirect expenses (with the head).
+CREATE TABLE PLCost(Ledger Text, Amount number);
+CREATE TABLE PLSalary(Ledger Text, Amount number);
+CREATE TABLE PLExp(Ledger Text, Amount number, Head Text);
+-- Shared tables that the final accounts read (other parts write them).
+CREATE TABLE SaleMaster(Challan number primary key, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE SaleItem(Challan number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE PaddyMaster(Receipt_NO number primary key, Receipt_Dat Text, Seller Text, Address Text, Vehicle Text, Remark Text, vNo number, Qty number, Rate number, Amount number, Note Text, Ledger Text, NetAmount number);
+CREATE TABLE PurchaseRiceMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE PurchaseRiceItem(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
 
 -- Payments, receipts, expenses and salaries (issue 8)
+-- BankMaster and BankItem are shared with the bank forms (issue 3); SalePrint with the sale parts.
+CREATE TABLE FualItem(VNo number, FualItem Text, Quantity Text, UsedFor Text);
+CREATE TABLE LoanInterestItem(VNo number, VDate Text, LoanLedger Text, Amount number);
+CREATE TABLE DepreItem(VNo number, AssetName Text, CurrValue number, DepreValue number, ValueAfter number, Notes Text);
+CREATE TABLE CommonItem(VNo number, VDate Text, UnderLedger Text, RecName Text, Address Text, Amount number, Note Text);
+CREATE TABLE RepairItem(VNo number, AssetName Text, RepairNote Text, RepairBy Text);
+CREATE TABLE DepositsMaster(AssetName Text, AssetNo Text, vNo number, Amount number, DepositDat Text, MaturityDat Text, AtName Text, AtAddress Text, Remark Text);
+CREATE TABLE Mill_Owner(VNo number, VDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text, Category Text);
+CREATE TABLE ExpMonthTemp(Ledger Text, JAN number default 0, FEB number default 0, MAR number default 0, APRIL number default 0, MAY number default 0, JUNE number default 0, JULY number default 0, AUG number default 0, SEPT number default 0, OCT number default 0, NOV number default 0, DEC number default 0, TOTAL number default 0);
 
 -- Daily sheets and sauda (issue 9)
 
 -- Wheat purchases (issue 10)
--- A wheat purchase bill (PurchasePaddys.saveMaster, 31 values) and its print copy (select *).
-CREATE TABLE WheatMaster(BILL_NO number primary key, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Brokerage number, note1 Text, note2 Text, OtherCharge Text, OtherAmt Text, TRqty number, KhadLess number, Advance number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, BagLess number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, Bag number);
-CREATE TABLE WheatPrint(BILL_NO number, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Brokerage number, note1 Text, note2 Text, OtherCharge Text, OtherAmt Text, TRqty number, KhadLess number, Advance number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, BagLess number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, Bag number);
--- A wheat purchase return (PurchasePaddysRetu.saveMaster, 27 values: WheatMaster's first 27 columns).
-CREATE TABLE WheatMasterRetu(Return_NO number primary key, Return_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Brokerage number, note1 Text, note2 Text, OtherCharge Text, OtherAmt Text, TRqty number, KhadLess number, Advance number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, BagLess number, Baksis number);
-CREATE TABLE WheatPrintRetu(Return_NO number, Return_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Brokerage number, note1 Text, note2 Text, OtherCharge Text, OtherAmt Text, TRqty number, KhadLess number, Advance number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, BagLess number, Baksis number);
--- Items of a paddy/wheat receipt, bill or return (read only here; columns 1-6 as the bill print reads them).
+-- WheatMaster (31 values, PurchasePaddys.saveMaster) is under issue 6; WheatPrint is its print
+-- copy (select *). A return (PurchasePaddysRetu.saveMaster, 27 values) has WheatMaster's first 27.
+CREATE TABLE WheatPrint(BILL_NO number, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
+CREATE TABLE WheatMasterRetu(Return_NO number primary key, Return_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number);
+CREATE TABLE WheatPrintRetu(Return_NO number, Return_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number);
+-- Items of a paddy/wheat receipt, bill or return (nothing here writes them; columns 1-6 as the
+-- bill print reads them).
 CREATE TABLE PaddyItem(Receipt_NO number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, BaseQty number, MoisPercent number, MoisQty number, LessPerQtl number, LessQtl number, UnderPaddy Text, BILL_NO number, Return_NO number);
--- Payments against wheat bills (PayToPartyWheat.save, 7 values).
+-- Payments against wheat bills (PayToPartyWheat.save, 7 values) and the wheat party ledger
+-- print (15 values, PurchasePaddys.newPrint and DuePay).
 CREATE TABLE WheatMasterPay(BILL_NO number, Supplier Text, PayDate Text, PayAmt number, PayThrough Text, VNo number, Remark Text);
-CREATE TABLE BankItem(idno number, VNo number, ChequeNo Text, BankName Text, ChequeDate Text);
-CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
--- Report tables: the party ledger (15 values), dues, closing balances, and the summary rows.
 CREATE TABLE WheatLedgerPrint(vDate Text, Supplier Text, Address Text, Remark Text, vNo number, Vehicle Text, Qty number, Rate number, Debit number, Credit number, Balance number, Note1 Text, Note2 Text, Note3 Text, Note4 Text);
-CREATE TABLE DueRecePrint(Invoice Text, InvDate Text, Buyer Text, NetAmt number, RecAmt number, PendingAmt number, DueDate Text, OverDays Text, Period Text, Remark Text);
-CREATE TABLE LedgerBalance(LName Text, Debit number, Credit number, GName Text);
-CREATE TABLE SalePrint(Challan_Date Text, Buyer Text, NetAmt number, LessAmt number, Amount number, OtherChargeAmt number, OtherChargeAmt2 number, NetAmount number, BankDetails Text, Remark Text, BrandName Text);
--- Commodities (0 Commodity, 1 Rate, 2 OpeningQty, 3 OpeningDate) and running purchase contracts.
-CREATE TABLE Commo(Commodity Text primary key, Rate number, OpeningQty number, OpeningDate Text);
+-- Purchase contracts (sauda) that a bill's supplier runs: 0 SaudaNo, 6 Rate.
 CREATE TABLE SaudaPurchase(SaudaNo number, SaudaDate Text, ValidityDate Text, Party Text, Broker Text, Commodity Text, Rate number, Qty number, Status Text);
 
 -- Rice and bag purchases, mill work (issue 11)
+CREATE TABLE PurchaseRiceMasterRetu(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE PurchaseRiceItemRetu(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE PurchaseBagMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE PurchaseBagItem(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE MillWorkMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
+CREATE TABLE MillWorkItem(Challan number, WorkName Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
+CREATE TABLE MillWorkPrint(Challan number, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, WorkName Text, Bags number, Qty number, Rate number, Amount number, BrandName Text);
+CREATE TABLE MillWorkBng(WorkName Text primary key, Rate number);
+-- shared with other parts (defined here until their sections have them)
 
 -- Stock, bags and milling (issue 12)
 
