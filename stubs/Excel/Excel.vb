@@ -92,13 +92,14 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ' Adds Count new sheets (one where none is given) and returns the first of them.
+        ' Adds Count new sheets (one where none is given) before the first sheet (the active one
+        ' of a new workbook), as Excel does, and returns the first of them.
         Public Function Add(Optional ByVal Before As Object = Nothing, Optional ByVal After As Object = Nothing, Optional ByVal Count As Object = Nothing, Optional ByVal Type As Object = Nothing) As Worksheet
             Dim n As Integer = If(Count Is Nothing OrElse TypeOf Count Is System.Reflection.Missing, 1, CInt(Count))
             Dim first As Worksheet = Nothing
             For i As Integer = 1 To Math.Max(n, 1)
                 Dim sheet As New Worksheet(Me, "Sheet" & (List.Count + 1))
-                List.Add(sheet)
+                List.Insert(i - 1, sheet)
                 If first Is Nothing Then first = sheet
             Next
             Return first
