@@ -24,7 +24,7 @@ Public Class StockBagMillTests
             If tb <> "SaleMasterATTA" Then Execute("create table " & tb & "(Invoice number, Invoice_Date Text)")
             Execute("create table " & tb.Replace("Master", "Item") & "(Invoice number, Commodity Text, Bags number, Qty number, KgBag Text)")
         Next
-        Execute("create table WheatMasterRetu(Return_NO number, Return_Dat Text, Qty number)")
+        ' WheatMasterRetu is in the schema (wheat purchases, issue 10).
     End Sub
 
     Private Function Day(ByVal n As Integer) As String
