@@ -45,7 +45,7 @@ CREATE TABLE LedgerBalance(Lname Text, OpenDebit number, OpenCredit number, gNam
 CREATE TABLE BonusSalaryItem(vNo number, VDate Text, forMonth Text, PayFor Text, EName Text, Address Text, Amount number, Descrip Text);
 CREATE TABLE SalePrint(Challan number, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
 CREATE TABLE SaleMasterATTA(Invoice number primary key, Invoice_Date Text, Buyer Text, Vehicle Text, VNo number, Ledger Text, Discount number, TaxableAmt number, AmtAfterTax number, NetAmt number, TotalTax number, RoundOff number, Note1 Text, Note2 Text, SaudaNo Text, CGSTAmt number, SGSTAmt number);
-CREATE TABLE WheatMaster(BILL_NO number primary key, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
+CREATE TABLE WheatMaster(BILL_NO number primary key, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, Bag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
 
 -- Final accounts (issue 7)
 -- BSdisplay's hand lists (ledger, amount) and the saved balance sheet: BSpint's 84 columns are
@@ -99,13 +99,6 @@ CREATE TABLE SaudaSaleItem(SaudaNo number, Commodity Text, HSN Text, BagType Tex
 CREATE TABLE SaudaPurTemp(SaudaNo number, SaudaDate Text, ReceiveDate Text, ValidityDate Text, Seller Text, Commodity Text, SaudaQty number, ReceiveQty number, DueQuantity number, Broker Text, BroPerQtl number, SaudaRate number, SaudaBag number, CDRate number, Status Text, ReceiveBag number, DueBag number, SaudaAmount number, BrokerageAmt number, PurchaseAmt number, AmtAfterCD number, AmtPaid number, AmtDue number);
 CREATE TABLE SaudaSaleTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, ValidityDate Text, Buyer Text, Commodity Text, SaudaQty number, SaudaAmount number, Status Text, CDRate number, AmtAfterCD number, AmtReceive number, AmtDue number, DespatchQty number, DueQuantity number);
 CREATE TABLE SaudaSalTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, ValidityDate Text, Buyer Text, Broker Text, BroPerQtl number, Commodity Text, SaudaRate number, SaudaBag number, CDRate number, Status Text, DespatchBag number, DueBag number, BrokerageAmt number, SaleAmt number, AmtAfterCD number, AmtReceive number, AmtDue number);
--- Shared with the wheat purchase and sale parts (defined here until their sections have them;
--- only the columns this part's SQL names): the payments against wheat bills (7 values as
--- PayToPartyWheat inserts them), the sale invoices' items (only the columns named here) and the
--- GST invoice masters (as SaleMasterATTA above).
--- The sauda dashboards sum WheatMaster's Bag column (the bags of a bill), which the WheatMaster
--- defined above lacks.
-ALTER TABLE WheatMaster ADD COLUMN Bag number;
 CREATE TABLE WheatMasterPay(BILL_NO number, Supplier Text, PayDate Text, PayAmt number, PayThrough Text, VNo number, Remark Text);
 CREATE TABLE SaleItemATTA(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
 CREATE TABLE SaleMasterATTAGST(Invoice number primary key, Invoice_Date Text, Buyer Text, Vehicle Text, VNo number, Ledger Text, Discount number, TaxableAmt number, AmtAfterTax number, NetAmt number, TotalTax number, RoundOff number, Note1 Text, Note2 Text, SaudaNo Text, CGSTAmt number, SGSTAmt number);
@@ -114,6 +107,19 @@ CREATE TABLE SaleMasterATTAGSTBoS(Invoice number primary key, Invoice_Date Text,
 CREATE TABLE SaleItemATTAGSTBoS(Invoice number, Commodity Text, Bags number, Qty number, Rate number);
 
 -- Wheat purchases (issue 10)
+-- WheatMaster (31 values, PurchasePaddys.saveMaster) is under issue 6; WheatPrint is its print
+-- copy (select *). A return (PurchasePaddysRetu.saveMaster, 27 values) has WheatMaster's first 27.
+CREATE TABLE WheatPrint(BILL_NO number, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, Bag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
+CREATE TABLE WheatMasterRetu(Return_NO number primary key, Return_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number);
+CREATE TABLE WheatPrintRetu(Return_NO number, Return_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number);
+-- Items of a paddy/wheat receipt, bill or return (nothing here writes them; columns 1-6 as the
+-- bill print reads them).
+CREATE TABLE PaddyItem(Receipt_NO number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, BaseQty number, MoisPercent number, MoisQty number, LessPerQtl number, LessQtl number, UnderPaddy Text, BILL_NO number, Return_NO number);
+-- Payments against wheat bills (PayToPartyWheat.save, 7 values) and the wheat party ledger
+-- print (15 values, PurchasePaddys.newPrint and DuePay).
+CREATE TABLE WheatLedgerPrint(vDate Text, Supplier Text, Address Text, Remark Text, vNo number, Vehicle Text, Qty number, Rate number, Debit number, Credit number, Balance number, Note1 Text, Note2 Text, Note3 Text, Note4 Text);
+-- Purchase contracts (sauda) that a bill's supplier runs: 0 SaudaNo, 6 Rate.
+CREATE TABLE SaudaPurchase(SaudaNo number, SaudaDate Text, ValidityDate Text, Party Text, Broker Text, Commodity Text, Rate number, Qty number, Status Text);
 
 -- Rice and bag purchases, mill work (issue 11)
 CREATE TABLE PurchaseRiceMasterRetu(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);

@@ -24,7 +24,6 @@ Public Class StockBagMillTests
             Execute("create table if not exists " & tb & "(Invoice number, Invoice_Date Text)")
             Execute("create table if not exists " & tb.Replace("Master", "Item") & "(Invoice number, Commodity Text, Bags number, Qty number, KgBag Text)")
         Next
-        Execute("create table if not exists WheatMasterRetu(Return_NO number, Return_Dat Text, Qty number)")
     End Sub
 
     Private Function Day(ByVal n As Integer) As String
