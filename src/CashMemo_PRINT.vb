@@ -65,4 +65,28 @@ Public Class CashMemo_PRINT
         End Try
     End Sub
 
+    ''' <summary>Original Copy: shows CRV1 alone.</summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        ShowCopy(CRV1)
+    End Sub
+
+    ''' <summary>Duplicate Copy: shows CRV2 alone.</summary>
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        ShowCopy(CRV2)
+    End Sub
+
+    ''' <summary>Triplicate Copy: shows CRV3 alone.</summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ShowCopy(CRV3)
+    End Sub
+
+    ''' <summary>The copy v is shown (brought to the front), the other two are hidden.</summary>
+    Private Sub ShowCopy(ByVal v As CrystalDecisions.Windows.Forms.CrystalReportViewer)
+        CRV1.Visible = v Is CRV1
+        CRV2.Visible = v Is CRV2
+        CRV3.Visible = v Is CRV3
+        v.BringToFront()
+        v.Refresh()
+    End Sub
+
 End Class

@@ -5,7 +5,7 @@ Imports Microsoft.Office.Interop
 Partial Public Class SaleOthers
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Try
             Type = "BillGst"
             If cn.State = ConnectionState.Closed Then cn.Open()
@@ -50,7 +50,7 @@ Partial Public Class SaleOthers
             cn.Close()
         End Try
     End Sub
-    Private Sub BillSumm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BillSumm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BillSumm.Click
         Try
             If cn.State = ConnectionState.Closed Then cn.Open()
             st = "delete from SalePrintATTA"
@@ -90,7 +90,7 @@ Partial Public Class SaleOthers
         L.updat.Visible = False
         L.Show()
     End Sub
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
 
         Try
             If cn.State = ConnectionState.Closed Then cn.Open()
@@ -125,13 +125,13 @@ Partial Public Class SaleOthers
         End Try
 
     End Sub
-    Private Sub sBag_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub sBag_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles sBag.Leave
 
     End Sub
-    Private Sub sBag_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub sBag_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles sBag.TextChanged
 
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             If cn.State = ConnectionState.Closed Then cn.Open()
             st = "delete from SalePrintATTA"
@@ -170,7 +170,7 @@ Partial Public Class SaleOthers
             cn.Close()
         End Try
     End Sub
-    Private Sub skgBag_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub skgBag_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sTy.SelectedIndexChanged
 
         If sTy.Text = "ATTA - 1 Kg Pkt" Then
             CGSTrat.Text = 0
@@ -182,7 +182,7 @@ Partial Public Class SaleOthers
 
 
     End Sub
-    Private Sub bNam_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub bNam_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bNam.TextChanged
         ' A typed buyer is copied into the ledger name, except for Direct Sale, which has no
         ' ledger of its own.
         If bNam.Text <> "Direct Sale" Then
@@ -190,7 +190,7 @@ Partial Public Class SaleOthers
         End If
     End Sub
     'Bill Due
-    Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
         Try
             Type = "BillDue"
@@ -303,7 +303,7 @@ Partial Public Class SaleOthers
             cn.Close()
         End Try
     End Sub
-    Private Sub newPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub newPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles newPrint.Click
         If bNam.Text = "" Then
             MsgBox("Empty Buyer.")
             Exit Sub
@@ -412,14 +412,14 @@ Partial Public Class SaleOthers
             cn.Close()
         End Try
     End Sub
-    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' The group box is hidden so that the item list shown by showItem is not covered.
         pur_gb1.Visible = False
         st = "select ii.*,Invoice_Date,Buyer,Vehicle,SaudaNo " & _
            " from SaleItemOthers ii,SaleMasterOthers mm where mm.Invoice=ii.Invoice  order by ii.Invoice"
         showItem(st)
     End Sub
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         pur_gb1.Visible = False
         st = "select ii.*,Invoice_Date,Buyer,Vehicle,SaudaNo " & _
            " from SaleItemOthers ii,SaleMasterOthers mm where mm.Invoice=ii.Invoice and" & _
@@ -427,7 +427,7 @@ Partial Public Class SaleOthers
            " order by ii.Invoice"
         showItem(st)
     End Sub
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         pur_gb1.Visible = False
         ' TotalTax<>0 limits the list to taxed bills within the date range.
         st = "select ii.*,Invoice_Date,Buyer,Vehicle,SaudaNo " & _

@@ -191,7 +191,7 @@ Partial Public Class SaleOthersAttaGSTBoS
     End Sub
 
     Private Sub sBag_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles sBag.Leave
-        st = "select  * from SaudaSale where SaudaNo=?"
+        st = "select  * from SaudaSaleItem where SaudaNo=?"
         adp = New OleDb.OleDbDataAdapter(st, cn)
         adp.SelectCommand.Parameters.AddWithValue("?", CDbl(sNo.Text))
         Dim dsB As New DataSet()
