@@ -185,8 +185,9 @@ Public Class SaleBook
     End Function
 
     ''' <summary>
-    ''' Saves the invoice head with its current totals (Save Invoice / Save Memo). The bran figures
-    ''' start at 0 (UpdateBran sets them); VNo stays 0 until the invoice is finalized.
+    ''' Saves the invoice head with its current totals (Save Invoice / Save Memo), then shows the item
+    ''' entry (pur_gb1). The bran figures start at 0 (UpdateBran sets them); VNo stays 0 until the
+    ''' invoice is finalized.
     ''' </summary>
     Public Sub saveMaster_Click(ByVal sender As Object, ByVal e As EventArgs)
         If C("cNo").Text.Trim = "" Or C("bNam").Text = "" Then
@@ -211,6 +212,7 @@ Public Class SaleBook
             cmd.Parameters.AddWithValue("?", C("crem").Text)
             cmd.ExecuteNonQuery()
             C("saveMaster").Visible = False
+            C("pur_gb1").Visible = True
             If Not C("cNo").Items.Contains(C("cNo").Text) Then C("cNo").Items.Add(C("cNo").Text)
             MsgBox(" Successfully Saved Invoice.")
         Catch ex As Exception
@@ -366,6 +368,7 @@ Public Class SaleBook
             C("foil").Text = m.Item("Oil").ToString
             C("ffa").Text = m.Item("FFA").ToString
             C("saveMaster").Visible = False
+            C("pur_gb1").Visible = True
             ShowItems()
         Catch ex As Exception
             MsgBox("  Database Read Error " & ex.ToString)
@@ -506,15 +509,12 @@ Public Class SaleBook
 
     ''' <summary>
     ''' Finalize: gives the saved invoice a voucher, writes its totals, payment and ledger into the
-    ''' head, debits the final amount to the paying ledger (Cash, the bank account's ledger for
-    ''' NEFT / RTGS, the buyer for Credit), credits each item's amount to its commodity's ledger,
+    ''' head, debits the final amount to the paying ledger lna (Cash, the bank account's ledger for
+    ''' NEFT / RTGS, the buyer for Credit; the forms without GST hide the radio buttons and take
+    ''' lna as picked), credits each item's amount to its commodity's ledger,
     ''' writes the BankItem row for NEFT / RTGS and takes the quantities out of stock.
     ''' </summary>
     Public Sub finalS_Click(ByVal sender As Object, ByVal e As EventArgs)
-        If PayMode() = "" Then
-            MsgBox("Cash/Credit Not Selected.")
-            Exit Sub
-        End If
         If Not MasterExists() Then
             MsgBox("Save Invoice first.")
             Exit Sub
