@@ -557,7 +557,7 @@ Public Class SaleBook
             Next
             cmd.ExecuteNonQuery()
 
-            Post(C("lna").Text, "Dr", C("bNam").Text, Val(C("fAmt").Text), 0)
+            Post(C("lna").Text, "Dr", di.Tables("cha").Rows(0).Item("Commodity").ToString, Val(C("fAmt").Text), 0)
             For Each it As DataRow In di.Tables("cha").Rows
                 Post(it.Item("Commodity").ToString, "Cr", C("lna").Text, 0, Val(it.Item("Amount").ToString))
                 Stock(it.Item("Commodity").ToString, C("cdat").Text, Val(it.Item("Qty").ToString))

@@ -1,0 +1,64 @@
+Imports System.Reflection
+
+''' <summary>What the sale tests share: ledgers, commodities, and entering an invoice as a user.</summary>
+Public Module SaleHelp
+    ''' <summary>The control of this name on form f.</summary>
+    Public Function Ctl(ByVal f As Form, ByVal n As String) As Object
+        Return f.Controls.Find(n, True)(0)
+    End Function
+
+    ''' <summary>Raises the control's event as the user's click or leaving the field does.</summary>
+    Public Sub Raise(ByVal c As Control, ByVal ev As String)
+        GetType(Control).GetMethod("On" & ev, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Double-clicks row i of the form's grid dg1.</summary>
+    Public Sub DoubleClickRow(ByVal f As Form, ByVal i As Integer)
+        Dim g As DataGridView = Ctl(f, "dg1")
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, New Object() {New DataGridViewCellEventArgs(0, i)})
+    End Sub
+
+    ''' <summary>The rows that the report window opened last shows (the window is closed).</summary>
+    Public Function ReportRows() As DataTable
+        Dim p As RepotPRINT = Application.OpenForms.OfType(Of RepotPRINT)().Last()
+        Dim t As DataTable = ViewerRows(p.CRV1)
+        p.Close()
+        Return t
+    End Function
+
+    ''' <summary>A ledger with its L table (the program makes these in LedgerEntry).</summary>
+    Public Sub AddLedger(ByVal id As Integer, ByVal name As String, Optional ByVal address As String = "", Optional ByVal openDr As Double = 0)
+        Execute("insert into Ledger values(" & id & ",'" & name & "','Sundry Debtors','Assets','','" & name & "','" & address & "','01-04-2025'," & openDr & ",0,'')")
+        Execute("create table L" & id & "(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text)")
+    End Sub
+
+    ''' <summary>A commodity: its Commo row, its ledger and its stock table.</summary>
+    Public Sub AddCommodity(ByVal id As Integer, ByVal name As String)
+        AddLedger(id, name)
+        Execute("insert into Commo values('" & name & "',0,0,'01-04-2025',0)")
+        Execute("create table stock" & name & "(SDate Text, Opening number, Received number, Delivered number, Closing number)")
+    End Sub
+
+    ''' <summary>Enters an item line: commodity, unit, bags (left), quantity, rate (left), Save Item.</summary>
+    Public Sub AddItem(ByVal f As Form, ByVal comm As String, ByVal unit As String, ByVal bags As Double, ByVal qty As Double, ByVal rate As Double)
+        Ctl(f, "comm").Text = comm
+        Ctl(f, "sTy").Text = unit
+        Ctl(f, "sBag").Text = bags
+        Raise(Ctl(f, "sBag"), "Leave")
+        If qty <> 0 Then Ctl(f, "sqt").Text = qty
+        Ctl(f, "srat").Text = rate
+        Raise(Ctl(f, "srat"), "Leave")
+        Raise(Ctl(f, "samt"), "Click")
+        Ctl(f, "bsave_1").PerformClick()
+    End Sub
+
+    ''' <summary>A new invoice for the buyer picked from the list, saved.</summary>
+    Public Sub NewInvoice(ByVal f As Form, ByVal buyer As String, ByVal dat As String)
+        Ctl(f, "new_inv").PerformClick()
+        Ctl(f, "cdat").Text = dat
+        Ctl(f, "bNam").SelectedItem = buyer
+        If buyer = "Direct Sale" Then Ctl(f, "bNam").Text = buyer
+        Ctl(f, "tno").Text = "WB01 1234"
+        Ctl(f, "saveMaster").PerformClick()
+    End Sub
+End Module
