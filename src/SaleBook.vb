@@ -306,7 +306,7 @@ Public Class SaleBook
     ''' <summary>
     ''' Shows the invoice's items in dg1 and recomputes the totals from them: stotAmt (sum of
     ''' amounts), totQ, net = stotAmt - discount, CGST/SGST at their rates, total tax, gross, round-off
-    ''' and the final amount.
+    ''' and the final amount; the invoice head keeps these totals.
     ''' </summary>
     Public Sub ShowItems()
         showItem("select * from " & ItemTable & " where " & KeyName & "=" & Val(C("cNo").Text))
@@ -320,6 +320,19 @@ Public Class SaleBook
         C("stotAmt").Text = Format(ta, "0.00")
         less_Leave(Nothing, Nothing)
         ttax_Click(Nothing, Nothing)
+        Try
+            If cn.State = ConnectionState.Closed Then cn.Open()
+            st = "update " & MasterTable & " set Discount=?,TaxableAmt=?,CGSTRate=?,CGSTAmt=?,SGSTRate=?,SGSTAmt=?,TotalTax=?,AmtAfterTax=?,RoundOff=?,NetAmt=? where " & KeyName & "=?"
+            cmd = New OleDbCommand(st, cn)
+            For Each n As String In New String() {"sless", "net", "CGSTrat", "CGSTamt", "SGSTrat", "SGSTamt", "ttax", "gtot", "rOff", "fAmt", "cNo"}
+                cmd.Parameters.AddWithValue("?", Val(C(n).Text))
+            Next
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            cn.Close()
+        End Try
     End Sub
 
     ''' <summary>Fills dg1 with the rows of the query ddd (the forms' lists call it).</summary>
@@ -545,16 +558,14 @@ Public Class SaleBook
             cmd.Parameters.AddWithValue("?", C("cdat").Text)
             cmd.ExecuteNonQuery()
 
-            st = "update " & MasterTable & " set VNo=?,Ledger=?,PayMode=?,BankName=?,AcNo=?,Discount=?,TaxableAmt=?,CGSTRate=?,CGSTAmt=?,SGSTRate=?,SGSTAmt=?,TotalTax=?,AmtAfterTax=?,RoundOff=?,NetAmt=? where " & KeyName & "=?"
+            st = "update " & MasterTable & " set VNo=?,Ledger=?,PayMode=?,BankName=?,AcNo=? where " & KeyName & "=?"
             cmd = New OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", CLng(C("vno").Text))
             cmd.Parameters.AddWithValue("?", C("lna").Text)
             cmd.Parameters.AddWithValue("?", PayMode())
             cmd.Parameters.AddWithValue("?", C("toBan").Text)
             cmd.Parameters.AddWithValue("?", C("toAcno").Text)
-            For Each n As String In New String() {"sless", "net", "CGSTrat", "CGSTamt", "SGSTrat", "SGSTamt", "ttax", "gtot", "rOff", "fAmt", "cNo"}
-                cmd.Parameters.AddWithValue("?", Val(C(n).Text))
-            Next
+            cmd.Parameters.AddWithValue("?", Val(C("cNo").Text))
             cmd.ExecuteNonQuery()
 
             Post(C("lna").Text, "Dr", di.Tables("cha").Rows(0).Item("Commodity").ToString, Val(C("fAmt").Text), 0)

@@ -39,14 +39,14 @@ Public Module SaleHelp
         Execute("create table stock" & name & "(SDate Text, Opening number, Received number, Delivered number, Closing number)")
     End Sub
 
-    ''' <summary>Enters an item line: commodity, unit, bags (left), quantity, rate (left), Save Item.</summary>
+    ''' <summary>Enters an item line: commodity, unit, bags (left), quantity and rate (left; 0 keeps what the form gave), Save Item.</summary>
     Public Sub AddItem(ByVal f As Form, ByVal comm As String, ByVal unit As String, ByVal bags As Double, ByVal qty As Double, ByVal rate As Double)
         Ctl(f, "comm").Text = comm
         Ctl(f, "sTy").Text = unit
         Ctl(f, "sBag").Text = bags
         Raise(Ctl(f, "sBag"), "Leave")
         If qty <> 0 Then Ctl(f, "sqt").Text = qty
-        Ctl(f, "srat").Text = rate
+        If rate <> 0 Then Ctl(f, "srat").Text = rate
         Raise(Ctl(f, "srat"), "Leave")
         Raise(Ctl(f, "samt"), "Click")
         Ctl(f, "bsave_1").PerformClick()
