@@ -12,7 +12,10 @@ Imports System.Data.OleDb
 '''   ItemTable    e.g. SaleItemATTA (Invoice, Commodity, HSN, KgBag, Bags, Qty, Rate, Amount, BatchNo)
 '''   PrintTable   the scratch table of the form's bill prints (SalePrintATTA / SalePrintATTAGST)
 '''   KeyName, DateName  the master's number and date columns (Invoice, Invoice_Date; a return form
-'''                uses ReturnNo, Return_Date)
+'''                uses ReturnNo, Return_Date, its master keeping the sale masters' column order)
+''' Finalize debits the paying ledger lna and credits each item's commodity ledger in the L tables,
+''' writes Voucher (and BankItem for NEFT / RTGS) and adds each quantity to Delivered in
+''' stock&lt;Commodity&gt;; a return form sets VoucherType and would post the other way round.
 ''' A form then joins the shared handlers it has no method for: JoinRecord (new, save, items,
 ''' browse, delete, finalize, lists: every sale form), JoinCalc (the amount and bank handlers that
 ''' SaleOthersAttaGSTBoS.3.vb has), JoinForm (new/close/export), JoinPrints (bill prints), or one
@@ -93,7 +96,8 @@ Public Class SaleBook
         Join("dgSum", "Click", AddressOf dgSum_Click)
         Join("srat", "Leave", AddressOf amt_Click)
         Join("totPeri", "Click", AddressOf totPeri_Click)
-        Join("Button2", "Click", AddressOf totPeri_Click)
+        Join("Button2", "Click", AddressOf Button2_Click)
+        Join("tno", "Click", AddressOf tno_Click)
         Join("totSeller", "Click", AddressOf totSeller_Click)
         Join("totType", "Click", AddressOf totType_Click)
     End Sub
@@ -139,8 +143,10 @@ Public Class SaleBook
         Join("exp_excel", "Click", AddressOf exp_excel_Click)
     End Sub
 
-    ''' <summary>Bill prints, bag quantity and buyer pick, for a form without its own.</summary>
+    ''' <summary>Bill prints, bag quantity, buyer pick and Create Ledger, for a form without its own.</summary>
     Public Sub JoinPrints()
+        Join("Button5", "Click", AddressOf Button5_Click)
+        Join("creaSunCr", "Click", AddressOf Button5_Click)
         Join("Button6", "Click", AddressOf Button6_Click)
         Join("BillSumm", "Click", AddressOf BillSumm_Click)
         Join("Button7", "Click", AddressOf Button7_Click)
@@ -628,6 +634,29 @@ Public Class SaleBook
     ''' <summary>Items sold in the period (Total Sale in the Period / All Memo).</summary>
     Public Sub totPeri_Click(ByVal sender As Object, ByVal e As EventArgs)
         showItem(ListQuery(""))
+    End Sub
+
+    ''' <summary>All Memo: the items of every invoice.</summary>
+    Public Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs)
+        C("pur_gb1").Visible = False
+        showItem("select ii.*," & DateName & ",Buyer,Vehicle,SaudaNo from " & ItemTable & " ii," & MasterTable & " mm where mm." & KeyName & "=ii." & KeyName & " order by ii." & KeyName)
+    End Sub
+
+    ''' <summary>The vehicle list: the vehicles of the saved invoices.</summary>
+    Public Sub tno_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim t As String = C("tno").Text
+        FillList("tno", "select distinct Vehicle from " & MasterTable & " order by 1")
+        C("tno").Text = t
+    End Sub
+
+    ''' <summary>Create Ledger: the buyer's ledger under Sundry Debtors in LedgerEntry.</summary>
+    Public Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim L As New LedgerEntry
+        L.rIn.Checked = True
+        L.leg.Text = C("bNam").Text
+        L.grp.Text = "Sundry Debtors"
+        L.updat.Visible = False
+        L.Show()
     End Sub
 
     ''' <summary>Items sold in the period to the buyer in bNam.</summary>

@@ -80,7 +80,7 @@ Partial Public Class SaleOthers
             cn.Close()
         End Try
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click, creaSunCr.Click
         ' This opens a ledger entry form preset as a Sundry Debtors receipt in the buyer's name.
         ' Its updat button is hidden so that the form only adds a new ledger.
         Dim L As New LedgerEntry

@@ -84,7 +84,7 @@ Partial Public Class SaleOthersAttaComp
         End Try
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click, creaSunCr.Click
         ' Opens ledger entry for the typed buyer under Sundry Debtors. The update button is hidden
         ' there.
         Dim f As New LedgerEntry

@@ -126,7 +126,7 @@ Partial Public Class SaleOthersAttaGST
         End Try
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click, creaSunCr.Click
         Dim obj As New LedgerEntry
         obj.rIn.Checked = True
         obj.leg.Text = bNam.Text

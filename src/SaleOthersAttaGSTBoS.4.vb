@@ -143,7 +143,7 @@ Partial Public Class SaleOthersAttaGSTBoS
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click, creaSunCr.Click
         ' This opens the selected buyer's ledger under Sundry Debtors with the update button
         ' hidden.
         Dim z As New LedgerEntry
