@@ -15,7 +15,7 @@ Imports System.Data.OleDb
 '''                uses ReturnNo, Return_Date, its master keeping the sale masters' column order)
 ''' Finalize debits the paying ledger lna and credits each item's commodity ledger in the L tables,
 ''' writes Voucher (and BankItem for NEFT / RTGS) and adds each quantity to Delivered in
-''' stock&lt;Commodity&gt;; a return form sets VoucherType and would post the other way round.
+''' stock&lt;Commodity&gt;; a return form sets VoucherType and ReturnPosting for the other way round.
 ''' A form then joins the shared handlers it has no method for: JoinRecord (new, save, items,
 ''' browse, delete, finalize, lists: every sale form), JoinCalc (the amount and bank handlers that
 ''' SaleOthersAttaGSTBoS.3.vb has), JoinForm (new/close/export), JoinPrints (bill prints), or one
@@ -31,6 +31,9 @@ Public Class SaleBook
     Public DateName As String = "Invoice_Date"
     ' The voucher type written into the L tables at finalize.
     Public VoucherType As String = "Sale"
+    ' True for a return: finalize credits the paying ledger, debits the commodities and gives the
+    ' quantities back to stock (cDELETE undoes either by voucher).
+    Public ReturnPosting As Boolean = False
 
     ''' <summary>Serves form f with its master, item and print tables; loads its lists.</summary>
     Public Sub New(ByVal f As Form, ByVal master As String, ByVal item As String, ByVal print As String)
@@ -440,7 +443,7 @@ Public Class SaleBook
                 DeletePosting(dm.Tables("cha").Rows(0).Item("Ledger").ToString, v)
                 For Each it As DataRow In di.Tables("cha").Rows
                     DeletePosting(it.Item("Commodity").ToString, v)
-                    Stock(it.Item("Commodity").ToString, dat, -Val(it.Item("Qty").ToString))
+                    Stock(it.Item("Commodity").ToString, dat, IIf(ReturnPosting, 1, -1) * Val(it.Item("Qty").ToString))
                 Next
                 Execute("delete from BankItem where VNo=?", v)
                 Execute("delete from Voucher where VNo=?", v)
@@ -574,10 +577,21 @@ Public Class SaleBook
             cmd.Parameters.AddWithValue("?", Val(C("cNo").Text))
             cmd.ExecuteNonQuery()
 
-            Post(C("lna").Text, "Dr", di.Tables("cha").Rows(0).Item("Commodity").ToString, Val(C("fAmt").Text), 0)
+            Dim amt As Double = Val(C("fAmt").Text)
+            If ReturnPosting Then
+                Post(C("lna").Text, "Cr", di.Tables("cha").Rows(0).Item("Commodity").ToString, 0, amt)
+            Else
+                Post(C("lna").Text, "Dr", di.Tables("cha").Rows(0).Item("Commodity").ToString, amt, 0)
+            End If
             For Each it As DataRow In di.Tables("cha").Rows
-                Post(it.Item("Commodity").ToString, "Cr", C("lna").Text, 0, Val(it.Item("Amount").ToString))
-                Stock(it.Item("Commodity").ToString, C("cdat").Text, Val(it.Item("Qty").ToString))
+                amt = Val(it.Item("Amount").ToString)
+                If ReturnPosting Then
+                    Post(it.Item("Commodity").ToString, "Dr", C("lna").Text, amt, 0)
+                    Stock(it.Item("Commodity").ToString, C("cdat").Text, -Val(it.Item("Qty").ToString))
+                Else
+                    Post(it.Item("Commodity").ToString, "Cr", C("lna").Text, 0, amt)
+                    Stock(it.Item("Commodity").ToString, C("cdat").Text, Val(it.Item("Qty").ToString))
+                End If
             Next
             If C("rd22").Checked Then
                 If cn.State = ConnectionState.Closed Then cn.Open()
