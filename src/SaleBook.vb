@@ -344,13 +344,14 @@ Public Class SaleBook
         End Try
     End Sub
 
-    ''' <summary>Fills dg1 with the rows of the query ddd (the forms' lists call it).</summary>
+    ''' <summary>Fills dg1 with the rows of the query ddd (the forms' lists call it); co counts them.</summary>
     Public Sub showItem(ByVal ddd As String)
         Try
             st = ddd
             adp = New OleDbDataAdapter(st, cn)
             dsDepo = New DataSet
             r = adp.Fill(dsDepo, "cha")
+            C("co").Text = r
             C("dg1").DataSource = dsDepo
             C("dg1").DataMember = "cha"
         Catch ex As Exception

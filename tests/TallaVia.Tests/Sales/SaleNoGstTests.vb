@@ -135,6 +135,7 @@ Public Class SaleNoGstTests
         f.dp2.Text = "05-01-2026"
         f.Button8.PerformClick()
         Assert.Equal(1, f.dg1.Rows.Count - 1)
+        Assert.Equal("1", f.co.Text)
         f.Button3.PerformClick()
         Assert.Equal(2, f.dg1.Rows.Count - 1)
         f.dp2.Text = "31-01-2026"
