@@ -182,6 +182,20 @@ Public Class SaleNoGstTests
     End Sub
 
     <Fact>
+    Public Sub AttaInvoicePrintsAsACashMemoWithoutGst()
+        Dim f = AttaInvoice()
+        f.Button1.PerformClick()
+        Dim memo As CashMemo_PRINT = Application.OpenForms.OfType(Of CashMemo_PRINT)().Last()
+        Dim rows = ViewerRows(memo.CRV1)
+        Assert.Equal(2, PrintFlag)
+        Assert.Equal(2, rows.Rows.Count)
+        Assert.Equal("INR Nineteen Thousand  Only.", rows.Rows(0)("Note1"))
+        Assert.Equal(f.LA1.Text & "0001", rows.Rows(1)("Note2"))
+        memo.Close()
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub SaleOthersPrintsTheInvoiceAndItsReports()
         AddCommodity(6, "WHEAT")
         Dim f As New SaleOthers
