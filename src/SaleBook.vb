@@ -3,11 +3,11 @@ Imports System.Data.OleDb
 ''' <summary>
 ''' What the sale forms share: SaleOthers, SaleOthersAtta, SaleOthersAttaComp, SaleOthersAttaGST and
 ''' SaleOthersAttaGSTBoS each make one in their Load handler (the return forms SaleOthersAttaRetu(GST)
-''' can as well: KeyName ReturnNo, DateName Return_Date). These
-''' forms carry the same controls under the same names (cNo, cdat, bNam, comm, sTy, sBag, sqt, srat,
-''' samt, dg1, stotAmt, sless, net, CGSTrat, ttax, gtot, rOff, fAmt, rd11/rd22/rd33, toBan, toAcno,
-''' lna, vno ...), so the code here finds a control by its name (C("cNo")) and works on the form's own
-''' tables, which the form names when it makes its SaleBook (New SaleBook(Me, master, item, print)):
+''' can as well: KeyName ReturnNo, DateName Return_Date). These forms carry the same controls under
+''' the same names (cNo, cdat, bNam, comm, sTy, sBag, sqt, srat, samt, dg1, stotAmt, sless, net,
+''' CGSTrat, ttax, gtot, rOff, fAmt, rd11/rd22/rd33, toBan, toAcno, lna, vno ...), so the code here
+''' finds a control by its name (C("cNo")) and works on the form's own tables, which the form names
+''' when it makes its SaleBook (New SaleBook(Me, master, item, print)):
 '''   MasterTable  e.g. SaleMasterATTA (one row per invoice, the columns of TallaVia.sql's sale masters)
 '''   ItemTable    e.g. SaleItemATTA (Invoice, Commodity, HSN, KgBag, Bags, Qty, Rate, Amount, BatchNo)
 '''   PrintTable   the scratch table of the form's bill prints (SalePrintATTA / SalePrintATTAGST)
