@@ -143,7 +143,7 @@ Partial Public Class SaleOthersAttaGSTBoS
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click, creaSunCr.Click
         ' This opens the selected buyer's ledger under Sundry Debtors with the update button
         ' hidden.
         Dim z As New LedgerEntry
@@ -191,7 +191,7 @@ Partial Public Class SaleOthersAttaGSTBoS
     End Sub
 
     Private Sub sBag_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles sBag.Leave
-        st = "select  * from SaudaSale where SaudaNo=?"
+        st = "select  * from SaudaSaleItem where SaudaNo=?"
         adp = New OleDb.OleDbDataAdapter(st, cn)
         adp.SelectCommand.Parameters.AddWithValue("?", CDbl(sNo.Text))
         Dim dsB As New DataSet()

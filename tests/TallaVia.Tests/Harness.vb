@@ -88,6 +88,20 @@ Public Module Harness
         raise.Invoke(grid, New Object() {New DataGridViewCellEventArgs(column, row)})
     End Sub
 
+    ''' <summary>A double click on the first cell of a grid row.</summary>
+    Public Sub DoubleClickRow(ByVal dg As DataGridView, ByVal row As Integer)
+        Dim m = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        m.Invoke(dg, New Object() {New DataGridViewCellEventArgs(0, row)})
+    End Sub
+
+    ''' <summary>The report window that a job opened, closed after its rows are read.</summary>
+    Public Function ReportRows() As DataTable
+        Dim f = Application.OpenForms.OfType(Of RepotPRINT)().Last()
+        Dim rows = ViewerRows(f.CRV1)
+        f.Close()
+        Return rows
+    End Function
+
     ''' <summary>The rows that a report viewer shows.</summary>
     Public Function ViewerRows(ByVal viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer) As DataTable
         Return CType(viewer.Grid.DataSource, DataTable)

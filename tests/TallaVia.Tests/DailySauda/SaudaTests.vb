@@ -72,7 +72,7 @@ Public Class SaudaTests
         f.comm.Text = "WHEAT" : f.sBag.Text = "50" : f.sqt.Text = "2500" : f.srat.Text = "30"
         f.bsave_1.PerformClick()
         Execute("insert into SaleMasterATTA(Invoice,Invoice_Date,Buyer,SaudaNo,NetAmt) values(1,'02-04-2025','Shyam Stores','1',30000)")
-        Execute("insert into SaleItemATTA values(1,'WHEAT',20,1000,30)")
+        Execute("insert into SaleItemATTA(Invoice,Commodity,Bags,Qty,Rate) values(1,'WHEAT',20,1000,30)")
         Execute("insert into SaleMasterATTARece values(1,'Shyam Stores','03-04-2025',10000,'Cash',7,'')")
         Execute("insert into L3 values(7,'03-04-2025','Dr','Cash','Receipt',0,10000,'')")
         f.cdisp.PerformClick()

@@ -15,12 +15,6 @@ Public Module RiceMemoSeed
         Return Query(sql).Rows(0)(0)
     End Function
 
-    ''' <summary>A double click on the first cell of a grid row.</summary>
-    Public Sub DoubleClickRow(ByVal dg As DataGridView, ByVal row As Integer)
-        Dim m = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        m.Invoke(dg, New Object() {New DataGridViewCellEventArgs(0, row)})
-    End Sub
-
     ''' <summary>The user leaves the box (its Leave event).</summary>
     Public Sub LeaveBox(ByVal c As Control)
         Dim m = GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

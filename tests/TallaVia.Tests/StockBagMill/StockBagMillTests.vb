@@ -37,7 +37,7 @@ Public Class StockBagMillTests
         Execute("insert into WheatMaster(BILL_NO,BILL_Dat,Qty,Amount) values(1,'" & Day(1) & "',400,10000)")
         Execute("insert into MillingMaster(BatchNo,SDate,WheatQty,WheatBag) values(1,'" & Day(2) & "',300,6)")
         Execute("insert into SaleMasterATTA(Invoice,Invoice_Date) values(1,'" & Day(2) & "')")
-        Execute("insert into SaleItemATTA values(1,'WHEAT',2,100,'')")
+        Execute("insert into SaleItemATTA(Invoice,Commodity,Bags,Qty,KgBag) values(1,'WHEAT',2,100,'')")
         Dim f As New stock
         f.Show()
         f.newLocaStock.PerformClick()

@@ -20,11 +20,4 @@ Public Module VoucherBooks
         Return CInt(Query(sql).Rows(0)(0))
     End Function
 
-    ''' <summary>The report window that a job opened, closed after its rows are read.</summary>
-    Public Function ReportRows() As DataTable
-        Dim f = Application.OpenForms.OfType(Of RepotPRINT)().Last()
-        Dim rows = ViewerRows(f.CRV1)
-        f.Close()
-        Return rows
-    End Function
 End Module
