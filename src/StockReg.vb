@@ -1214,7 +1214,7 @@ Public Class StockReg
                 st = "select BILL_Dat,sum(Qty) from WHEATMaster M where cdate(BILL_Dat)>=cdate('" & startDat & "') group by BILL_Dat order by cdate(BILL_Dat)"
 
             Else
-                st = "select Challan_Date,sum(Qty) from PurchaseRiceMaster mm,PurchaseRiceItem ii  where mm.Challan = ii.Challan and Commodity='" & SqlText(item) & "' and cdate(mm.Challan_Date)>=cdate('" & startDat & "') and cdate(mm.Challan_Date)<=cdate('" & dp.Text & "') group by Challan_Date order by cdate(Invoice_Date)"
+                st = "select Challan_Date,sum(Qty) from PurchaseRiceMaster mm,PurchaseRiceItem ii  where mm.Challan = ii.Challan and Commodity='" & SqlText(item) & "' and cdate(mm.Challan_Date)>=cdate('" & startDat & "') and cdate(mm.Challan_Date)<=cdate('" & dp.Text & "') group by Challan_Date order by cdate(Challan_Date)"
 
             End If
 
@@ -1252,9 +1252,9 @@ Public Class StockReg
                 If item.Contains("ATTA") Then
                     st = "select SDate,sum(ATTAQty) from MillingMaster where  cdate(SDate)>=cdate('" & startDat & "') group by SDate order by cdate(SDate)"
                 ElseIf item = "BHUSHI" Then
-                    st = "select  SDate,sum(BHUSHIQty) from MillingMaster where  cdate(SDate)>=cdate('" & startDat & "') group by SDate order by cdate(SDate)"
+                    st = "select  SDate,sum(BHUQty) from MillingMaster where  cdate(SDate)>=cdate('" & startDat & "') group by SDate order by cdate(SDate)"
                 ElseIf item = "REJECTION" Then
-                    st = "select SDate,sum(REJECTIONQty) from MillingMaster  where  cdate(SDate)>=cdate('" & startDat & "') group by SDate order by cdate(SDate)"
+                    st = "select SDate,sum(REJQty) from MillingMaster  where  cdate(SDate)>=cdate('" & startDat & "') group by SDate order by cdate(SDate)"
                 End If
 
                 adp = New OleDbDataAdapter(st, cn)

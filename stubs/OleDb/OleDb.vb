@@ -243,13 +243,15 @@ Namespace Global.System.Data.OleDb
 
         ' Access appends "insert into T select * from S" by column name; SQLite by position, all
         ' columns. So the target gets the source's column names: insert into T(a,b,..) select * ...
+        ' A select list of plain names (select a,b from S) names the target's columns likewise.
         Function NameColumns(ByVal sql As String, ByVal con As SqliteConnection) As String
-            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(sql, "^\s*insert\s+into\s+(\[?\w+\]?)\s+(select\s+\*\s+from\s+(\[?\w+\]?)(?!\w).*)$", Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline)
+            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(sql, "^\s*insert\s+into\s+(\[?\w+\]?)\s+(select\s+(\*|\w+(?:\s*,\s*\w+)*)\s+from\s+(\[?\w+\]?)(?!\w).*)$", Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline)
             If Not m.Success Then Return sql
+            If m.Groups(3).Value <> "*" Then Return "insert into " & m.Groups(1).Value & "(" & m.Groups(3).Value & ") " & m.Groups(2).Value
             Dim cols As New List(Of String)
             Dim wasClosed As Boolean = con.State = ConnectionState.Closed
             If wasClosed Then con.Open()
-            Using c As New SqliteCommand("pragma table_info(" & m.Groups(3).Value & ")", con), rd As SqliteDataReader = c.ExecuteReader()
+            Using c As New SqliteCommand("pragma table_info(" & m.Groups(4).Value & ")", con), rd As SqliteDataReader = c.ExecuteReader()
                 While rd.Read()
                     cols.Add(rd("name").ToString())
                 End While
