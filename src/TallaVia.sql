@@ -117,7 +117,9 @@ CREATE TABLE MillingItem(BatchNo number, PaddyName Text, Qty number, Bags number
 -- MutiaEntry (nothing opens it): work rates and the day-by-day work.
 CREATE TABLE Mutia(WorkName Text primary key, Rate number, RateDate Text);
 CREATE TABLE MutiaWork(WorkDate Text, WorkName Text, Rate number, Bags number, Amount number, Remark Text);
--- StockReg's sites: commodity openings per site, purchases, transfers, issues and shortages.
+-- StockReg's sites: commodity openings per site (createStockFile reads 2 OpeningQty, 3 the start
+-- date), purchases, transfers, issues and shortages (read by name; no form of the first commit
+-- writes them). Stock<Site>_<Item> (13 columns) and its Temp (17) are made at run time.
 CREATE TABLE CommoLocation(Commodity Text, SiteName Text, OpeningQty number, OpeningDate Text);
 CREATE TABLE PurchaseItemPost(Purchase_Date Text, Commodity Text, SiteName Text, Qty number);
 CREATE TABLE SiteToSiteMaster(Id number primary key, TransferDate Text, FromSite Text, ToSite Text);
