@@ -9,7 +9,9 @@ Public Class BankDeposit
 
     Public Sub New()
         MyBase.New()
-        Panel3.Visible = False
+        For Each c As Control In New Control() {cNo, cNoDue, cdat, dueAmt, Label31, Label32, Label34, Label45}
+            c.Visible = False
+        Next
         Me.Text = "Receive into Bank"
     End Sub
 
