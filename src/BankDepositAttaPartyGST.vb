@@ -890,7 +890,8 @@ Public Class BankDepositAttaPartyGST
     End Sub
 
     ''' <summary>
-    ''' Due amount is column 21 of the invoice minus the summed receipts. With no receipts the sum
+    ''' Due amount is the invoice's NetAmt (the amount recFrom's due list compares the receipts with)
+    ''' minus the summed receipts. With no receipts the sum
     ''' is Null and counts as 0. For example, 11800 − 5000 gives 6800.00.
     ''' </summary>
     Private Sub cNoDue_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cNoDue.SelectedIndexChanged
@@ -902,7 +903,7 @@ Public Class BankDepositAttaPartyGST
         r = adp.Fill(ds, "cha")
         ' Column 1 of the invoice row is taken as the invoice date.
         cdat.Text = ds.Tables("cha").Rows(0).Item(1).ToString
-        Dim tax As Double = ds.Tables("cha").Rows(0).Item(21).ToString
+        Dim tax As Double = ds.Tables("cha").Rows(0).Item("NetAmt").ToString
         st = "select sum(ReceAmt) from " & receTable & " where Invoice=?"
         adp = New OleDb.OleDbDataAdapter(st, cn)
         adp.SelectCommand.Parameters.AddWithValue("?", Val(cNoDue.Text))

@@ -48,9 +48,14 @@ Public Class SaleBook
     Public Shared ReadOnly PackTypes() As String = {"ATTA - 1 Kg", "ATTA - 5 Kg", "ATTA - Jhola Bag 5 Kg", "ATTA - PP Jhola Bag 5 Kg", "ATTA - Jhola Pkt 5 Kg", "ATTA - PP Jhola Pkt 5 Kg", "ATTA - 10 Kg", "ATTA - 26 Kg", "ATTA - 50 Kg", "ATTA - 1 Kg Pkt", "ATTA - 25 Kg PP BAG CONTAINEER 1X25", "ATTA - 25 Kg PP BAG CONTAINEER 5X5", "ATTA - 50 Kg Jhola BAG CONTAINEER 5X10", "BHUSHI - 40 Kg", "REJECTION - 30 Kg", "BROKEN_WHEAT - 40 Kg"}
     Public Shared ReadOnly PackKg() As Double = {25, 25, 50, 50, 5, 5, 10, 26, 50, 1, 25, 25, 50, 40, 30, 40}
 
-    ''' <summary>The form's control of this name (searched in all panels).</summary>
+    ''' <summary>
+    ''' The form's control of this name (searched in all panels); a field the form lacks (the return
+    ''' forms have no sauda number sNo) is a blank text box of its own.
+    ''' </summary>
     Public Function C(ByVal n As String) As Object
-        Return F.Controls.Find(n, True)(0)
+        Dim a() As Control = F.Controls.Find(n, True)
+        If a.Length = 0 Then Return New TextBox
+        Return a(0)
     End Function
 
     ''' <summary>Adds handler h to the event ev (Click, Leave, TextChanged ...) of control n.</summary>
@@ -793,7 +798,8 @@ Public Class SaleBook
             Exit Sub
         End If
         Dim names() As String = {"cNo", "comm", "hsn", "sTy", "sBag", "sqt", "srat", "samt"}
-        For i As Integer = 0 To 7
+        ' A return form lists the original invoice's items (Invoice first): its own number stays.
+        For i As Integer = IIf(g.Columns(0).Name = KeyName, 0, 1) To 7
             C(names(i)).Text = g.Rows(e.RowIndex).Cells(i).Value.ToString
         Next
     End Sub

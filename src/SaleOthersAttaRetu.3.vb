@@ -15,13 +15,13 @@ Partial Public Class SaleOthersAttaRetu
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 
-            st = "update SalePrintATTA  set Note1='" & dp1.Text & "  To  " & dp2.Text & "',Note2='" & LA1.Text & "'&Format(ReturnNo,'0000')"
+            st = "update SalePrintATTA  set Note1='" & dp1.Text & "  To  " & dp2.Text & "',Note2='" & LA1.Text & "'&Format(Invoice,'0000')"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
             st = "delete from SalePrintATTA where CGSTAmt=0 and SGSTAmt=0"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            st = "Select * from SalePrintATTA order by ReturnNo"
+            st = "Select * from SalePrintATTA order by Invoice"
             stPrint = st
             Dim RepotPRINT As New RepotPRINT()
             RepotPRINT.Show()
@@ -45,11 +45,11 @@ Partial Public Class SaleOthersAttaRetu
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 
-            st = "update SalePrintATTA  set Note1='" & dp1.Text & "  To  " & dp2.Text & "',Note2='" & LA1.Text & "'&Format(ReturnNo,'0000')"
+            st = "update SalePrintATTA  set Note1='" & dp1.Text & "  To  " & dp2.Text & "',Note2='" & LA1.Text & "'&Format(Invoice,'0000')"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
             Type = "BillSumm"
-            st = "Select * from SalePrintATTA order by ReturnNo"
+            st = "Select * from SalePrintATTA order by Invoice"
             stPrint = st
             Dim RepotPRINT As New RepotPRINT()
             RepotPRINT.Show()
@@ -61,11 +61,11 @@ Partial Public Class SaleOthersAttaRetu
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click, creaSunCr.Click
         Dim LedgerEntry As New LedgerEntry
         LedgerEntry.rIn.Checked = True
         LedgerEntry.leg.Text = bNam.Text
-        LedgerEntry.grp.Text = "Sundry Detors"
+        LedgerEntry.grp.Text = "Sundry Debtors"
         LedgerEntry.updat.Visible = False
         LedgerEntry.Show()
     End Sub
@@ -234,28 +234,29 @@ Partial Public Class SaleOthersAttaRetu
                 MsgBox(" Invalid Invoice No.")
                 Exit Sub
             End If
+            ' The invoice head by position in the sale masters' layout (TallaVia.sql).
             cdat1.Text = ds7.Tables("cha").Rows(0).Item(1).ToString
             bNam.Text = ds7.Tables("cha").Rows(0).Item(2).ToString
             bAdd.Text = ds7.Tables("cha").Rows(0).Item(3).ToString
             state.Text = ds7.Tables("cha").Rows(0).Item(4).ToString
             code.Text = ds7.Tables("cha").Rows(0).Item(5).ToString
             gstNo.Text = ds7.Tables("cha").Rows(0).Item(6).ToString
-            tmod.Text = ds7.Tables("cha").Rows(0).Item(7).ToString
-            tno.Text = ds7.Tables("cha").Rows(0).Item(8).ToString
-            supDat.Text = ds7.Tables("cha").Rows(0).Item(9).ToString
-            supPla.Text = ds7.Tables("cha").Rows(0).Item(10).ToString
-            shipTo.Text = ds7.Tables("cha").Rows(0).Item(11).ToString
-            sless.Text = ds7.Tables("cha").Rows(0).Item(12).ToString
-            net.Text = ds7.Tables("cha").Rows(0).Item(13).ToString
-            CGSTrat.Text = ds7.Tables("cha").Rows(0).Item(14).ToString
-            CGSTamt.Text = ds7.Tables("cha").Rows(0).Item(15).ToString
-            SGSTrat.Text = ds7.Tables("cha").Rows(0).Item(16).ToString
-            SGSTamt.Text = ds7.Tables("cha").Rows(0).Item(17).ToString
-            ttax.Text = ds7.Tables("cha").Rows(0).Item(18).ToString
-            gtot.Text = ds7.Tables("cha").Rows(0).Item(19).ToString
-            rOff.Text = ds7.Tables("cha").Rows(0).Item(20).ToString
-            fAmt.Text = ds7.Tables("cha").Rows(0).Item(21).ToString
-            lna.Text = ds7.Tables("cha").Rows(0).Item(26).ToString
+            tmod.Text = ds7.Tables("cha").Rows(0).Item(10).ToString
+            tno.Text = ds7.Tables("cha").Rows(0).Item(7).ToString
+            supDat.Text = ds7.Tables("cha").Rows(0).Item(11).ToString
+            supPla.Text = ds7.Tables("cha").Rows(0).Item(12).ToString
+            shipTo.Text = ds7.Tables("cha").Rows(0).Item(13).ToString
+            sless.Text = ds7.Tables("cha").Rows(0).Item(18).ToString
+            net.Text = ds7.Tables("cha").Rows(0).Item(19).ToString
+            CGSTrat.Text = ds7.Tables("cha").Rows(0).Item(20).ToString
+            CGSTamt.Text = ds7.Tables("cha").Rows(0).Item(21).ToString
+            SGSTrat.Text = ds7.Tables("cha").Rows(0).Item(22).ToString
+            SGSTamt.Text = ds7.Tables("cha").Rows(0).Item(23).ToString
+            ttax.Text = ds7.Tables("cha").Rows(0).Item(24).ToString
+            gtot.Text = ds7.Tables("cha").Rows(0).Item(25).ToString
+            rOff.Text = ds7.Tables("cha").Rows(0).Item(26).ToString
+            fAmt.Text = ds7.Tables("cha").Rows(0).Item(27).ToString
+            lna.Text = ds7.Tables("cha").Rows(0).Item(9).ToString
             If bNam.Text = "Direct Sale" And lna.Text <> "Cash" Then
                 rd22.Checked = True
                 LA1.Text = "CS" + fy

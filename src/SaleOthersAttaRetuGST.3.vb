@@ -15,13 +15,13 @@ Partial Public Class SaleOthersAttaRetuGST
             st = "insert into SalePrintATTA select *,Note1 as Commodity, Note1 as HSN, Note1 as KgBag, Discount as Bag, Discount as Qty, Discount as Rate, Discount as Amount, Note1 as BatchNo from SaleMasterATTARetuGST where  cdate(Return_Date) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "')"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            st = "update SalePrintATTA  set Note1='" & dp1.Text & "  To  " & dp2.Text & "',Note2='" & LA1.Text & "'&Format(ReturnNo,'0000')"
+            st = "update SalePrintATTA  set Note1='" & dp1.Text & "  To  " & dp2.Text & "',Note2='" & LA1.Text & "'&Format(Invoice,'0000')"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
             st = "delete from SalePrintATTA where CGSTAmt=0 and SGSTAmt=0"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            st = "Select * from SalePrintATTA order by ReturnNo"
+            st = "Select * from SalePrintATTA order by Invoice"
             stPrint = st
             Dim cr As New RepotPRINT()
             cr.Show()
@@ -46,12 +46,12 @@ Partial Public Class SaleOthersAttaRetuGST
             st = "insert into SalePrintATTA select *,Note1 as Commodity, Note1 as HSN, Note1 as KgBag, Discount as Bag, Discount as Qty, Discount as Rate, Discount as Amount, Note1 as BatchNo from SaleMasterATTARetuGST where  cdate(Return_Date) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "')"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            st = "update SalePrintATTA  set Note1='" & dp1.Text & "  To  " & dp2.Text & "',Note2='" & LA1.Text & "'&Format(ReturnNo,'0000')"
+            st = "update SalePrintATTA  set Note1='" & dp1.Text & "  To  " & dp2.Text & "',Note2='" & LA1.Text & "'&Format(Invoice,'0000')"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 
             Type = "BillSumm"
-            st = "Select * from SalePrintATTA order by ReturnNo"
+            st = "Select * from SalePrintATTA order by Invoice"
             stPrint = st
             Dim cr As New RepotPRINT()
             cr.Show()
@@ -64,11 +64,11 @@ Partial Public Class SaleOthersAttaRetuGST
         End Try
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click, creaSunCr.Click
         Dim ld As New LedgerEntry()
         ld.rIn.Checked = True
         ld.leg.Text = bNam.Text
-        ld.grp.Text = "Sundry Detors"
+        ld.grp.Text = "Sundry Debtors"
         ld.updat.Visible = False
         ld.Show()
 
@@ -253,28 +253,29 @@ Partial Public Class SaleOthersAttaRetuGST
                 MsgBox(" Invalid Invoice No.")
                 Exit Sub
             End If
+            ' The invoice head by position in the sale masters' layout (TallaVia.sql).
             cdat1.Text = ds.Tables("cha").Rows(0).Item(1).ToString
             bNam.Text = ds.Tables("cha").Rows(0).Item(2).ToString
             bAdd.Text = ds.Tables("cha").Rows(0).Item(3).ToString
             state.Text = ds.Tables("cha").Rows(0).Item(4).ToString
             code.Text = ds.Tables("cha").Rows(0).Item(5).ToString
             gstNo.Text = ds.Tables("cha").Rows(0).Item(6).ToString
-            tmod.Text = ds.Tables("cha").Rows(0).Item(7).ToString
-            tno.Text = ds.Tables("cha").Rows(0).Item(8).ToString
-            supDat.Text = ds.Tables("cha").Rows(0).Item(9).ToString
-            supPla.Text = ds.Tables("cha").Rows(0).Item(10).ToString
-            shipTo.Text = ds.Tables("cha").Rows(0).Item(11).ToString
-            sless.Text = ds.Tables("cha").Rows(0).Item(12).ToString
-            net.Text = ds.Tables("cha").Rows(0).Item(13).ToString
-            CGSTrat.Text = ds.Tables("cha").Rows(0).Item(14).ToString
-            CGSTamt.Text = ds.Tables("cha").Rows(0).Item(15).ToString
-            SGSTrat.Text = ds.Tables("cha").Rows(0).Item(16).ToString
-            SGSTamt.Text = ds.Tables("cha").Rows(0).Item(17).ToString
-            ttax.Text = ds.Tables("cha").Rows(0).Item(18).ToString
-            gtot.Text = ds.Tables("cha").Rows(0).Item(19).ToString
-            rOff.Text = ds.Tables("cha").Rows(0).Item(20).ToString
-            fAmt.Text = ds.Tables("cha").Rows(0).Item(21).ToString
-            lna.Text = ds.Tables("cha").Rows(0).Item(26).ToString
+            tmod.Text = ds.Tables("cha").Rows(0).Item(10).ToString
+            tno.Text = ds.Tables("cha").Rows(0).Item(7).ToString
+            supDat.Text = ds.Tables("cha").Rows(0).Item(11).ToString
+            supPla.Text = ds.Tables("cha").Rows(0).Item(12).ToString
+            shipTo.Text = ds.Tables("cha").Rows(0).Item(13).ToString
+            sless.Text = ds.Tables("cha").Rows(0).Item(18).ToString
+            net.Text = ds.Tables("cha").Rows(0).Item(19).ToString
+            CGSTrat.Text = ds.Tables("cha").Rows(0).Item(20).ToString
+            CGSTamt.Text = ds.Tables("cha").Rows(0).Item(21).ToString
+            SGSTrat.Text = ds.Tables("cha").Rows(0).Item(22).ToString
+            SGSTamt.Text = ds.Tables("cha").Rows(0).Item(23).ToString
+            ttax.Text = ds.Tables("cha").Rows(0).Item(24).ToString
+            gtot.Text = ds.Tables("cha").Rows(0).Item(25).ToString
+            rOff.Text = ds.Tables("cha").Rows(0).Item(26).ToString
+            fAmt.Text = ds.Tables("cha").Rows(0).Item(27).ToString
+            lna.Text = ds.Tables("cha").Rows(0).Item(9).ToString
             If bNam.Text = "Direct Sale" And Not (lna.Text = "Cash") Then
                 rd22.Checked = True
                 LA1.Text = "CS" + fy
@@ -307,7 +308,7 @@ Partial Public Class SaleOthersAttaRetuGST
                 End If
 
             End If
-            st = "select  * from SaleItemATTA where Invoice=" & ds.Tables("cha").Rows(0).Item("Invoice").ToString
+            st = "select  * from SaleItemATTAGST where Invoice=" & ds.Tables("cha").Rows(0).Item("Invoice").ToString
             showItem(st)
         Catch ex As Exception
             MsgBox(" Selection Error" + ex.ToString)

@@ -16,10 +16,6 @@ Public Class StockBagMillTests
 
     ''' <summary>The sale and return tables that the rebuild reads (their parts define them in full).</summary>
     Private Sub SaleTables()
-        For Each tb As String In {"SaleMasterATTARetu", "SaleMasterATTARetuGST"}
-            Execute("create table if not exists " & tb & "(ReturnNo number, Return_Date Text)")
-            Execute("create table if not exists " & tb.Replace("Master", "Item") & "(ReturnNo number, Commodity Text, Bags number, Qty number)")
-        Next
         For Each tb As String In {"SaleMasterATTA", "SaleMasterOthers", "SaleMasterATTAGST", "SaleMasterATTAGSTBoS", "SaleMasterATTAComp"}
             Execute("create table if not exists " & tb & "(Invoice number, Invoice_Date Text)")
             Execute("create table if not exists " & tb.Replace("Master", "Item") & "(Invoice number, Commodity Text, Bags number, Qty number, KgBag Text)")
