@@ -2,8 +2,8 @@ Imports System.Data.OleDb
 
 ''' <summary>
 ''' What the sale forms share: SaleOthers, SaleOthersAtta, SaleOthersAttaComp, SaleOthersAttaGST and
-''' SaleOthersAttaGSTBoS each make one in their Load handler (the return forms SaleOthersAttaRetu(GST)
-''' can as well: KeyName ReturnNo, DateName Return_Date). These forms carry the same controls under
+''' SaleOthersAttaGSTBoS each make one in their Load handler (so do the return forms
+''' SaleOthersAttaRetu(GST): KeyName ReturnNo, DateName Return_Date, ReturnPosting). These forms carry the same controls under
 ''' the same names (cNo, cdat, bNam, comm, sTy, sBag, sqt, srat, samt, dg1, stotAmt, sless, net,
 ''' CGSTrat, ttax, gtot, rOff, fAmt, rd11/rd22/rd33, toBan, toAcno, lna, vno ...), so the code here
 ''' finds a control by its name (C("cNo")) and works on the form's own tables, which the form names

@@ -60,6 +60,8 @@ Public Class SaleReturnTests
         Dim f As New SaleOthersAttaRetu
         f.Show()
         Assert.Equal("1", f.cNo.Text)
+        f.saveMaster.PerformClick()
+        Assert.Contains(" Empty Buyer Name.", Messages)
         f.cNo1.SelectedItem = "1"
         f.Button3.PerformClick()
         Assert.Equal("Ram", f.bNam.Text)
