@@ -13,6 +13,10 @@ Public Class BankDeposit
             c.Visible = False
         Next
         Me.Text = "Receive into Bank"
+        tit.Text = Me.Text
+        Label2.Text = "Received From"
+        disp.Text = "Show Ledger"
+        Button1.Visible = False
     End Sub
 
     ''' <summary>Every ledger may pay in.</summary>

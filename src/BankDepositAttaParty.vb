@@ -10,5 +10,8 @@ Public Class BankDepositAttaParty
         saleTable = "SaleMasterATTA"
         receTable = "SaleMasterATTARece"
         Me.Text = "Receive Payment from ATTA Party"
+        tit.Text = Me.Text
+        Label2.Text = "Party Ledger"
+        disp.Text = "Show Party Ledger"
     End Sub
 End Class

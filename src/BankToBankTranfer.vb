@@ -10,6 +10,8 @@ Public Class BankToBankTranfer
         rd11.Visible = False
         rd22.Visible = False
         Me.Text = "Transfer between Own Bank Accounts"
+        tit.Text = Me.Text
+        Label2.Text = "From Account"
     End Sub
 
     ''' <summary>Only the bank account ledgers may pay.</summary>

@@ -10,6 +10,9 @@ Public Class CashWithdrawl
         rd11.Visible = False
         rd22.Visible = False
         Me.Text = "Cash Withdrawal from Bank"
+        tit.Text = Me.Text
+        Label2.Visible = False
+        recFrom.Visible = False
     End Sub
 
     Protected Overrides Sub save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
