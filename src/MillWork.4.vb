@@ -23,11 +23,7 @@ Partial Public Class MillWork
     End Sub
 
     Private Sub ckg_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles ckg.Leave
-        Try
-            qt.Text = CDbl(bag.Text) * CDbl(ckg.Text) / 100
-        Catch ex As Exception
-            MsgBox("Wrond Data Input.")
-        End Try
+        MemoQuantity(Me)
     End Sub
 
     Private Sub CGSTamt_Leave(sender As Object, e As EventArgs) Handles CGSTamt.Leave, less.Leave, net.Click
@@ -96,28 +92,14 @@ Partial Public Class MillWork
         If box Is OtherLess2 Then col = "OtherCharge2"
         If box Is OtherLess3 Then col = "OtherCharge3"
         Try
-            st = "select distinct " & col & " from MillWorkMaster order by 1"
-            adp = New OleDbDataAdapter(st, cn)
-            ds1 = New DataSet
-            r = adp.Fill(ds1, "cha")
-            box.Items.Clear()
-            For i As Integer = 0 To r - 1
-                box.Items.Add(ds1.Tables("cha").Rows(i)(0).ToString)
-            Next
+            MemoList(Me, "select distinct " & col & " from MillWorkMaster order by 1", 0, box.Name)
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub TyNa_Click(sender As Object, e As EventArgs) Handles TyNa.Click
         Try
-            st = "select distinct BrandName from MillWorkItem order by 1"
-            adp = New OleDbDataAdapter(st, cn)
-            ds1 = New DataSet
-            r = adp.Fill(ds1, "cha")
-            TyNa.Items.Clear()
-            For i As Integer = 0 To r - 1
-                TyNa.Items.Add(ds1.Tables("cha").Rows(i)(0).ToString)
-            Next
+            MemoList(Me, "select distinct BrandName from MillWorkItem order by 1", 0, "TyNa")
         Catch ex As Exception
         End Try
     End Sub
@@ -236,64 +218,19 @@ Partial Public Class MillWork
 
     ' Button1 [Load Ledgers] fills the agent list as a click on it does.
     Private Sub cBuy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cBuy.Click, Button1.Click
-        st = "select * from Ledger order by ucase(Lname)"
-        adp = New OleDbDataAdapter(st, cn)
-        ds1 = New DataSet
-        r = adp.Fill(ds1, "cha")
-        cBuy.Items.Clear()
-        For i As Integer = 0 To r - 1
-            cBuy.Items.Add(ds1.Tables("cha").Rows(i).Item(1).ToString())
-        Next i
+        MemoList(Me, "select * from Ledger order by ucase(Lname)", 1, "cBuy")
     End Sub
 
     Private Sub cBuy_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cBuy.SelectedIndexChanged
-        rd33.Checked = True
-        Try
-            st = "select * from Ledger where Lname=?"
-            adp = New OleDbDataAdapter(st, cn)
-            adp.SelectCommand.Parameters.AddWithValue("?", cBuy.Text)
-            ds1 = New DataSet
-            r = adp.Fill(ds1, "cha")
-            If r = 0 Then
-                MsgBox(" Invalid Buyer Data.")
-                cAdd.Text = ""
-                Exit Sub
-            End If
-            cAdd.Text = ds1.Tables("cha").Rows(0).Item(6).ToString()
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        End Try
+        MemoPartyAddress(Me)
     End Sub
 
     Private Sub comm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles comm.Click
-        st = "select WorkName from MillWorkBng"
-        adp = New OleDbDataAdapter(st, cn)
-        ds1 = New DataSet
-        r = adp.Fill(ds1, "cha")
-        comm.Items.Clear()
-        comm1.Items.Clear()
-        For i As Integer = 0 To r - 1
-            comm.Items.Add(ds1.Tables("cha").Rows(i).Item(0).ToString())
-            comm1.Items.Add(ds1.Tables("cha").Rows(i).Item(0).ToString())
-        Next i
+        MemoList(Me, "select WorkName from MillWorkBng", 0, "comm", "comm1")
     End Sub
 
     Private Sub comm_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles comm.SelectedIndexChanged
-        Try
-            st = "select * from MillWorkBng where WorkName=?"
-            adp = New OleDbDataAdapter(st, cn)
-            adp.SelectCommand.Parameters.AddWithValue("?", comm.Text)
-            ds1 = New DataSet
-            r = adp.Fill(ds1, "cha")
-            If Not r = 0 Then
-                rat.Text = ds1.Tables("cha").Rows(0).Item(1).ToString()
-                less.Text = "0"
-            Else
-                MsgBox("Invalid Work Name. Create New Labour Work.")
-            End If
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        End Try
+        MemoRate(Me, "select * from MillWorkBng where WorkName=?", "Invalid Work Name. Create New Labour Work.", "")
     End Sub
 
     ' New Labour Work: a work name and its unit rate for the work list.
@@ -331,216 +268,35 @@ Partial Public Class MillWork
     End Sub
 
     Private Sub rd11_Click(ByVal sender As Object, ByVal e As EventArgs) Handles rd11.Click
-        lna.Text = "Cash"
-        lnagrp.Text = "Cash & Bank Balances"
-        PanelBnk.Visible = False
-        cBuy.Text = "Direct Purchase"
+        MemoCash(Me)
     End Sub
 
     Private Sub rd22_Click(ByVal sender As Object, ByVal e As EventArgs) Handles rd22.Click
-        lna.Text = ""
-        PanelBnk.Visible = True
-        cBuy.Text = "Direct Purchase"
+        MemoBank(Me)
     End Sub
 
     Private Sub rd33_Click(ByVal sender As Object, ByVal e As EventArgs) Handles rd33.Click
-        vty.Text = "Journal"
-        lna.Text = ""
-        cBuy.Text = ""
-        PanelBnk.Enabled = False
+        MemoCredit(Me)
     End Sub
 
     Private Sub bsave_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bsave_1.Click
-        Dim l As Integer
-        If bag.Text = "" Or qt.Text = "" Or comm.Text = "" Or cBuy.Text = "" Or cNo.Text = "" Or lna.Text = "" Then
-            MsgBox(" Empty Data.")
-            Exit Sub
-        End If
-        Try
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "insert into MillWorkItem values(?,?,?,?,?,?,?,?,?,?,?,?,?)"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", CDbl(cNo.Text))
-            cmd.Parameters.AddWithValue("?", comm.Text)
-            cmd.Parameters.AddWithValue("?", CDbl(bag.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(ckg.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(qt.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(rat.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(amt.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(CGSTrat.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(lessRat.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(CGSTamt.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(less.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(net.Text))
-            cmd.Parameters.AddWithValue("?", TyNa.Text)
-            cmd.ExecuteNonQuery()
-            ' The work's ledger (the labour expense) is debited.
-            l = LedgerId(comm.Text)
-            If l = 0 Then
-                MsgBox(comm.Text & " Invalid Ledger. Create New Ledger.")
-                Exit Sub
-            End If
-            Try
-                Dim pName As String = cBuy.Text
-                If rd11.Checked = True Or rd22.Checked = True Then pName = lna.Text
-                st = "insert into L" & l & " values(?,?,'Cr',?,'Payment Journal',?,0,?)"
-                cmd = New OleDbCommand(st, cn)
-                cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
-                cmd.Parameters.AddWithValue("?", cdat.Text)
-                cmd.Parameters.AddWithValue("?", pName)
-                cmd.Parameters.AddWithValue("?", CDbl(net.Text))
-                cmd.Parameters.AddWithValue("?", crem.Text)
-                cmd.ExecuteNonQuery()
-            Catch ex As Exception
-            End Try
-            MsgBox(" Successfully Saved Data.")
-            showItem("select  * from MillWorkItem where Challan=" & CDbl(cNo.Text))
-        Catch ex As Exception
-            MsgBox("Challan Already Exist. Improper Data." & Environment.NewLine & ex.ToString)
-        Finally
-            cn.Close()
-        End Try
+        MemoSaveItem(Me, "MillWorkItem", "", "Payment Journal", "Payment Journal", AddressOf showItem)
     End Sub
 
     Private Sub delete_item_Click(ByVal sender As Object, ByVal e As EventArgs) Handles delete_item.Click
-        Try
-            If MessageBox.Show("Confirm Delete Item?", "Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question,
-                MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then
-                Exit Sub
-            End If
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "delete from MillWorkItem where Challan=? and WorkName=?  and BrandName=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", cNo.Text)
-            cmd.Parameters.AddWithValue("?", comm.Text)
-            cmd.Parameters.AddWithValue("?", TyNa.Text)
-            r = cmd.ExecuteNonQuery()
-            st = "delete from L" & LedgerId(comm.Text) & " where vNo=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", vno.Text)
-            cmd.ExecuteNonQuery()
-            showItem("select  * from MillWorkItem where Challan=" & Val(cNo.Text))
-        Catch ex As Exception
-            MsgBox("Improper Data. " & Environment.NewLine & ex.ToString)
-        Finally
-            cn.Close()
-        End Try
+        MemoDeleteItem(Me, "MillWorkItem", "WorkName", "", Sub() showItem("select  * from MillWorkItem where Challan=" & Val(cNo.Text)))
     End Sub
 
     Private Sub saveMaster_Click(ByVal sender As Object, ByVal e As EventArgs) Handles saveMaster.Click
-        If rd11.Checked = False And rd22.Checked = False And rd33.Checked = False Then
-            MsgBox(" Credit/Cash/Cheque Not Selected.")
-            Exit Sub
-        ElseIf cBuy.Text = "" Or cBuy.Text.Contains("<") Then
-            MsgBox(" Empty Agent Name.")
-            Exit Sub
-        End If
-        Try
-            If LedgerId(cBuy.Text) = 0 Then
-                cAdd.Text = ""
-                MsgBox("Agent is New One. At first Create its Ledger.")
-                Exit Sub
-            ElseIf cNo.Text.Trim = "" Then
-                MsgBox(" Empty Field Data.")
-                Exit Sub
-            End If
-            vno.Text = NewVoucher(cdat.Text)
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "INSERT INTO MillWorkMaster VALUES(?,?,?,?,?,?,?,?,?,?,?,?,'',0,'',0)"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", cNo.Text)
-            cmd.Parameters.AddWithValue("?", cdat.Text)
-            cmd.Parameters.AddWithValue("?", cBuy.Text.Trim)
-            cmd.Parameters.AddWithValue("?", cAdd.Text.Trim)
-            cmd.Parameters.AddWithValue("?", tno.Text.Trim)
-            cmd.Parameters.AddWithValue("?", crem.Text)
-            cmd.Parameters.AddWithValue("?", vno.Text)
-            cmd.Parameters.AddWithValue("?", OtherAmt1.Text)
-            cmd.Parameters.AddWithValue("?", net.Text)
-            cmd.Parameters.AddWithValue("?", OtherLess1.Text)
-            cmd.Parameters.AddWithValue("?", lna.Text)
-            cmd.Parameters.AddWithValue("?", invDetail.Text)
-            cmd.ExecuteNonQuery()
-            pur_gb1.Visible = True
-            saveMaster.Visible = False
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        Finally
-            cn.Close()
-        End Try
+        MemoSaveMaster(Me, "MillWorkMaster", "Agent")
     End Sub
 
     Private Sub updat_Click(ByVal sender As Object, ByVal e As EventArgs) Handles updat.Click
-        Try
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "update MillWorkMaster  set Challan_Date=?,Buyer=?,BuyerAddress=?,Vehicle=? where Challan=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", cdat.Text)
-            cmd.Parameters.AddWithValue("?", cBuy.Text)
-            cmd.Parameters.AddWithValue("?", cAdd.Text)
-            cmd.Parameters.AddWithValue("?", tno.Text)
-            cmd.Parameters.AddWithValue("?", cNo.Text)
-            cmd.ExecuteNonQuery()
-            pur_gb1.Visible = True
-            MsgBox(" Successfully Commodity Updated.")
-        Catch
-            MsgBox("Wrond Data Input.")
-        Finally
-            cn.Close()
-        End Try
+        MemoUpdate(Me, "MillWorkMaster")
     End Sub
 
     Private Sub finalS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles finalS.Click
-        Try
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "update MillWorkMaster set OtherChargeAmt=?,NetAmount=?,OtherCharge=?,Ledger=?,InvoiceDetails=?,OtherCharge2=?,OtherChargeAmt2=?,OtherCharge3=?,OtherChargeAmt3=? where Challan=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", OtherAmt1.Text)
-            cmd.Parameters.AddWithValue("?", fAmt.Text)
-            cmd.Parameters.AddWithValue("?", OtherLess1.Text)
-            cmd.Parameters.AddWithValue("?", lna.Text)
-            cmd.Parameters.AddWithValue("?", invDetail.Text)
-            cmd.Parameters.AddWithValue("?", OtherLess2.Text)
-            cmd.Parameters.AddWithValue("?", OtherAmt2.Text)
-            cmd.Parameters.AddWithValue("?", OtherLess3.Text)
-            cmd.Parameters.AddWithValue("?", OtherAmt3.Text)
-            cmd.Parameters.AddWithValue("?", cNo.Text)
-            cmd.ExecuteNonQuery()
-            ' Paid in cash or by bank: lna is credited; on credit: the agent.
-            Dim cha As Integer
-            Dim part As String = cBuy.Text
-            If rd11.Checked = True Or rd22.Checked = True Then
-                cha = LedgerId(lna.Text)
-            Else
-                cha = LedgerId(cBuy.Text)
-                part = comm.Text
-            End If
-            If cha = 0 Then
-                MsgBox(cBuy.Text & " Invalid Ledger. Create New Ledger.")
-                Exit Sub
-            End If
-            Try
-                st = "insert into L" & cha & " values(?,?,'Dr',?,'Payment Journal',0,?,?)"
-                cmd = New OleDbCommand(st, cn)
-                cmd.Parameters.AddWithValue("?", vno.Text)
-                cmd.Parameters.AddWithValue("?", cdat.Text)
-                cmd.Parameters.AddWithValue("?", part)
-                cmd.Parameters.AddWithValue("?", fAmt.Text)
-                cmd.Parameters.AddWithValue("?", crem.Text)
-                cmd.ExecuteNonQuery()
-            Catch ex As Exception
-                st = "Update L" & cha & " set Credit=? where vNo=?"
-                cmd = New OleDbCommand(st, cn)
-                cmd.Parameters.AddWithValue("?", fAmt.Text)
-                cmd.Parameters.AddWithValue("?", vno.Text)
-                cmd.ExecuteNonQuery()
-            End Try
-            MsgBox(" Successfully Ledger Saved.")
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        Finally
-            cn.Close()
-        End Try
+        MemoFinalize(Me, "MillWorkMaster", "Payment Journal", "Payment Journal")
     End Sub
 
     ' Works with Rate: the period's works by work name and rate.

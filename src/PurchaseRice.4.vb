@@ -9,41 +9,7 @@ Partial Public Class PurchaseRice
     Dim pm As Integer
 
     Sub showItem(ByVal ddd As String)
-        Try
-            st = ddd
-            adp = New OleDbDataAdapter(st, cn)
-            dsDepo = New DataSet
-            dg1.DataSource = dsDepo
-            r = adp.Fill(dsDepo, "cha")
-            co.Text = r
-            dg1.DataSource = dsDepo
-            dg1.DataMember = "cha"
-            Dim b As Double = 0.0
-            Dim qtt As Double = 0.0
-            Dim i As Integer
-            For i = 0 To r - 1
-                comm.Text = dsDepo.Tables("cha").Rows(i).Item(1).ToString
-                qt.Text = dsDepo.Tables("cha").Rows(i).Item(4).ToString 'qt
-                rat.Text = dsDepo.Tables("cha").Rows(i).Item(5).ToString ' rate
-                amt.Text = dsDepo.Tables("cha").Rows(i).Item(6).ToString ' amt
-                CGSTrat.Text = dsDepo.Tables("cha").Rows(i).Item(7).ToString
-                lessRat.Text = dsDepo.Tables("cha").Rows(i).Item(8).ToString ' lessRat
-                CGSTamt.Text = dsDepo.Tables("cha").Rows(i).Item(9).ToString
-                less.Text = dsDepo.Tables("cha").Rows(i).Item(10).ToString ' lessamt
-                TyNa.Text = dsDepo.Tables("cha").Rows(i).Item(12).ToString
-                ttax.Text = CGSTamt.Text + 0
-                qtt = qtt + dsDepo.Tables("cha").Rows(i).Item(4).ToString 'qt
-                b = b + dsDepo.Tables("cha").Rows(i).Item(11).ToString 'net
-                net.Text = amt.Text
-                totB.Text = b
-                fAmt.Text = totB.Text + 0 + Val(OtherAmt1.Text)
-                totQ.Text = qtt
-            Next
-            totB.Text = b
-            totQ.Text = qtt
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        End Try
+        MemoShowItem(Me, ddd)
     End Sub
 
     Private Sub totType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles totType.Click
@@ -52,373 +18,63 @@ Partial Public Class PurchaseRice
     End Sub
 
     Private Sub bsave_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bsave_1.Click
-        Dim l As Integer
-        If bag.Text = "" Or qt.Text = "" Or comm.Text = "" Or cBuy.Text = "" Or cNo.Text = "" Or lna.Text = "" Then
-            MsgBox(" Empty Data.")
-            Exit Sub
-        End If
-        Try
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "insert into PurchaseRiceItem values(?,?,?,?,?,?,?,?,?,?,?,?,?)"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", CDbl(cNo.Text))
-            cmd.Parameters.AddWithValue("?", comm.Text)
-            cmd.Parameters.AddWithValue("?", CDbl(bag.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(ckg.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(qt.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(rat.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(amt.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(CGSTrat.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(lessRat.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(CGSTamt.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(less.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(net.Text))
-            cmd.Parameters.AddWithValue("?", TyNa.Text)
-            cmd.ExecuteNonQuery()
-            ' The rice comes into stock.
-            StockPurchase("save", comm.Text, CDbl(qt.Text), cdat.Text)
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            l = LedgerId(comm.Text)
-            If l = 0 Then
-                MsgBox(comm.Text & " Invalid Ledger. Create New Ledger.")
-                Exit Sub
-            End If
-            Try
-                Dim pName As String
-                If rd11.Checked = True Then
-                    st = "insert into L" & l & " values(?,?,'Cr',?,'Purchase',?,0,?)"
-                    pName = lna.Text
-                ElseIf rd22.Checked = True Then
-                    st = "insert into L" & l & " values(?,?,'Cr',?,'Purchase Journal',?,0,?)"
-                    pName = lna.Text
-                Else
-                    st = "insert into L" & l & " values(?,?,'Cr',?,'Purchase Journal',?,0,?)"
-                    pName = cBuy.Text
-                End If
-                cmd = New OleDbCommand(st, cn)
-                cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
-                cmd.Parameters.AddWithValue("?", cdat.Text)
-                cmd.Parameters.AddWithValue("?", pName)
-                cmd.Parameters.AddWithValue("?", CDbl(net.Text))
-                cmd.Parameters.AddWithValue("?", crem.Text)
-                cmd.ExecuteNonQuery()
-            Catch ex As Exception
-
-            End Try
-            MsgBox(" Successfully Saved Data.")
-            st = "select  * from PurchaseRiceItem where Challan=" & CDbl(cNo.Text)
-            showItem(st)
-        Catch ex As Exception
-            MsgBox("Challan Already Exist. Improper Data." & Environment.NewLine & ex.ToString)
-        Finally
-            cn.Close()
-        End Try
+        MemoSaveItem(Me, "PurchaseRiceItem", "qt", "Purchase", "Purchase Journal", AddressOf showItem)
     End Sub
 
     Private Sub delete_item_Click(ByVal sender As Object, ByVal e As EventArgs) Handles delete_item.Click
-        Try
-            If MessageBox.Show("Confirm Delete Item?", "Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question,
-                MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then
-                Exit Sub
-            End If
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "delete from PurchaseRiceItem where Challan=? and Commodity=?  and BrandName=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", cNo.Text)
-            cmd.Parameters.AddWithValue("?", comm.Text)
-            cmd.Parameters.AddWithValue("?", TyNa.Text)
-            r = cmd.ExecuteNonQuery()
-            If r <> 0 Then StockPurchase("delete", comm.Text, CDbl(qt.Text), cdat.Text)
-            Dim chh As Integer = LedgerId(comm.Text)
-            st = "delete from L" & chh & " where vNo=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", vno.Text)
-            cmd.ExecuteNonQuery()
-            st = "select  * from PurchaseRiceItem where Challan=" & CDbl(cNo.Text).ToString(System.Globalization.CultureInfo.InvariantCulture)
-            showItem(st)
-        Catch ex As Exception
-            MsgBox("Improper Data. " & Environment.NewLine & ex.ToString)
-        Finally
-            cn.Close()
-        End Try
+        MemoDeleteItem(Me, "PurchaseRiceItem", "Commodity", "qt", Sub() showItem("select  * from PurchaseRiceItem where Challan=" & CDbl(cNo.Text).ToString(System.Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
     Private Sub cDELETE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cDELETE.Click
-        Dim l As Integer
-        If MessageBox.Show(" Confirm Delete Cash Memo? Master and Item data will be deleted permanently.", "Delete", MessageBoxButtons.YesNo, _
-                                  MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
-            Exit Sub
-        End If
-        Try
-            If cNo.Text = "" Then
-                MsgBox(" Empty Data.")
-                Exit Sub
-            End If
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "delete from PurchaseRiceMaster where Challan=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", CDbl(cNo.Text))
-            cmd.ExecuteNonQuery()
-            ' Each item's commodity ledger loses this voucher's entries, and its rice leaves stock.
-            st = "select * from PurchaseRiceItem where Challan=?"
-            adp = New OleDbDataAdapter(st, cn)
-            adp.SelectCommand.Parameters.AddWithValue("?", CDbl(cNo.Text))
-            dsDepo = New DataSet
-            r = adp.Fill(dsDepo, "cha")
-            Dim i As Integer
-            For i = 0 To r - 1
-                l = LedgerId(dsDepo.Tables("cha").Rows(i).Item(1).ToString)
-                st = "delete from L" & l & " where vNo=?"
-                cmd = New OleDbCommand(st, cn)
-                cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
-                cmd.ExecuteNonQuery()
-                StockPurchase("delete", dsDepo.Tables("cha").Rows(i).Item(1).ToString, Val(dsDepo.Tables("cha").Rows(i).Item(4).ToString), cdat.Text)
-            Next
-            st = "delete from PurchaseRiceItem where Challan=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", CDbl(cNo.Text))
-            cmd.ExecuteNonQuery()
-            l = LedgerId(cBuy.Text)
-            st = "delete from L" & l & " where vNo=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
-            cmd.ExecuteNonQuery()
-            l = LedgerId(lna.Text)
-            st = "delete from L" & l & " where vNo=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
-            cmd.ExecuteNonQuery()
-            st = "delete from Voucher where VNo=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
-            cmd.ExecuteNonQuery()
-            MsgBox(" Successfully Delete Receipt.")
-        Catch ex As Exception
-            MsgBox("Duplicate Challanor Empty Data or Improper Data Enter. Check Properly.")
-        Finally
-            cn.Close()
-        End Try
+        MemoDelete(Me, "PurchaseRiceMaster", "PurchaseRiceItem", 4)
     End Sub
 
     Private Sub saveMaster_Click(ByVal sender As Object, ByVal e As EventArgs) Handles saveMaster.Click
-        If rd11.Checked = False And rd22.Checked = False And rd33.Checked = False Then
-            MsgBox(" Credit/Cash/Cheque Not Selected.")
-            Exit Sub
-        ElseIf cBuy.Text = "" Or cBuy.Text.Contains("<") Then
-            MsgBox(" Empty Buyer Name.")
-            Exit Sub
-        End If
-        Try
-            If LedgerId(cBuy.Text) = 0 Then
-                cAdd.Text = ""
-                MsgBox("Buyer is New One. At first Create its Ledger.")
-                Exit Sub
-            ElseIf cNo.Text.Trim = "" Then
-                MsgBox(" Empty Field Data.")
-                Exit Sub
-            End If
-            vno.Text = NewVoucher(cdat.Text)
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "INSERT INTO PurchaseRiceMaster VALUES(?,?,?,?,?,?,?,?,?,?,?,?,'',0,'',0)"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", cNo.Text)
-            cmd.Parameters.AddWithValue("?", cdat.Text)
-            cmd.Parameters.AddWithValue("?", cBuy.Text.Trim)
-            cmd.Parameters.AddWithValue("?", cAdd.Text.Trim)
-            cmd.Parameters.AddWithValue("?", tno.Text.Trim)
-            cmd.Parameters.AddWithValue("?", crem.Text)
-            cmd.Parameters.AddWithValue("?", vno.Text)
-            cmd.Parameters.AddWithValue("?", OtherAmt1.Text)
-            cmd.Parameters.AddWithValue("?", net.Text)
-            cmd.Parameters.AddWithValue("?", OtherLess1.Text)
-            cmd.Parameters.AddWithValue("?", lna.Text)
-            cmd.Parameters.AddWithValue("?", invDetail.Text)
-            cmd.ExecuteNonQuery()
-            pur_gb1.Visible = True
-            saveMaster.Visible = False
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        Finally
-            cn.Close()
-        End Try
+        MemoSaveMaster(Me, "PurchaseRiceMaster", "Buyer")
     End Sub
 
     Private Sub updat_Click(ByVal sender As Object, ByVal e As EventArgs) Handles updat.Click
-        Try
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "update PurchaseRiceMaster  set Challan_Date=?,Buyer=?,BuyerAddress=?,Vehicle=? where Challan=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", cdat.Text)
-            cmd.Parameters.AddWithValue("?", cBuy.Text)
-            cmd.Parameters.AddWithValue("?", cAdd.Text)
-            cmd.Parameters.AddWithValue("?", tno.Text)
-            cmd.Parameters.AddWithValue("?", cNo.Text)
-            cmd.ExecuteNonQuery()
-            pur_gb1.Visible = True
-            MsgBox(" Successfully Commodity Updated.")
-        Catch
-            MsgBox("Wrond Data Input.")
-        Finally
-            cn.Close()
-        End Try
+        MemoUpdate(Me, "PurchaseRiceMaster")
     End Sub
 
     Private Sub finalS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles finalS.Click
-        Try
-            If cn.State = ConnectionState.Closed Then cn.Open()
-            st = "update PurchaseRiceMaster set OtherChargeAmt=?,NetAmount=?,OtherCharge=?,Ledger=?,InvoiceDetails=?,OtherCharge2=?,OtherChargeAmt2=?,OtherCharge3=?,OtherChargeAmt3=? where Challan=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", OtherAmt1.Text)
-            cmd.Parameters.AddWithValue("?", fAmt.Text)
-            cmd.Parameters.AddWithValue("?", OtherLess1.Text)
-            cmd.Parameters.AddWithValue("?", lna.Text)
-            cmd.Parameters.AddWithValue("?", invDetail.Text)
-            cmd.Parameters.AddWithValue("?", OtherLess2.Text)
-            cmd.Parameters.AddWithValue("?", OtherAmt2.Text)
-            cmd.Parameters.AddWithValue("?", OtherLess3.Text)
-            cmd.Parameters.AddWithValue("?", OtherAmt3.Text)
-            cmd.Parameters.AddWithValue("?", cNo.Text)
-            cmd.ExecuteNonQuery()
-            ' Cash and NEFT purchases credit the cash or bank ledger in lna, a credit purchase the
-            ' seller's ledger.
-            Dim cha As Integer
-            Dim part As String
-            If rd11.Checked = True Or rd22.Checked = True Then
-                cha = LedgerId(lna.Text)
-                part = cBuy.Text
-            Else
-                cha = LedgerId(cBuy.Text)
-                part = comm.Text
-            End If
-            If cha = 0 Then
-                MsgBox(cBuy.Text & " Invalid Ledger. Create New Ledger.")
-                Exit Sub
-            End If
-            Try
-                If rd11.Checked = True Then
-                    st = "insert into L" & cha & " values(?,?,'Dr',?,'Purchase',0,?,?)"
-                Else
-                    st = "insert into L" & cha & " values(?,?,'Dr',?,'Purchase Journal',0,?,?)"
-                End If
-                cmd = New OleDbCommand(st, cn)
-                cmd.Parameters.AddWithValue("?", vno.Text)
-                cmd.Parameters.AddWithValue("?", cdat.Text)
-                cmd.Parameters.AddWithValue("?", part)
-                cmd.Parameters.AddWithValue("?", fAmt.Text)
-                cmd.Parameters.AddWithValue("?", crem.Text)
-                r = cmd.ExecuteNonQuery()
-            Catch ex As Exception
-                ' Finalized before: the voucher's entry takes the new amount.
-                st = "Update L" & cha & " set Credit=? where vNo=?"
-                cmd = New OleDbCommand(st, cn)
-                cmd.Parameters.AddWithValue("?", fAmt.Text)
-                cmd.Parameters.AddWithValue("?", vno.Text)
-                cmd.ExecuteNonQuery()
-            End Try
-            MsgBox(" Successfully Ledger Saved.")
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        Finally
-            cn.Close()
-        End Try
+        MemoFinalize(Me, "PurchaseRiceMaster", "Purchase", "Purchase Journal")
     End Sub
 
     Private Sub cBuy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cBuy.Click
-        st = "select * from Ledger order by ucase(Lname)"
-        adp = New OleDbDataAdapter(st, cn)
-        ds1 = New DataSet
-        r = adp.Fill(ds1, "cha")
-        cBuy.Items.Clear()
-        For i As Integer = 0 To r - 1
-            cBuy.Items.Add(ds1.Tables("cha").Rows(i).Item(1).ToString())
-        Next i
+        MemoList(Me, "select * from Ledger order by ucase(Lname)", 1, "cBuy")
     End Sub
 
     Private Sub cBuy_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cBuy.SelectedIndexChanged
-        rd33.Checked = True
-        Try
-            st = "select * from Ledger where Lname=?"
-            adp = New OleDbDataAdapter(st, cn)
-            adp.SelectCommand.Parameters.AddWithValue("?", cBuy.Text)
-            ds1 = New DataSet
-            r = adp.Fill(ds1, "cha")
-            If r = 0 Then
-                MsgBox(" Invalid Buyer Data.")
-                cAdd.Text = ""
-                Exit Sub
-            End If
-            cAdd.Text = ds1.Tables("cha").Rows(0).Item(6).ToString()
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        End Try
+        MemoPartyAddress(Me)
     End Sub
 
     Private Sub comm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles comm.Click
-        st = "select Commodity from commo where Commodity not in('Milling','Paddy') order by Commodity"
-        adp = New OleDbDataAdapter(st, cn)
-        ds1 = New DataSet
-        r = adp.Fill(ds1, "cha")
-        comm.Items.Clear()
-        comm1.Items.Clear()
-        For i As Integer = 0 To r - 1
-            comm.Items.Add(ds1.Tables("cha").Rows(i).Item(0).ToString())
-            comm1.Items.Add(ds1.Tables("cha").Rows(i).Item(0).ToString())
-        Next i
+        MemoList(Me, "select Commodity from commo where Commodity not in('Milling','Paddy') order by Commodity", 0, "comm", "comm1")
     End Sub
 
     Private Sub comm_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles comm.SelectedIndexChanged
-        Try
-            st = "select * from Commo where Commodity=?"
-            adp = New OleDbDataAdapter(st, cn)
-            adp.SelectCommand.Parameters.AddWithValue("?", comm.Text)
-            ds1 = New DataSet
-            r = adp.Fill(ds1, "cha")
-            If Not r = 0 Then
-                rat.Text = ds1.Tables("cha").Rows(0).Item(1).ToString()
-                less.Text = "0"
-            Else
-                MsgBox("Invalid Commodity. Create New Commo..")
-            End If
-        Catch ex As Exception
-            MsgBox("Opening Balance not set.")
-        End Try
+        MemoRate(Me, "select * from Commo where Commodity=?", "Invalid Commodity. Create New Commo..", "Opening Balance not set.")
     End Sub
 
     Private Sub ckg_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles ckg.Leave
-        Try
-            qt.Text = CDbl(bag.Text) * CDbl(ckg.Text) / 100
-        Catch ex As Exception
-            MsgBox("Wrond Data Input.")
-        End Try
+        MemoQuantity(Me)
     End Sub
 
     Private Sub rat_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles rat.Leave
-        Try
-            Dim amts As Long = CDbl(rat.Text) * CDbl(qt.Text)
-            amt.Text = Format(amts, "0.00")
-        Catch ex As Exception
-            MsgBox("Wrond Data Input.")
-        End Try
+        MemoAmount(Me, "qt")
     End Sub
 
     Private Sub rd11_Click(ByVal sender As Object, ByVal e As EventArgs) Handles rd11.Click
-        lna.Text = "Cash"
-        lnagrp.Text = "Cash & Bank Balances"
-        PanelBnk.Visible = False
-        cBuy.Text = "Direct Purchase"
+        MemoCash(Me)
     End Sub
 
     Private Sub rd22_Click(ByVal sender As Object, ByVal e As EventArgs) Handles rd22.Click
-        lna.Text = ""
-        PanelBnk.Visible = True
-        cBuy.Text = "Direct Purchase"
+        MemoBank(Me)
     End Sub
 
     Private Sub rd33_Click(ByVal sender As Object, ByVal e As EventArgs) Handles rd33.Click
-        vty.Text = "Journal"
-        lna.Text = ""
-        cBuy.Text = ""
-        PanelBnk.Enabled = False
+        MemoCredit(Me)
     End Sub
 
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click

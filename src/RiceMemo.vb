@@ -5,7 +5,11 @@ Imports System.Text
 ''' <summary>
 ''' What the memo forms of the rice-memo layout (PurchaseRice, PurchaseBag, MillWork) share, taken
 ''' from PurchaseRiceRetu's handlers: the next voucher, the stock receipt, the seller's ledger,
-''' the sum of the selected cells, and the printed memo.
+''' the sum of the selected cells, the printed memo, and the bodies of their memo handlers. The
+''' forms carry one designer's controls under the same names (cNo, cdat, cBuy, comm, bag, qt, rat,
+''' rd11/rd22/rd33, lna, fAmt ...), so a handler body here finds a control of form f by its name
+''' (Ctl(f, "cNo")) and works on the master and item tables the form names; each form keeps a thin
+''' handler (with its Handles clause) that passes them and what else differs.
 ''' </summary>
 Module RiceMemo
 
@@ -192,5 +196,413 @@ Module RiceMemo
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
+    End Sub
+
+    ''' <summary>The control named n on the memo form f (searched in all its panels).</summary>
+    Function Ctl(ByVal f As Form, ByVal n As String) As Object
+        Return f.Controls.Find(n, True)(0)
+    End Function
+
+    ''' <summary>
+    ''' showItem of a memo form: lists the item rows of query ddd in dg1 (count in co), leaves the
+    ''' last row's figures in the item fields and totals the net (totB) and quantity (totQ).
+    ''' </summary>
+    Sub MemoShowItem(ByVal f As Form, ByVal ddd As String)
+        Dim dg1 As DataGridView = Ctl(f, "dg1")
+        Try
+            st = ddd
+            adp = New OleDbDataAdapter(st, cn)
+            dsDepo = New DataSet
+            dg1.DataSource = dsDepo
+            r = adp.Fill(dsDepo, "cha")
+            Ctl(f, "co").Text = r
+            dg1.DataSource = dsDepo
+            dg1.DataMember = "cha"
+            Dim b As Double = 0.0
+            Dim qtt As Double = 0.0
+            Dim i As Integer
+            For i = 0 To r - 1
+                Ctl(f, "comm").Text = dsDepo.Tables("cha").Rows(i).Item(1).ToString
+                Ctl(f, "qt").Text = dsDepo.Tables("cha").Rows(i).Item(4).ToString 'qt
+                Ctl(f, "rat").Text = dsDepo.Tables("cha").Rows(i).Item(5).ToString ' rate
+                Ctl(f, "amt").Text = dsDepo.Tables("cha").Rows(i).Item(6).ToString ' amt
+                Ctl(f, "CGSTrat").Text = dsDepo.Tables("cha").Rows(i).Item(7).ToString
+                Ctl(f, "lessRat").Text = dsDepo.Tables("cha").Rows(i).Item(8).ToString ' lessRat
+                Ctl(f, "CGSTamt").Text = dsDepo.Tables("cha").Rows(i).Item(9).ToString
+                Ctl(f, "less").Text = dsDepo.Tables("cha").Rows(i).Item(10).ToString ' lessamt
+                Ctl(f, "TyNa").Text = dsDepo.Tables("cha").Rows(i).Item(12).ToString
+                Ctl(f, "ttax").Text = Ctl(f, "CGSTamt").Text + 0
+                qtt = qtt + dsDepo.Tables("cha").Rows(i).Item(4).ToString 'qt
+                b = b + dsDepo.Tables("cha").Rows(i).Item(11).ToString 'net
+                Ctl(f, "net").Text = Ctl(f, "amt").Text
+                Ctl(f, "totB").Text = b
+                Ctl(f, "fAmt").Text = Ctl(f, "totB").Text + 0 + Val(Ctl(f, "OtherAmt1").Text)
+                Ctl(f, "totQ").Text = qtt
+            Next
+            Ctl(f, "totB").Text = b
+            Ctl(f, "totQ").Text = qtt
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' bsave_1 of a memo form: saves the item row into itemTable; with stockQty (the name of the
+    ''' field holding the quantity, "" for none) it enters stock&lt;comm&gt;; then credits the item's
+    ''' ledger (comm) with net against lna (cash / bank: rd11, rd22) or cBuy, as voucher type
+    ''' cashType (rd11) or journalType, and lists the memo's items with show.
+    ''' </summary>
+    Sub MemoSaveItem(ByVal f As Form, ByVal itemTable As String, ByVal stockQty As String, ByVal cashType As String, ByVal journalType As String, ByVal show As Action(Of String))
+        Dim l As Integer
+        If Ctl(f, "bag").Text = "" Or Ctl(f, "qt").Text = "" Or Ctl(f, "comm").Text = "" Or Ctl(f, "cBuy").Text = "" Or Ctl(f, "cNo").Text = "" Or Ctl(f, "lna").Text = "" Then
+            MsgBox(" Empty Data.")
+            Exit Sub
+        End If
+        Try
+            If cn.State = ConnectionState.Closed Then cn.Open()
+            st = "insert into " & itemTable & " values(?,?,?,?,?,?,?,?,?,?,?,?,?)"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "cNo").Text))
+            cmd.Parameters.AddWithValue("?", Ctl(f, "comm").Text)
+            For Each n As String In {"bag", "ckg", "qt", "rat", "amt", "CGSTrat", "lessRat", "CGSTamt", "less", "net"}
+                cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, n).Text))
+            Next
+            cmd.Parameters.AddWithValue("?", Ctl(f, "TyNa").Text)
+            cmd.ExecuteNonQuery()
+            ' The goods come into stock.
+            If stockQty <> "" Then StockPurchase("save", Ctl(f, "comm").Text, CDbl(Ctl(f, stockQty).Text), Ctl(f, "cdat").Text)
+            If cn.State = ConnectionState.Closed Then cn.Open()
+            l = LedgerId(Ctl(f, "comm").Text)
+            If l = 0 Then
+                MsgBox(Ctl(f, "comm").Text & " Invalid Ledger. Create New Ledger.")
+                Exit Sub
+            End If
+            Try
+                Dim pName As String = Ctl(f, "cBuy").Text
+                If Ctl(f, "rd11").Checked = True Or Ctl(f, "rd22").Checked = True Then pName = Ctl(f, "lna").Text
+                Dim vt As String = journalType
+                If Ctl(f, "rd11").Checked = True Then vt = cashType
+                st = "insert into L" & l & " values(?,?,'Cr',?,'" & vt & "',?,0,?)"
+                cmd = New OleDbCommand(st, cn)
+                cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "vno").Text))
+                cmd.Parameters.AddWithValue("?", Ctl(f, "cdat").Text)
+                cmd.Parameters.AddWithValue("?", pName)
+                cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "net").Text))
+                cmd.Parameters.AddWithValue("?", Ctl(f, "crem").Text)
+                cmd.ExecuteNonQuery()
+            Catch ex As Exception
+
+            End Try
+            MsgBox(" Successfully Saved Data.")
+            show("select  * from " & itemTable & " where Challan=" & CDbl(Ctl(f, "cNo").Text))
+        Catch ex As Exception
+            MsgBox("Challan Already Exist. Improper Data." & Environment.NewLine & ex.ToString)
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' delete_item of a memo form: deletes the item (Challan, its name in column nameCol, brand)
+    ''' from itemTable, takes stockQty (as MemoSaveItem) back out of stock, deletes the voucher's
+    ''' entries in the item's ledger and relists the items with show.
+    ''' </summary>
+    Sub MemoDeleteItem(ByVal f As Form, ByVal itemTable As String, ByVal nameCol As String, ByVal stockQty As String, ByVal show As Action)
+        Try
+            If MessageBox.Show("Confirm Delete Item?", "Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question,
+                MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then
+                Exit Sub
+            End If
+            If cn.State = ConnectionState.Closed Then cn.Open()
+            st = "delete from " & itemTable & " where Challan=? and " & nameCol & "=?  and BrandName=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "cNo").Text)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "comm").Text)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "TyNa").Text)
+            r = cmd.ExecuteNonQuery()
+            If r <> 0 And stockQty <> "" Then StockPurchase("delete", Ctl(f, "comm").Text, CDbl(Ctl(f, stockQty).Text), Ctl(f, "cdat").Text)
+            st = "delete from L" & LedgerId(Ctl(f, "comm").Text) & " where vNo=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "vno").Text)
+            cmd.ExecuteNonQuery()
+            show()
+        Catch ex As Exception
+            MsgBox("Improper Data. " & Environment.NewLine & ex.ToString)
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Deletes the entries of voucher v from the ledger table of the ledger named ln.</summary>
+    Sub DeleteVoucherEntries(ByVal ln As String, ByVal v As Object)
+        st = "delete from L" & LedgerId(ln) & " where vNo=?"
+        cmd = New OleDbCommand(st, cn)
+        cmd.Parameters.AddWithValue("?", v)
+        cmd.ExecuteNonQuery()
+    End Sub
+
+    ''' <summary>
+    ''' cDELETE of a purchase memo: deletes the master and items of cNo, the voucher's entries in each
+    ''' item's ledger, in cBuy's and lna's, and the voucher; each item's quantity (column qtyCol)
+    ''' leaves stock.
+    ''' </summary>
+    Sub MemoDelete(ByVal f As Form, ByVal masterTable As String, ByVal itemTable As String, ByVal qtyCol As Integer)
+        If MessageBox.Show(" Confirm Delete Cash Memo? Master and Item data will be deleted permanently.", "Delete", MessageBoxButtons.YesNo, _
+                                  MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
+            Exit Sub
+        End If
+        Try
+            If Ctl(f, "cNo").Text = "" Then
+                MsgBox(" Empty Data.")
+                Exit Sub
+            End If
+            If cn.State = ConnectionState.Closed Then cn.Open()
+            st = "delete from " & masterTable & " where Challan=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "cNo").Text))
+            cmd.ExecuteNonQuery()
+            ' Each item's ledger loses this voucher's entries, and its quantity leaves stock.
+            st = "select * from " & itemTable & " where Challan=?"
+            adp = New OleDbDataAdapter(st, cn)
+            adp.SelectCommand.Parameters.AddWithValue("?", CDbl(Ctl(f, "cNo").Text))
+            dsDepo = New DataSet
+            r = adp.Fill(dsDepo, "cha")
+            Dim i As Integer
+            For i = 0 To r - 1
+                DeleteVoucherEntries(dsDepo.Tables("cha").Rows(i).Item(1).ToString, CDbl(Ctl(f, "vno").Text))
+                StockPurchase("delete", dsDepo.Tables("cha").Rows(i).Item(1).ToString, Val(dsDepo.Tables("cha").Rows(i).Item(qtyCol).ToString), Ctl(f, "cdat").Text)
+            Next
+            st = "delete from " & itemTable & " where Challan=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "cNo").Text))
+            cmd.ExecuteNonQuery()
+            DeleteVoucherEntries(Ctl(f, "cBuy").Text, CDbl(Ctl(f, "vno").Text))
+            DeleteVoucherEntries(Ctl(f, "lna").Text, CDbl(Ctl(f, "vno").Text))
+            st = "delete from Voucher where VNo=?"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "vno").Text))
+            cmd.ExecuteNonQuery()
+            MsgBox(" Successfully Delete Receipt.")
+        Catch ex As Exception
+            MsgBox("Duplicate Challanor Empty Data or Improper Data Enter. Check Properly.")
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' saveMaster of a memo form: needs a mode (rd11/rd22/rd33), a party (cBuy, called who in the
+    ''' messages) with a ledger and a challan number; takes the next voucher and saves the master
+    ''' row into masterTable, then opens the item panel.
+    ''' </summary>
+    Sub MemoSaveMaster(ByVal f As Form, ByVal masterTable As String, ByVal who As String)
+        If Ctl(f, "rd11").Checked = False And Ctl(f, "rd22").Checked = False And Ctl(f, "rd33").Checked = False Then
+            MsgBox(" Credit/Cash/Cheque Not Selected.")
+            Exit Sub
+        ElseIf Ctl(f, "cBuy").Text = "" Or Ctl(f, "cBuy").Text.Contains("<") Then
+            MsgBox(" Empty " & who & " Name.")
+            Exit Sub
+        End If
+        Try
+            If LedgerId(Ctl(f, "cBuy").Text) = 0 Then
+                Ctl(f, "cAdd").Text = ""
+                MsgBox(who & " is New One. At first Create its Ledger.")
+                Exit Sub
+            ElseIf Ctl(f, "cNo").Text.Trim = "" Then
+                MsgBox(" Empty Field Data.")
+                Exit Sub
+            End If
+            Ctl(f, "vno").Text = NewVoucher(Ctl(f, "cdat").Text)
+            If cn.State = ConnectionState.Closed Then cn.Open()
+            st = "INSERT INTO " & masterTable & " VALUES(?,?,?,?,?,?,?,?,?,?,?,?,'',0,'',0)"
+            cmd = New OleDbCommand(st, cn)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "cNo").Text)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "cdat").Text)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "cBuy").Text.Trim)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "cAdd").Text.Trim)
+            cmd.Parameters.AddWithValue("?", Ctl(f, "tno").Text.Trim)
+            For Each n As String In {"crem", "vno", "OtherAmt1", "net", "OtherLess1", "lna", "invDetail"}
+                cmd.Parameters.AddWithValue("?", Ctl(f, n).Text)
+            Next
+            cmd.ExecuteNonQuery()
+            Ctl(f, "pur_gb1").Visible = True
+            Ctl(f, "saveMaster").Visible = False
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    ''' <summary>updat of a memo form: the date, party, address and vehicle of challan cNo in masterTable.</summary>
+    Sub MemoUpdate(ByVal f As Form, ByVal masterTable As String)
+        Try
+            If cn.State = ConnectionState.Closed Then cn.Open()
+            st = "update " & masterTable & "  set Challan_Date=?,Buyer=?,BuyerAddress=?,Vehicle=? where Challan=?"
+            cmd = New OleDbCommand(st, cn)
+            For Each n As String In {"cdat", "cBuy", "cAdd", "tno", "cNo"}
+                cmd.Parameters.AddWithValue("?", Ctl(f, n).Text)
+            Next
+            cmd.ExecuteNonQuery()
+            Ctl(f, "pur_gb1").Visible = True
+            MsgBox(" Successfully Commodity Updated.")
+        Catch
+            MsgBox("Wrond Data Input.")
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' finalS of a memo form: writes the other charges, final amount, ledger and details into
+    ''' masterTable; then posts fAmt as a debit entry of the voucher: cash and bank (rd11, rd22) in
+    ''' lna's ledger against cBuy, credit in cBuy's against comm, as voucher type cashType (rd11) or
+    ''' journalType. Finalized before: the voucher's entry takes the new amount.
+    ''' </summary>
+    Sub MemoFinalize(ByVal f As Form, ByVal masterTable As String, ByVal cashType As String, ByVal journalType As String)
+        Try
+            If cn.State = ConnectionState.Closed Then cn.Open()
+            st = "update " & masterTable & " set OtherChargeAmt=?,NetAmount=?,OtherCharge=?,Ledger=?,InvoiceDetails=?,OtherCharge2=?,OtherChargeAmt2=?,OtherCharge3=?,OtherChargeAmt3=? where Challan=?"
+            cmd = New OleDbCommand(st, cn)
+            For Each n As String In {"OtherAmt1", "fAmt", "OtherLess1", "lna", "invDetail", "OtherLess2", "OtherAmt2", "OtherLess3", "OtherAmt3", "cNo"}
+                cmd.Parameters.AddWithValue("?", Ctl(f, n).Text)
+            Next
+            cmd.ExecuteNonQuery()
+            Dim cha As Integer
+            Dim part As String = Ctl(f, "cBuy").Text
+            If Ctl(f, "rd11").Checked = True Or Ctl(f, "rd22").Checked = True Then
+                cha = LedgerId(Ctl(f, "lna").Text)
+            Else
+                cha = LedgerId(Ctl(f, "cBuy").Text)
+                part = Ctl(f, "comm").Text
+            End If
+            If cha = 0 Then
+                MsgBox(Ctl(f, "cBuy").Text & " Invalid Ledger. Create New Ledger.")
+                Exit Sub
+            End If
+            Try
+                Dim vt As String = journalType
+                If Ctl(f, "rd11").Checked = True Then vt = cashType
+                st = "insert into L" & cha & " values(?,?,'Dr',?,'" & vt & "',0,?,?)"
+                cmd = New OleDbCommand(st, cn)
+                cmd.Parameters.AddWithValue("?", Ctl(f, "vno").Text)
+                cmd.Parameters.AddWithValue("?", Ctl(f, "cdat").Text)
+                cmd.Parameters.AddWithValue("?", part)
+                cmd.Parameters.AddWithValue("?", Ctl(f, "fAmt").Text)
+                cmd.Parameters.AddWithValue("?", Ctl(f, "crem").Text)
+                r = cmd.ExecuteNonQuery()
+            Catch ex As Exception
+                st = "Update L" & cha & " set Credit=? where vNo=?"
+                cmd = New OleDbCommand(st, cn)
+                cmd.Parameters.AddWithValue("?", Ctl(f, "fAmt").Text)
+                cmd.Parameters.AddWithValue("?", Ctl(f, "vno").Text)
+                cmd.ExecuteNonQuery()
+            End Try
+            MsgBox(" Successfully Ledger Saved.")
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Fills the list boxes named of form f with column col of query q.</summary>
+    Sub MemoList(ByVal f As Form, ByVal q As String, ByVal col As Integer, ByVal ParamArray named() As String)
+        st = q
+        adp = New OleDbDataAdapter(st, cn)
+        ds1 = New DataSet
+        r = adp.Fill(ds1, "cha")
+        For Each n As String In named
+            Ctl(f, n).Items.Clear()
+        Next
+        For i As Integer = 0 To r - 1
+            For Each n As String In named
+                Ctl(f, n).Items.Add(ds1.Tables("cha").Rows(i).Item(col).ToString())
+            Next
+        Next i
+    End Sub
+
+    ''' <summary>cBuy_SelectedIndexChanged of a memo form: credit mode and the party's address.</summary>
+    Sub MemoPartyAddress(ByVal f As Form)
+        Ctl(f, "rd33").Checked = True
+        Try
+            st = "select * from Ledger where Lname=?"
+            adp = New OleDbDataAdapter(st, cn)
+            adp.SelectCommand.Parameters.AddWithValue("?", Ctl(f, "cBuy").Text)
+            ds1 = New DataSet
+            r = adp.Fill(ds1, "cha")
+            If r = 0 Then
+                MsgBox(" Invalid Buyer Data.")
+                Ctl(f, "cAdd").Text = ""
+                Exit Sub
+            End If
+            Ctl(f, "cAdd").Text = ds1.Tables("cha").Rows(0).Item(6).ToString()
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' comm_SelectedIndexChanged of a memo form: the rate of comm from query q (one parameter, comm);
+    ''' invalid when q finds nothing; errMsg (or the error itself when "") when q fails.
+    ''' </summary>
+    Sub MemoRate(ByVal f As Form, ByVal q As String, ByVal invalid As String, ByVal errMsg As String)
+        Try
+            st = q
+            adp = New OleDbDataAdapter(st, cn)
+            adp.SelectCommand.Parameters.AddWithValue("?", Ctl(f, "comm").Text)
+            ds1 = New DataSet
+            r = adp.Fill(ds1, "cha")
+            If Not r = 0 Then
+                Ctl(f, "rat").Text = ds1.Tables("cha").Rows(0).Item(1).ToString()
+                Ctl(f, "less").Text = "0"
+            Else
+                MsgBox(invalid)
+            End If
+        Catch ex As Exception
+            MsgBox(If(errMsg = "", ex.ToString, errMsg))
+        End Try
+    End Sub
+
+    ''' <summary>ckg_Leave of a memo form: quantity (Qtl.) = bags x kg per bag / 100.</summary>
+    Sub MemoQuantity(ByVal f As Form)
+        Try
+            Ctl(f, "qt").Text = CDbl(Ctl(f, "bag").Text) * CDbl(Ctl(f, "ckg").Text) / 100
+        Catch ex As Exception
+            MsgBox("Wrond Data Input.")
+        End Try
+    End Sub
+
+    ''' <summary>rat_Leave of a purchase memo: amount = rate x the quantity in field qty, whole rupees.</summary>
+    Sub MemoAmount(ByVal f As Form, ByVal qty As String)
+        Try
+            Dim amts As Long = CDbl(Ctl(f, "rat").Text) * CDbl(Ctl(f, qty).Text)
+            Ctl(f, "amt").Text = Format(amts, "0.00")
+        Catch ex As Exception
+            MsgBox("Wrond Data Input.")
+        End Try
+    End Sub
+
+    ''' <summary>rd11 of a memo form: paid in cash.</summary>
+    Sub MemoCash(ByVal f As Form)
+        Ctl(f, "lna").Text = "Cash"
+        Ctl(f, "lnagrp").Text = "Cash & Bank Balances"
+        Ctl(f, "PanelBnk").Visible = False
+        Ctl(f, "cBuy").Text = "Direct Purchase"
+    End Sub
+
+    ''' <summary>rd22 of a memo form: paid by bank (the bank panel chooses lna).</summary>
+    Sub MemoBank(ByVal f As Form)
+        Ctl(f, "lna").Text = ""
+        Ctl(f, "PanelBnk").Visible = True
+        Ctl(f, "cBuy").Text = "Direct Purchase"
+    End Sub
+
+    ''' <summary>rd33 of a memo form: on credit (journal).</summary>
+    Sub MemoCredit(ByVal f As Form)
+        Ctl(f, "vty").Text = "Journal"
+        Ctl(f, "lna").Text = ""
+        Ctl(f, "cBuy").Text = ""
+        Ctl(f, "PanelBnk").Enabled = False
     End Sub
 End Module
