@@ -1,9 +1,17 @@
 ''' <summary>
 ''' Debit Note Register (menu): the purchase returns of a period (WheatMasterRetu), the debit notes
 ''' sent to suppliers, through RepotPRINT's "PurchaseRegRetu" report. CreditNoteReg is its sibling
-''' for the sale returns.
+''' for the sale returns. PeriodReport's form as it stands.
 ''' </summary>
 Public Class DebitNoteReg
+    Inherits PeriodReport
+
+    Public Sub New()
+        MyBase.New()
+        Me.Text = "Debit Note Register" : ti.Text = Me.Text
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+    End Sub
 
     Private Sub print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles print.Click
         Try
@@ -25,18 +33,11 @@ Public Class DebitNoteReg
             cmd.Parameters.AddWithValue("?", " " & dp1.Text & "  To  " & dp2.Text)
             cmd.ExecuteNonQuery()
 
-            stPrint = "select * from WheatPrintRetu  order by cdate(Return_Dat),Return_NO"
-            Type = "PurchaseRegRetu"
-            Dim fbk As New RepotPRINT
-            fbk.Show()
+            ShowReport("PurchaseRegRetu", "select * from WheatPrintRetu  order by cdate(Return_Dat),Return_NO")
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
             cn.Close()
         End Try
-    End Sub
-
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        Me.Close()
     End Sub
 End Class

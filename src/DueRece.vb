@@ -4,6 +4,7 @@ Imports System.Data.OleDb
 ''' Bills Receivable (menu): DuePay's receivable twin. Bill-wise, each GST sale invoice of the
 ''' period with its receipts (SaleMasterATTAReceGST) and what is still due ("billrec"); the summary
 ''' is DuePay's ledger summary run on the Sundry Debtors ("billrecSumm"). Both fill DueRecePrint.
+''' PeriodReport's form with the buyer, Summary (Button1) and the grid added.
 ''' </summary>
 Public Class DueRece
 
@@ -72,10 +73,7 @@ Public Class DueRece
                 cmd.ExecuteNonQuery()
             Next
             showDue()
-            Type = "billrec"
-            stPrint = "select * from DueRecePrint order by Buyer,Invoice"
-            Dim rp As New RepotPRINT
-            rp.Show()
+            ShowReport("billrec", "select * from DueRecePrint order by Buyer,Invoice")
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
@@ -102,10 +100,7 @@ Public Class DueRece
                 cmd.ExecuteNonQuery()
             End If
             showDue()
-            Type = "billrecSumm"
-            stPrint = "select * from DueRecePrint order by Buyer,Invoice"
-            Dim rp As New RepotPRINT
-            rp.Show()
+            ShowReport("billrecSumm", "select * from DueRecePrint order by Buyer,Invoice")
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
@@ -121,9 +116,5 @@ Public Class DueRece
         adp.Fill(dsDepo, "cha")
         dg1.DataSource = dsDepo
         dg1.DataMember = "cha"
-    End Sub
-
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        Me.Close()
     End Sub
 End Class

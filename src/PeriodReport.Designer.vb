@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class DebitNoteReg
+Partial Class PeriodReport
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -49,7 +49,6 @@ Partial Class DebitNoteReg
         Me.ti.Location = New System.Drawing.Point(10, 9)
         Me.ti.Name = "ti"
         Me.ti.Size = New System.Drawing.Size(260, 24)
-        Me.ti.Text = "Debit Note Register"
         '
         'Label9
         '
@@ -67,7 +66,7 @@ Partial Class DebitNoteReg
         Me.dp1.Location = New System.Drawing.Point(100, 69)
         Me.dp1.Name = "dp1"
         Me.dp1.Size = New System.Drawing.Size(106, 22)
-        Me.dp1.TabIndex = 0
+        Me.dp1.TabIndex = 1
         '
         'Label14
         '
@@ -85,7 +84,7 @@ Partial Class DebitNoteReg
         Me.dp2.Location = New System.Drawing.Point(100, 101)
         Me.dp2.Name = "dp2"
         Me.dp2.Size = New System.Drawing.Size(106, 22)
-        Me.dp2.TabIndex = 1
+        Me.dp2.TabIndex = 2
         '
         'print
         '
@@ -94,7 +93,7 @@ Partial Class DebitNoteReg
         Me.print.Location = New System.Drawing.Point(230, 64)
         Me.print.Name = "print"
         Me.print.Size = New System.Drawing.Size(80, 35)
-        Me.print.TabIndex = 2
+        Me.print.TabIndex = 3
         Me.print.Text = "ALL"
         Me.print.UseVisualStyleBackColor = False
         '
@@ -105,14 +104,12 @@ Partial Class DebitNoteReg
         Me.Button9.Location = New System.Drawing.Point(320, 64)
         Me.Button9.Name = "Button9"
         Me.Button9.Size = New System.Drawing.Size(75, 35)
-        Me.Button9.TabIndex = 3
+        Me.Button9.TabIndex = 5
         Me.Button9.Text = "Close"
         Me.Button9.UseVisualStyleBackColor = False
         '
-        'DebitNoteReg
+        'PeriodReport
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(424, 150)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Label9)
@@ -122,8 +119,6 @@ Partial Class DebitNoteReg
         Me.Controls.Add(Me.print)
         Me.Controls.Add(Me.Button9)
         Me.MaximizeBox = False
-        Me.Name = "DebitNoteReg"
-        Me.Text = "Debit Note Register"
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()
         Me.ResumeLayout(False)
