@@ -21,46 +21,31 @@ Partial Public Class PurchasePaddys
         End Try
     End Sub
 
+    ' The WheatMaster row of the bill rNo names, or Nothing after the message when there is none.
+    Private Function BillRow() As DataRow
+        st = "select  * from WheatMaster where BILL_NO=?"
+        adp = New OleDbDataAdapter(st, cn)
+        adp.SelectCommand.Parameters.AddWithValue("?", CDbl(rNo.Text))
+        Dim ds As New DataSet
+        r = adp.Fill(ds, "cha")
+        If r = 0 Then
+            MsgBox(" Invalid BILL_NO.")
+            Return Nothing
+        End If
+        Return ds.Tables("cha").Rows(0)
+    End Function
+
+    ' The bill's columns 1 to 29 into their boxes (14 and 15 have none).
     Private Sub rNo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rNo.SelectedIndexChanged
         Try
-            st = "select  * from WheatMaster where BILL_NO=?"
-            adp = New OleDbDataAdapter(st, cn)
-            adp.SelectCommand.Parameters.AddWithValue("?", CDbl(rNo.Text))
-            Dim ds As New DataSet
-            r = adp.Fill(ds, "cha")
-            If r = 0 Then
-                MsgBox(" Invalid BILL_NO.")
-                Exit Sub
-            End If
-            Dim row As DataRow = ds.Tables("cha").Rows(0)
-            rdat.Text = row.Item(1).ToString
-            rBuy.Text = row.Item(2).ToString
-            rAdd.Text = row.Item(3).ToString
-            tno.Text = row.Item(4).ToString
-            rrem.Text = row.Item(5).ToString
-            rGst.Text = row.Item(6).ToString
-            pQty.Text = row.Item(7).ToString
-            pRat.Text = row.Item(8).ToString
-            pAmt.Text = row.Item(9).ToString
-            vno.Text = row.Item(10).ToString
-            pUn.Text = row.Item(11).ToString
-            pFri.Text = row.Item(12).ToString
-            pCom.Text = row.Item(13).ToString
-            OtherCh.Text = row.Item(16).ToString
-            OtherAmt.Text = row.Item(17).ToString
-            trwt.Text = row.Item(18).ToString
-            kless.Text = row.Item(19).ToString
-            advAmt.Text = row.Item(20).ToString
-            Bjut.Text = row.Item(21).ToString
-            Bpp.Text = row.Item(22).ToString
-            Btot.Text = row.Item(23).ToString
-            sNo.Text = row.Item(24).ToString
-            pLess.Text = row.Item(25).ToString
-            pBak.Text = row.Item(26).ToString
-            inv.Text = row.Item(27).ToString
-            invDate.Text = row.Item(28).ToString
-            pNam.Text = row.Item(29).ToString
-                    Catch ex As Exception
+            Dim row As DataRow = BillRow()
+            If row Is Nothing Then Exit Sub
+            Dim boxes() As Control = {rdat, rBuy, rAdd, tno, rrem, rGst, pQty, pRat, pAmt, vno, pUn, pFri, pCom, Nothing, Nothing, _
+                OtherCh, OtherAmt, trwt, kless, advAmt, Bjut, Bpp, Btot, sNo, pLess, pBak, inv, invDate, pNam}
+            For i As Integer = 0 To boxes.Length - 1
+                If boxes(i) IsNot Nothing Then boxes(i).Text = row.Item(i + 1).ToString
+            Next
+        Catch ex As Exception
             MsgBox(" Selection Error" & ex.ToString)
         End Try
     End Sub
@@ -73,27 +58,16 @@ Partial Public Class PurchasePaddys
         End Try
     End Sub
 
-    Private Sub rShExAmt_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rShExAmt.TextChanged
-
-    End Sub
-
     Private Sub dele_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dele.Click
         If System.Windows.Forms.MessageBox.Show("Confirm Delete The Bill?", "Delete", MessageBoxButtons.YesNo, _
                MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
             Exit Sub
         End If
         Try
-            st = "select  * from WheatMaster where BILL_NO=?"
-            adp = New OleDbDataAdapter(st, cn)
-            adp.SelectCommand.Parameters.AddWithValue("?", CDbl(rNo.Text))
-            Dim ds As New DataSet
-            r = adp.Fill(ds, "cha")
-            If r = 0 Then
-                MsgBox(" Invalid BILL_NO.")
-                Exit Sub
-            End If
-            Dim vnn As Long = CLng(ds.Tables("cha").Rows(0).Item(10).ToString)
-            Dim ID As Integer = LedgerId(ds.Tables("cha").Rows(0).Item(2).ToString)
+            Dim row As DataRow = BillRow()
+            If row Is Nothing Then Exit Sub
+            Dim vnn As Long = CLng(row.Item(10).ToString)
+            Dim ID As Integer = LedgerId(row.Item(2).ToString)
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
             End If
@@ -176,14 +150,6 @@ Partial Public Class PurchasePaddys
         For i As Integer = 0 To r - 1
             tno.Items.Add(ds1.Tables("cha").Rows(i).Item(0).ToString)
         Next
-    End Sub
-
-    Private Sub tno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tno.SelectedIndexChanged
-
-    End Sub
-
-    Private Sub cun_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cun.TextChanged
-
     End Sub
 
     Private Sub creaSunCr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles creaSunCr.Click
