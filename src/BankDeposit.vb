@@ -17,6 +17,7 @@ Public Class BankDeposit
         Label2.Text = "Received From"
         disp.Text = "Show Ledger"
         Button1.Visible = False
+        PanelBankFrom.Visible = True
     End Sub
 
     ''' <summary>Every ledger may pay in.</summary>
@@ -62,9 +63,9 @@ Public Class BankDeposit
     End Sub
 
     ''' <summary>
-    ''' Moves dAmt from payer to receiver under a new voucher: the receiver's L table gets a 'Dr'
-    ''' row with the amount as debit, the payer's a 'Cr' row with it as credit, and BankItem the
-    ''' account (idno), cheque and bank.
+    ''' Moves dAmt from payer to receiver under a new voucher: the receiver's L table gets the amount
+    ''' as debit (tagged 'Cr'), the payer's as credit (tagged 'Dr'), as dg1_CellClick reads them, and
+    ''' BankItem the account (idno), cheque and bank.
     ''' </summary>
     Protected Sub PostVoucher(ByVal receiver As String, ByVal payer As String, ByVal vType As String)
         If Val(dAmt.Text) <= 0 Or receiver = "" Or payer = "" Then
@@ -89,7 +90,7 @@ Public Class BankDeposit
             cmd.Parameters.AddWithValue("?", chDat.Text)
             cmd.ExecuteNonQuery()
 
-            st = "insert into L" & rid & " values(?,?,'Dr',?,?,?,0,?)"
+            st = "insert into L" & rid & " values(?,?,'Cr',?,?,?,0,?)"
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", CLng(vno.Text))
             cmd.Parameters.AddWithValue("?", dDat.Text)
@@ -99,7 +100,7 @@ Public Class BankDeposit
             cmd.Parameters.AddWithValue("?", rema.Text)
             cmd.ExecuteNonQuery()
 
-            st = "insert into L" & pid & " values(?,?,'Cr',?,?,0,?,?)"
+            st = "insert into L" & pid & " values(?,?,'Dr',?,?,0,?,?)"
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", CLng(vno.Text))
             cmd.Parameters.AddWithValue("?", dDat.Text)

@@ -71,18 +71,26 @@ Public Class BankFormsTests
         Assert.Equal(0, Query("select * from Voucher").Rows.Count)
 
         f.dAmt.Text = "5000"
+        f.dDat.Value = New Date(2025, 6, 12)
+        f.chDat.Value = New Date(2025, 6, 10)
         f.save.PerformClick()
+        ' The listed deposit, clicked, gives back its amount.
+        f.dp1.Value = New Date(2025, 6, 1)
+        f.disp.PerformClick()
+        ClickCell(f.dg1, 0, 0)
+        Assert.Equal("5000", f.dAmt.Text)
         f.Close()
-        Dim bank = Query("select * from L2")
-        Assert.Equal("Dr", bank.Rows(0)("DrCr"))
+        Dim bank = Query("select * from L" & LedgerId("SBI-OD, 1001"))
+        Assert.Equal("Cr", bank.Rows(0)("DrCr"))
         Assert.Equal("Ram Traders", bank.Rows(0)("Lname"))
         Assert.Equal(5000.0, CDbl(bank.Rows(0)("Debit")))
-        Dim party = Query("select * from L3")
-        Assert.Equal("Cr", party.Rows(0)("DrCr"))
+        Dim party = Query("select * from L" & LedgerId("Ram Traders"))
+        Assert.Equal("Dr", party.Rows(0)("DrCr"))
         Assert.Equal(5000.0, CDbl(party.Rows(0)("Credit")))
         Dim item = Query("select * from BankItem")
         Assert.Equal(2L, CLng(item.Rows(0)("IdNo")))
         Assert.Equal("UTR778", item.Rows(0)("ChequeNo"))
+        Assert.Equal("10-06-2025", item.Rows(0)("ChequeDate"))
         Assert.Equal(1, Query("select * from Voucher").Rows.Count)
     End Sub
 

@@ -87,7 +87,14 @@ Public Class MainMenuTests
         Dim neft = CType(opened(0), BankDeposit)
         Assert.False(neft.rd11.Visible)
         Assert.True(neft.rd22.Checked)
+        Assert.True(neft.PanelBankFrom.Visible)
         CloseAll(opened)
+        ' A withdrawal and a transfer show the cheque panel too.
+        For Each b In {"Button42", "Button58"}
+            opened = Click(b)
+            Assert.True(CType(opened(0), BankDeposit).PanelBankFrom.Visible, b)
+            CloseAll(opened)
+        Next
 
         opened = Click("Button64")
         Dim cash = CType(opened(0), BankDeposit)
