@@ -201,9 +201,10 @@ Public Class DuePay
     End Sub
     ''' <summary>
     ''' Rebuilds DueRecePrint with one row per ledger name in column 0 of ss, holding the credit
-    ''' total, the debit total and their difference.
+    ''' total, the debit total and their difference; for debtors (DueRece) the debit total, the
+    ''' credit total and their difference.
     ''' </summary>
-    Sub dueFuncSumm(ByVal ss As String)
+    Sub dueFuncSumm(ByVal ss As String, Optional ByVal debtors As Boolean = False)
         Dim pname As String = ""
         Try
             If cn.State = ConnectionState.Closed Then
@@ -253,6 +254,7 @@ Public Class DuePay
                 ' With no entries in the period, the summary uses the stored ob and os alone: os
                 ' 50000 and ob 20000 leave 30000 pending.
                 If rr = 0 Then
+                    If debtors Then oc = ob : ob = os : os = oc
                     st = "insert into DueRecePrint values('','','" & SqlText(pname) & "'," & os & "," & ob & "," & os - ob & ",'','','','')"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
@@ -330,7 +332,8 @@ Public Class DuePay
                     End Try
 
                     ' The balance is the credit total minus the debit total, so 80000 against
-                    ' 30000 gives 50000.
+                    ' 30000 gives 50000 (for debtors the debit total less the credit total).
+                    If debtors Then Balan = ltotal : ltotal = Rtotal : Rtotal = Balan
                     Balan = Rtotal - ltotal
 
                     st = "Update SalePrint set NetAmt=" & ltotal & ",LessAmt=" & Rtotal & ",Amount=" & Balan & " where Buyer='" & SqlText(pname) & "'"

@@ -83,7 +83,7 @@ Public Class DueRece
 
     ''' <summary>
     ''' DuePay's ledger summary (dueFuncSumm) run on the Sundry Debtors: per buyer the sales
-    ''' (the L table's sixth value column), the receipts (its fifth) and what is pending.
+    ''' (the L table's Debit column), the receipts (its Credit) and what is pending.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim dp As New DuePay
@@ -91,7 +91,7 @@ Public Class DueRece
             Dim h As IntPtr = dp.dp1.Handle : h = dp.dp2.Handle
             dp.dp1.Value = dp1.Value
             dp.dp2.Value = dp2.Value
-            dp.dueFuncSumm("select Lname from Ledger where gName='Sundry Debtors' order by 1")
+            dp.dueFuncSumm("select Lname from Ledger where gName='Sundry Debtors' order by 1", True)
             If cn.State = ConnectionState.Closed Then cn.Open()
             If rBuy.Text <> "" And rBuy.Text <> "NA" Then
                 st = "delete from DueRecePrint where Buyer<>?"
