@@ -37,6 +37,8 @@ Public Class SetOpening
     End Sub
 
     Private Sub cnam_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cnam.SelectedIndexChanged
+        ' Removing the picked commodity (cdele) leaves nothing picked: nothing to look up.
+        If cnam.SelectedIndex = -1 Then Exit Sub
         Try
             st = "select * from " & commoTab & " where Commodity=?"
             adp = New OleDbDataAdapter(st, cn)

@@ -58,8 +58,13 @@ Public Class MastersSetOpeningTests
         f.Show()
         Enter(f, "MAIDA", "20", "10", "1", New Date(2025, 4, 1))
         f.csave.PerformClick()
+        f.cnam.SelectedItem = "MAIDA"
+        Messages.Clear()
         f.cdele.PerformClick()
         f.Close()
+        ' Only the question and the delete's own message.
+        Assert.Equal(2, Messages.Count)
+        Assert.Equal(" Successfully Commodity Deleted.", Messages(1))
         Assert.Equal(0, Query("select * from Commo").Rows.Count)
         Assert.Equal(0, Query("select * from sqlite_master where name like 'stockMAIDA%'").Rows.Count)
     End Sub
