@@ -102,6 +102,29 @@ Public Module Harness
         Return rows
     End Function
 
+    ''' <summary>
+    ''' The outside program (a stand-in beside the tests) that a job of this process started, found
+    ''' by its name within 5 seconds and ended, so that no window stays open: its command line.
+    ''' </summary>
+    Public Function EndStarted(ByVal program As String) As String
+        Dim child As String = "PPid:" & vbTab & Process.GetCurrentProcess().Id & vbLf
+        For n As Integer = 1 To 50
+            For Each x As Process In Process.GetProcesses()
+                Try
+                    Dim line As String = File.ReadAllText("/proc/" & x.Id & "/cmdline").Replace(ChrW(0), " ")
+                    If line.Contains(program) AndAlso File.ReadAllText("/proc/" & x.Id & "/status").Contains(child) Then
+                        x.Kill()
+                        Return line
+                    End If
+                Catch ex As IOException
+                    ' The process has ended meanwhile.
+                End Try
+            Next
+            Threading.Thread.Sleep(100)
+        Next
+        Return Nothing
+    End Function
+
     ''' <summary>The rows that a report viewer shows.</summary>
     Public Function ViewerRows(ByVal viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer) As DataTable
         Return CType(viewer.Grid.DataSource, DataTable)

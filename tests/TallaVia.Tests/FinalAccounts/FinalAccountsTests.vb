@@ -280,6 +280,7 @@ Public Class FinalAccountsTests
         s.Close()
         File.Delete("report.xls")
         f.exp_excel.PerformClick()
+        EndStarted("excel.Exe")
         Assert.Contains("Hari Mills", File.ReadAllText("report.xls"))
         f.Button1.PerformClick()
         Assert.Equal(0, f.dg1.RowCount)

@@ -187,11 +187,8 @@ Public Class LedgerEntryTests
         Assert.Contains("Total:(2) = 120.5", s.t1.Text)
         s.Close()
         IO.File.Delete("report.xls")
-        Try
-            f.exp_excel.PerformClick()
-        Catch ex As ComponentModel.Win32Exception
-            ' Excel itself is not there (the code does not catch this).
-        End Try
+        f.exp_excel.PerformClick()
+        Assert.EndsWith("excel.Exe report.xls ", EndStarted("excel.Exe"))
         Dim lines = IO.File.ReadAllLines("report.xls")
         Assert.Equal(4, lines.Length)
         Assert.Contains("Shyam", lines(3))

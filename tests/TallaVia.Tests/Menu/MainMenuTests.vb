@@ -126,23 +126,8 @@ Public Class MainMenuTests
         For Each entry In {"Button57 StoreApp", "ChallanToolStripMenuItem FlourMill2324OnlySaleChallan"}
             Dim p = entry.Split(" "c)
             Click(p(0))
-            Dim started As Process = Nothing
-            For n As Integer = 1 To 50
-                started = Process.GetProcesses().FirstOrDefault(Function(x) CommandLine(x).Contains(p(1) & ".exe"))
-                If started IsNot Nothing Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.NotNull(started)
-            started.Kill()
+            Assert.NotNull(EndStarted(p(1) & ".exe"))
         Next
         Assert.Empty(Messages)
     End Sub
-
-    Private Shared Function CommandLine(ByVal p As Process) As String
-        Try
-            Return IO.File.ReadAllText("/proc/" & p.Id & "/cmdline")
-        Catch ex As Exception
-            Return ""
-        End Try
-    End Function
 End Class

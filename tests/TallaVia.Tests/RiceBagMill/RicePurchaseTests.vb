@@ -167,11 +167,8 @@ Public Class RicePurchaseTests
         f.Show()
         f.Button2.PerformClick()
         IO.File.Delete("report.xls")
-        Try
-            f.exp_excel.PerformClick()
-        Catch ex As System.ComponentModel.Win32Exception
-            ' excel.Exe is not there; exp_excel has no Catch of its own.
-        End Try
+        f.exp_excel.PerformClick()
+        EndStarted("excel.Exe")
         f.Close()
         Dim lines = IO.File.ReadAllLines("report.xls")
         Assert.Equal(3, lines.Length)

@@ -221,8 +221,8 @@ Public Class SaleReturnTests
         f.dgSum.PerformClick()
         Assert.Contains(Messages, Function(m) m.Contains("Total = 100"))
         IO.File.Delete("report.xls")
-        ' The form starts Excel without a Catch of its own: here (no Excel) that start fails.
-        Assert.Throws(Of System.ComponentModel.Win32Exception)(Sub() f.exp_excel.PerformClick())
+        f.exp_excel.PerformClick()
+        EndStarted("excel.Exe")
         Assert.Contains("ATTA", IO.File.ReadAllText("report.xls"))
         f.Close()
     End Sub

@@ -173,8 +173,8 @@ Public Class SaleNoGstTests
         f.dgSum.PerformClick()
         Assert.Contains("No of cells selected=2" & Environment.NewLine & "Total = 19000", Messages)
         IO.File.Delete("report.xls")
-        ' The form's own export then starts Excel, which is not on this machine.
-        Assert.Throws(Of System.ComponentModel.Win32Exception)(Sub() f.exp_excel.PerformClick())
+        f.exp_excel.PerformClick()
+        EndStarted("excel.Exe")
         Dim x = IO.File.ReadAllText("report.xls")
         Assert.Contains("Commodity", x)
         Assert.Contains("BHUSHI - 40 Kg", x)

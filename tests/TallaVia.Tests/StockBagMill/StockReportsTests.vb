@@ -37,8 +37,8 @@ Public Class StockBagMillReportsTests
         Assert.Contains("Total:(2) = " & total, d.t1.Text)
         d.Close()
         IO.File.Delete("report.xls")
-        ' excel.Exe is not there; exp_excel has no Catch of its own.
-        Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Sub() Click(exp_excel))
+        Click(exp_excel)
+        EndStarted("excel.Exe")
         Dim lines = IO.File.ReadAllLines("report.xls")
         Assert.Equal(dg1.RowCount, lines.Length)
         Assert.StartsWith("SDate,Opening,Production,Total,Delivered,Closing", lines(0))

@@ -175,8 +175,8 @@ Public Class CommonExpTests
         f.rd11.PerformClick()
         Pay(f, "250")
         IO.File.Delete("report.xls")
-        ' Excel itself is not here: starting it throws after the file is written.
-        Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Sub() f.exp_excel.PerformClick())
+        f.exp_excel.PerformClick()
+        EndStarted("excel.Exe")
         f.Close()
         Assert.Equal({"You can find the file report.xls"}, Messages)
         Dim lines = IO.File.ReadAllLines("report.xls")

@@ -55,7 +55,8 @@ Public Class VoucherFormsTests
         f.vno.Text = "2"
         f.Button6.PerformClick()
         IO.File.Delete("report.xls")
-        Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Sub() f.exp_excel.PerformClick())
+        f.exp_excel.PerformClick()
+        EndStarted("excel.Exe")
         f.Close()
         Assert.Equal({"1 Dr Vehicle Fuel Expenses Payment 0 700"}, Book(1))
         Assert.True(IO.File.Exists("report.xls"))

@@ -156,11 +156,8 @@ Public Class WheatPurchaseTests
     Public Sub ExportWritesTheGridToReportXls()
         Dim f = SaveBill(10, "Ram Traders", "100", "2500")
         IO.File.Delete("report.xls")
-        Try
-            f.exp_excel.PerformClick()
-        Catch ex As System.ComponentModel.Win32Exception
-            ' excel.Exe is not there; exp_excel has no Catch of its own.
-        End Try
+        f.exp_excel.PerformClick()
+        EndStarted("excel.Exe")
         f.Close()
         Dim lines = IO.File.ReadAllLines("report.xls")
         Assert.StartsWith("BILL_NO,BILL_Dat,Supplier", lines(0))

@@ -104,12 +104,13 @@ Public Class WheatReturnPayTests
         f.Button5.PerformClick()
         Assert.Equal("Save Sundry Creditors=2", Messages.Last)
         Assert.Equal({"Ram Traders|0|150000", "Shyam Agro|0|104000"}, Col(Query("select Lname||'|'||cast(OpenDebit as integer)||'|'||cast(OpenCredit as integer) as x from LedgerBalance order by 1"), "x"))
-        ' The workbook of all suppliers is saved beside the program; Excel itself is not here.
+        ' The workbook of all suppliers is saved beside the program.
         Dim book = IO.Path.Combine(Application.StartupPath, "28-02-2026-Payable.xls")
         IO.File.Delete(book)
         f.Button4.PerformClick()
+        EndStarted("excel.Exe")
         f.Close()
-        Assert.Contains("Cannot find the specified file", Messages.Last)
+        Assert.Equal("Save Sundry Creditors=2", Messages.Last)
         Assert.Contains("Shyam Agro", IO.File.ReadAllText(book))
     End Sub
 End Class
