@@ -253,7 +253,7 @@ Partial Public Class MillWork
             Next
 
             totB.Text = amt
-            fAmt.Text = totB.Text
+            finalAmt()
             totQ.Text = tq
 
         Catch ex As Exception
@@ -288,6 +288,16 @@ Partial Public Class MillWork
             ' follow the order of the "?" marks.
             cmd.Parameters.AddWithValue("?", CDbl(cNo.Text))
             cmd.ExecuteNonQuery()
+
+            ' Each work's ledger loses the entry its item save (bsave_1) wrote under this voucher.
+            st = "select WorkName from MillWorkItem where Challan=?"
+            adp = New OleDb.OleDbDataAdapter(st, cn)
+            adp.SelectCommand.Parameters.AddWithValue("?", CDbl(cNo.Text))
+            Dim works As New DataTable
+            adp.Fill(works)
+            For Each w As DataRow In works.Rows
+                DeleteVoucherEntries(w.Item(0).ToString, CDbl(vno.Text))
+            Next
 
             st = "delete from MillWorkItem where Challan=?"
             cmd = New OleDb.OleDbCommand(st, cn)

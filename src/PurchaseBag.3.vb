@@ -116,9 +116,9 @@ Partial Public Class PurchaseBag
 
     Private Sub amt_Click(sender As Object, e As EventArgs) Handles amt.Click
         Try
-            ' Text-to-number conversion is implicit, so a blank or non-numeric rate or bag count
-            ' throws and amt is left unchanged. A rate of 12.5 on 40 bags gives "500.00".
-            amt.Text = Format(rat.Text * bag.Text, "0.00")
+            ' Text-to-number conversion is implicit, so a blank or non-numeric rate or quantity
+            ' throws and amt is left unchanged. A rate of 12.5 on a quantity of 40 gives "500.00".
+            amt.Text = Format(rat.Text * qt.Text, "0.00")
 
         Catch ex As Exception
             MsgBox("Wrond Data Input.")

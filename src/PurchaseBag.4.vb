@@ -33,15 +33,15 @@ Partial Public Class PurchaseBag
     End Sub
 
     Private Sub bsave_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bsave_1.Click
-        MemoSaveItem(Me, "PurchaseBagItem", "bag", "Purchase", "Purchase Journal", AddressOf showItem)
+        MemoSaveItem(Me, "PurchaseBagItem", "qt", "Purchase", "Purchase Journal", AddressOf showItem)
     End Sub
 
     Private Sub delete_item_Click(ByVal sender As Object, ByVal e As EventArgs) Handles delete_item.Click
-        MemoDeleteItem(Me, "PurchaseBagItem", "Commodity", "bag", Sub() showItem("select  * from PurchaseBagItem where Challan=" & CDbl(cNo.Text).ToString(System.Globalization.CultureInfo.InvariantCulture)))
+        MemoDeleteItem(Me, "PurchaseBagItem", "Commodity", "qt", Sub() showItem("select  * from PurchaseBagItem where Challan=" & CDbl(cNo.Text).ToString(System.Globalization.CultureInfo.InvariantCulture)))
     End Sub
 
     Private Sub cDELETE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cDELETE.Click
-        MemoDelete(Me, "PurchaseBagMaster", "PurchaseBagItem", 2)
+        MemoDelete(Me, "PurchaseBagMaster", "PurchaseBagItem", 4)
     End Sub
 
     Private Sub saveMaster_Click(ByVal sender As Object, ByVal e As EventArgs) Handles saveMaster.Click
@@ -73,7 +73,7 @@ Partial Public Class PurchaseBag
     End Sub
 
     Private Sub rat_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles rat.Leave
-        MemoAmount(Me, "bag")
+        MemoAmount(Me, "qt")
     End Sub
 
     Private Sub rd11_Click(ByVal sender As Object, ByVal e As EventArgs) Handles rd11.Click

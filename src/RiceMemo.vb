@@ -205,7 +205,8 @@ Module RiceMemo
 
     ''' <summary>
     ''' showItem of a memo form: lists the item rows of query ddd in dg1 (count in co), leaves the
-    ''' last row's figures in the item fields and totals the net (totB) and quantity (totQ).
+    ''' last row's figures in the item fields and totals the net (totB) and quantity (totQ); the
+    ''' final amount (fAmt) is the form's finalAmt of that total.
     ''' </summary>
     Sub MemoShowItem(ByVal f As Form, ByVal ddd As String)
         Dim dg1 As DataGridView = Ctl(f, "dg1")
@@ -236,7 +237,7 @@ Module RiceMemo
                 b = b + dsDepo.Tables("cha").Rows(i).Item(11).ToString 'net
                 Ctl(f, "net").Text = Ctl(f, "amt").Text
                 Ctl(f, "totB").Text = b
-                Ctl(f, "fAmt").Text = Ctl(f, "totB").Text + 0 + Val(Ctl(f, "OtherAmt1").Text)
+                CallByName(f, "finalAmt", CallType.Method)
                 Ctl(f, "totQ").Text = qtt
             Next
             Ctl(f, "totB").Text = b

@@ -27,10 +27,10 @@ Public Class BagPurchaseTests
         Return f
     End Function
 
-    ''' <summary>Picks the bag, types the count, and leaves the rate (rate from CommoBag).</summary>
+    ''' <summary>Picks the bag, types the quantity, and leaves the rate (rate from CommoBag).</summary>
     Private Sub Item(ByVal f As PurchaseBag, ByVal c As String, ByVal bags As String, ByVal amount As String)
         f.comm.Text = c
-        f.bag.Text = bags
+        f.qt.Text = bags
         LeaveBox(f.rat)
         Assert.Equal(amount & ".00", f.amt.Text)
         f.net.Text = f.amt.Text
@@ -60,7 +60,7 @@ Public Class BagPurchaseTests
         f.rd33.PerformClick()
         f.comm.Text = "BAG_50KG"
         Assert.Equal("30", f.rat.Text)
-        f.bag.Text = "40"
+        f.qt.Text = "40"
         LeaveBox(f.rat)
         Assert.Equal("1200.00", f.amt.Text)
         f.CGSTrat.Text = "5"
@@ -79,12 +79,20 @@ Public Class BagPurchaseTests
     End Sub
 
     <Fact>
-    Public Sub UpdateMemoChangesItsHead()
-        Memo(3).Close()
-        Dim f As New PurchaseBag
+    Public Sub BrowsedMemoShowsItsFinalAndUpdateChangesItsHead()
+        Dim f = Memo(3)
+        f.OtherAmt1.Text = "150"
+        f.OtherAmt2.Text = "50"
+        LeaveBox(f.OtherAmt2)
+        f.finalS.PerformClick()
+        f.Close()
+        f = New PurchaseBag
         f.Show()
         f.cNo.Text = "1"
         Assert.Equal("3900", f.totB.Text)
+        Assert.Equal("4100.00", f.fAmt.Text)
+        f.finalS.PerformClick()
+        Assert.Equal(4100.0, CDbl(Scalar("select Credit from L" & LedgerId("Jute House"))))
         f.tno.Text = "WB-10"
         f.cdat.Value = New Date(2026, 2, 4)
         f.updat.PerformClick()

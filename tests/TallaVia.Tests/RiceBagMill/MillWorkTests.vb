@@ -10,12 +10,13 @@ Public Class MillWorkTests
         Execute("insert into MillWorkBng values('Stitching',1.5)")
     End Sub
 
-    Private Function Memo(ByVal agent As String, ByVal day As Integer) As MillWork
+    Private Function Memo(ByVal agent As String, ByVal day As Integer, Optional ByVal charge As String = "0") As MillWork
         Dim f As New MillWork
         f.Show()
         f.cdat.Value = New Date(2026, 3, day)
         f.rd33.PerformClick()
         f.cBuy.Text = agent
+        f.OtherAmt1.Text = charge
         f.saveMaster.PerformClick()
         Work(f, "Loading", "200", "500.00")
         Work(f, "Stitching", "100", "150.00")
@@ -65,17 +66,20 @@ Public Class MillWorkTests
     End Sub
 
     <Fact>
-    Public Sub DeleteItemThenMemo()
+    Public Sub BrowsedMemoShowsItsFinalAndDeletesTakeTheirPostings()
+        Memo("Kalu Agent", 1, "50").Close()
         Dim f = Memo("Ramu Agent", 2)
         DoubleClickRow(f.dg1, 0)
         f.delete_item.PerformClick()
         Assert.Equal("150", f.totB.Text)
-        Assert.Equal(0L, Scalar("select count(*) from L3"))
+        Dim works = "select vNo from L" & LedgerId("Loading") & " union all select vNo from L" & LedgerId("Stitching")
+        Assert.Equal(3L, Scalar("select count(*) from (" & works & ")"))
+        f.cNo.Text = "1"
+        Assert.Equal("700.00", f.fAmt.Text)
         f.cDELETE.PerformClick()
         f.Close()
-        For Each tb As String In {"MillWorkMaster", "MillWorkItem", "Voucher"}
-            Assert.Equal(0L, Scalar("select count(*) from " & tb))
-        Next
+        ' Memo 2 and its Stitching (voucher 2) are all that stay.
+        Assert.Equal({"2", "2", "2", "2"}, Col(Query("select Challan as x from MillWorkMaster union all select Challan from MillWorkItem union all select VNo from Voucher union all " & works), "x"))
     End Sub
 
     <Fact>
