@@ -67,7 +67,16 @@ Partial Public Class PurchasePaddys
             Dim row As DataRow = BillRow()
             If row Is Nothing Then Exit Sub
             Dim vnn As Long = CLng(row.Item(10).ToString)
-            Dim ID As Integer = LedgerId(row.Item(2).ToString)
+            ' The bill's voucher is followed by one voucher for each charge above 0 (saveMaster), in
+            ' the supplier's, Cash's and the charge's own ledger: vouchers vnn to last.
+            Dim last As Long = vnn
+            Dim ledgers As New List(Of String) From {row.Item(2).ToString, "Cash"}
+            For Each ch As KeyValuePair(Of Integer, String) In New Dictionary(Of Integer, String) From {{11, "Unloading Charges"}, {12, "Freight Paid"}, {25, "Bag Amount Less"}, {13, "Brokerage"}, {26, "Baksis"}, {20, "Advance"}}
+                If Val(row.Item(ch.Key).ToString) > 0 Then
+                    last += 1
+                    ledgers.Add(ch.Value)
+                End If
+            Next
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
             End If
@@ -75,13 +84,17 @@ Partial Public Class PurchasePaddys
             cmd = New OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", CDbl(rNo.Text))
             cmd.ExecuteNonQuery()
-            st = "delete from L" & ID & " where vNo=?"
+            For Each ln As String In ledgers
+                st = "delete from L" & LedgerId(ln) & " where vNo between ? and ?"
+                cmd = New OleDbCommand(st, cn)
+                cmd.Parameters.AddWithValue("?", vnn)
+                cmd.Parameters.AddWithValue("?", last)
+                cmd.ExecuteNonQuery()
+            Next
+            st = "delete from Voucher Where VNo between ? and ?"
             cmd = New OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", vnn)
-            cmd.ExecuteNonQuery()
-            st = "delete from Voucher Where VNo=?"
-            cmd = New OleDbCommand(st, cn)
-            cmd.Parameters.AddWithValue("?", vnn)
+            cmd.Parameters.AddWithValue("?", last)
             cmd.ExecuteNonQuery()
             showItem("select * from WheatMaster order by BILL_NO desc ")
             MsgBox(" Successfully Bill Deleted.")

@@ -63,17 +63,19 @@ Public Class WheatPurchaseTests
     End Sub
 
     <Fact>
-    Public Sub DeletedBillTakesItsPurchasePostingWithIt()
-        Dim f = SaveBill(10, "Ram Traders", "100", "2500")
-        SaveBill(12, "Ram Traders", "40", "2600").Close()
+    Public Sub DeletedBillTakesItsPurchaseAndChargePostingsWithIt()
+        Dim f = SaveBill(10, "Ram Traders", "100", "2500", "500", "200")
+        SaveBill(12, "Ram Traders", "40", "2600", "300").Close()
         f.rNo.Text = "1"
         f.dele.PerformClick()
         f.Close()
         Assert.Equal("Confirm Delete The Bill?", Messages(2))
         Assert.Equal(" Successfully Bill Deleted.", Messages(3))
         Assert.Equal({"2"}, Col(Query("select BILL_NO from WheatMaster"), "BILL_NO"))
-        Assert.Equal({"2"}, Col(Query("select vNo from L2"), "vNo"))
-        Assert.Equal({"2"}, Col(Query("select VNo from Voucher"), "VNo"))
+        ' Bill 1 wrote vouchers 1 to 3 (its unloading and brokerage); bill 2's 4 and 5 stay.
+        Assert.Equal({"4", "5"}, Col(Query("select VNo from Voucher order by 1"), "VNo"))
+        Dim l As Func(Of String, String) = Function(n) " select vNo from L" & LedgerId(n)
+        Assert.Equal({"4", "5", "5", "5"}, Col(Query(l("Ram Traders") & " union all" & l("Cash") & " union all" & l("Unloading Charges") & " union all" & l("Brokerage")), "vNo"))
     End Sub
 
     <Fact>
