@@ -281,10 +281,12 @@ Public Class SaudaBook
     Public Sub dg1_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         Try
             If e.RowIndex < 0 Or e.RowIndex = dg1.RowCount - 1 Then Exit Sub
+            ' The row is read before the sauda is shown, which binds dg1 to its items.
+            Dim cm As Object = If(dg1.ColumnCount > 1, dg1.Rows(e.RowIndex).Cells(1).Value, Nothing)
             C("rNo").Text = dg1.Rows(e.RowIndex).Cells(0).Value.ToString
             rNo_SelectedIndexChanged(sender, e)
-            If dg1.ColumnCount > 1 Then
-                C("comm").Text = dg1.Rows(e.RowIndex).Cells(1).Value.ToString
+            If cm IsNot Nothing Then
+                C("comm").Text = cm.ToString
             End If
         Catch ex As Exception
             MsgBox("Check Selection." & ex.ToString)

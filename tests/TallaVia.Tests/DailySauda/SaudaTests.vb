@@ -29,6 +29,12 @@ Public Class SaudaTests
         f.rrem.Text = "by rail" : f.cupdat.PerformClick()
         f.downMemo.PerformClick()
         Assert.Equal("1", f.rNo.Text) : Assert.Equal("0.5", f.broRat.Text) : Assert.Equal("Valid", f.L1.Text)
+        ' A double click on the list's second row opens that sauda.
+        f.cdisp.PerformClick()
+        f.comm.Text = ""
+        DoubleClickRow(f.dg1, 1)
+        Assert.Equal("2|Mohan Mills|by rail|WHEAT", f.rNo.Text & "|" & f.rBuy.Text & "|" & f.rrem.Text & "|" & f.comm.Text)
+        Assert.DoesNotContain(Messages, Function(m) m.StartsWith("Check Selection"))
         Assert.Equal("by rail", Query("select Remark from SaudaPurMaster where SaudaNo=2").Rows(0)(0))
         ' Two deliveries against sauda 1, one paid in part.
         Execute("insert into WheatMaster(BILL_NO,BILL_Dat,Supplier,SaudaNo,Commodity,Bag,Qty,NetAmt) values(1,'02-04-2025','Ram Traders','1','WHEAT',40,2000,49000)")
