@@ -10,9 +10,11 @@ CREATE TABLE Ledger(IDno number primary key, LName Text, gName Text, Bal Text, L
 CREATE TABLE LGroup(LGroup Text primary key, Bal Text);
 CREATE TABLE Voucher(VNo number primary key, VDate Text);
 CREATE TABLE LedgerPrint(vNo number, vDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text, Period Text, HeadLedger Text, Type Text, OpenDate Text, OpenDrCr Text, OpenDebit number, OpenCredit number, CloseDrCr Text, CloseDebit number, CloseCredit number);
-INSERT INTO Ledger VALUES(1, 'Cash', 'Cash-in-hand', 'Assets', '', 'Cash', '', '01-04-2025', 0, 0, '');
+-- Cash is ledger 8 (table L8): the cash statement (BSdisplay ExpInc) and the wheat payments summary
+-- (PurchasePaddys Button16) read the cash book as L8. New ledgers take max(IDno)+1, so 9 onwards.
+INSERT INTO Ledger VALUES(8, 'Cash', 'Cash-in-hand', 'Assets', '', 'Cash', '', '01-04-2025', 0, 0, '');
 INSERT INTO LGroup VALUES('Cash-in-hand', 'Assets');
-CREATE TABLE L1(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text);
+CREATE TABLE L8(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text);
 
 -- Bank and cash forms (issue 3)
 CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);

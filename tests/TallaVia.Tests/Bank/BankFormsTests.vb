@@ -43,12 +43,13 @@ Public Class BankFormsTests
     <Fact>
     Public Sub AnAccountIsChangedAndRemovedFromItsGridRow()
         AddAccount("SBI", "1001", True)
+        Dim id As Integer = LedgerId("SBI-OD, 1001")
         Dim f As New BankAccHandle
         f.Show()
         ClickCell(f.dg1, 0, 0)
         f.rdCA.Checked = True
         f.updat.PerformClick()
-        Assert.Equal("SBI-C/A, 1001", Query("select LName from Ledger where IDno=2").Rows(0)(0))
+        Assert.Equal("SBI-C/A, 1001", Query("select LName from Ledger where IDno=" & id).Rows(0)(0))
         f.remov.PerformClick()
         f.Close()
         Assert.Equal(0, Query("select * from BankMaster").Rows.Count)
@@ -73,7 +74,7 @@ Public Class BankFormsTests
         f.dAmt.Text = "5000"
         f.save.PerformClick()
         f.Close()
-        Dim bank = Query("select * from L2")
+        Dim bank = Query("select * from L" & LedgerId("SBI-OD, 1001"))
         Assert.Equal("Dr", bank.Rows(0)("DrCr"))
         Assert.Equal("Ram Traders", bank.Rows(0)("Lname"))
         Assert.Equal(5000.0, CDbl(bank.Rows(0)("Debit")))
@@ -81,7 +82,7 @@ Public Class BankFormsTests
         Assert.Equal("Cr", party.Rows(0)("DrCr"))
         Assert.Equal(5000.0, CDbl(party.Rows(0)("Credit")))
         Dim item = Query("select * from BankItem")
-        Assert.Equal(2L, CLng(item.Rows(0)("IdNo")))
+        Assert.Equal(CLng(LedgerId("SBI-OD, 1001")), CLng(item.Rows(0)("IdNo")))
         Assert.Equal("UTR778", item.Rows(0)("ChequeNo"))
         Assert.Equal(1, Query("select * from Voucher").Rows.Count)
     End Sub
@@ -99,8 +100,8 @@ Public Class BankFormsTests
         f.dAmt.Text = "700"
         f.save.PerformClick()
         f.Close()
-        Assert.Equal(700.0, CDbl(Query("select Credit from L1").Rows(0)(0)))
-        Assert.Equal(700.0, CDbl(Query("select Debit from L2").Rows(0)(0)))
+        Assert.Equal(700.0, CDbl(Query("select Credit from L" & LedgerId("Cash")).Rows(0)(0)))
+        Assert.Equal(700.0, CDbl(Query("select Debit from L" & LedgerId("SBI-OD, 1001")).Rows(0)(0)))
     End Sub
 
     <Fact>
@@ -113,10 +114,10 @@ Public Class BankFormsTests
         f.dAmt.Text = "2000"
         f.save.PerformClick()
         f.Close()
-        Dim bank = Query("select * from L2")
+        Dim bank = Query("select * from L" & LedgerId("SBI-OD, 1001"))
         Assert.Equal(2000.0, CDbl(bank.Rows(0)("Credit")))
         Assert.Equal("Contra", bank.Rows(0)("vType"))
-        Assert.Equal(2000.0, CDbl(Query("select Debit from L1").Rows(0)(0)))
+        Assert.Equal(2000.0, CDbl(Query("select Debit from L" & LedgerId("Cash")).Rows(0)(0)))
     End Sub
 
     <Fact>
@@ -136,8 +137,8 @@ Public Class BankFormsTests
         f.toAcno.Text = "2002"
         f.save.PerformClick()
         f.Close()
-        Assert.Equal(1500.0, CDbl(Query("select Credit from L2").Rows(0)(0)))
-        Assert.Equal(1500.0, CDbl(Query("select Debit from L3").Rows(0)(0)))
+        Assert.Equal(1500.0, CDbl(Query("select Credit from L" & LedgerId("SBI-OD, 1001")).Rows(0)(0)))
+        Assert.Equal(1500.0, CDbl(Query("select Debit from L" & LedgerId("HDFC-C/A, 2002")).Rows(0)(0)))
         Assert.Equal(1, Query("select * from Voucher").Rows.Count)
     End Sub
 

@@ -185,12 +185,32 @@ Public Class FinalAccountsTests
 
     <Fact>
     Public Sub MonthlyCashStatementPairsExpensesWithReceiptsAndShowsCashInHand()
-        Execute("update Ledger set OpenDebit=5000 where IDno=1")
-        Execute("insert into L1 values(1,'20-03-2025','','Shyam','',2000,500,'')")
-        Ledger(2, "Electricity", "Indirect Expenses", {"10-05-2025", "Cash", 300, 0}, {"11-06-2025", "Cash", 200, 0})
+        Execute("update Ledger set OpenDebit=5000 where IDno=" & LedgerId("Cash"))
+        Execute("insert into L" & LedgerId("Cash") & " values(99,'20-03-2025','','Shyam','',2000,500,'')")
+        Ledger(2, "Electricity", "Indirect Expenses", {"11-06-2025", "Cash", 200, 0})
         Ledger(3, "SAMPLE PARTNER (NORTH DEPOT)", "Sundry Creditors", {"12-05-2025", "Cash", 250, 0})
-        Ledger(8, "Cash Payments", "Cash-in-hand", {"13-05-2025", "Ramu", 0, 1000}, {"14-05-2025", "Shyam", 700, 0})
+        Ledger(4, "Ramu", "Sundry Creditors")
+        Ledger(5, "Shyam", "Sundry Debtors")
         Execute("insert into WheatMaster(BILL_NO,Supplier) values(1,'Ramu')")
+        ' Cash vouchers made in their forms: Electricity paid (CommonExp), Ramu's wheat bill paid
+        ' (PayToPartyWheat) and Shyam's money received (CashReceive).
+        Dim c As New CommonExp
+        c.CommonExp_Load(Nothing, EventArgs.Empty)
+        c.Text = "Electricity" : c.ti.Text = "Electricity" : c.lna.Text = "Electricity"
+        c.Show()
+        c.rd11.PerformClick()
+        c.dDat.Value = New Date(2025, 5, 10) : c.dAmt.Text = "300" : c.save.PerformClick()
+        c.Close()
+        Dim w As New PayToPartyWheat
+        w.Show()
+        w.dDat.Value = New Date(2025, 5, 13) : w.lna.Text = "Ramu" : w.rd11.Checked = True : w.payTo.Text = "Cash" : w.cNoDue.Text = "1"
+        w.dAmt.Text = "1000" : w.save.PerformClick()
+        w.Close()
+        Dim cr As New CashReceive
+        cr.Show()
+        cr.dDat.Value = New Date(2025, 5, 14) : cr.lna.Text = "Cash" : cr.recFrom.Text = "Shyam"
+        cr.dAmt.Text = "700" : cr.save.PerformClick()
+        cr.Close()
         Execute("insert into SaleMaster(Challan,Challan_Date,Ledger,OtherChargeAmt) values(1,'15-05-2025','Cash',50)")
         Execute("insert into SaleItem(Challan,Commodity,NetAmt) values(1,'RICE_A',400)")
         Dim f = OpenBS()
@@ -200,7 +220,7 @@ Public Class FinalAccountsTests
         f.ExpInc.PerformClick()
         Dim rows = Report()
         f.Close()
-        Assert.Empty(Messages)
+        Assert.Equal({" Successfully Saved."}, Messages.ToArray())
         Dim lines = rows.Rows.Cast(Of DataRow).Select(Function(x) x("Lname") & "=" & CDbl(x("Debit")) & "|" & x("vType") & "=" & CDbl(x("Credit"))).ToArray()
         Assert.Equal({"Miscellaneous Expenses=500|Opening Balanceas on 01-04-2025=6500",
                       "Paid to Paddy Suppliers=1000|Cash Sale=450",

@@ -4,7 +4,7 @@ Public Class LedgerBooksTests
 
     Public Sub New()
         FreshDatabase("LedgerBooksTests")
-        ' Cash is L1. Two parties, a bank account and an expense head, with their tables.
+        ' Cash is seeded. Two parties, a bank account and an expense head, with their tables.
         Execute("insert into Ledger values(2,'Ram','Sundry Debtors','Assets','','','','01-04-2025',0,0,'')")
         Execute("insert into Ledger values(3,'Shyam','Sundry Creditors','Liabilities','','','','01-04-2025',0,0,'')")
         Execute("insert into Ledger values(4,'SBI-C/A, 123','Cash & Bank Balances','Assets','5000','','','01-04-2025',1000,0,'')")
@@ -60,10 +60,10 @@ Public Class LedgerBooksTests
 
     <Fact>
     Public Sub CashBookHasTheOpeningFromEarlierVouchersAndTheClosing()
-        Execute("insert into L1 values(1,'01-04-2025','Cr','Ram','Receipt',500,0,'')")
-        Execute("insert into L1 values(2,'02-04-2025','Cr','Ram','Receipt',300,0,'')")
-        Execute("insert into L1 values(3,'03-04-2025','Dr','Light Bill','Payment',0,120,'')")
-        Execute("insert into L1 values(4,'01-05-2025','Cr','Ram','Receipt',999,0,'')")
+        Execute("insert into L" & LedgerId("Cash") & " values(1,'01-04-2025','Cr','Ram','Receipt',500,0,'')")
+        Execute("insert into L" & LedgerId("Cash") & " values(2,'02-04-2025','Cr','Ram','Receipt',300,0,'')")
+        Execute("insert into L" & LedgerId("Cash") & " values(3,'03-04-2025','Dr','Light Bill','Payment',0,120,'')")
+        Execute("insert into L" & LedgerId("Cash") & " values(4,'01-05-2025','Cr','Ram','Receipt',999,0,'')")
         Dim f As New CashBook
         f.Show()
         f.dp1.Value = New Date(2025, 4, 2)
@@ -126,7 +126,7 @@ Public Class LedgerBooksTests
     <Fact>
     Public Sub DayBookListsJournalsOfEveryLedgerButNotCashVouchers()
         Execute("insert into L2 values(1,'02-04-2025','Cr','Sales','Sale Journal',800,0,'')")
-        Execute("insert into L1 values(2,'02-04-2025','Cr','Ram','Receipt',300,0,'')")
+        Execute("insert into L" & LedgerId("Cash") & " values(2,'02-04-2025','Cr','Ram','Receipt',300,0,'')")
         Execute("insert into L3 values(3,'03-04-2025','Dr','Purchase','Purchase Journal',0,450,'')")
         Execute("insert into L3 values(4,'04-05-2025','Dr','Purchase','Purchase Journal',0,99,'')")
         Dim f As New DayBook

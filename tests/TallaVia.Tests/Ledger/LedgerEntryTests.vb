@@ -38,12 +38,12 @@ Public Class LedgerEntryTests
         f.opDat.Value = New Date(2025, 4, 1)
         f.creat.PerformClick()
         Dim row = Query("select * from Ledger where LName='Ram Traders'").Rows(0)
-        Assert.Equal(2L, CLng(row("IDno")))
+        Assert.Equal(CLng(LedgerId("Cash") + 1), CLng(row("IDno")))
         Assert.Equal("Sundry Creditors", row("gName"))
         Assert.Equal("Liabilities", row("Bal"))
         Assert.Equal("01-04-2025", row("OpenDate"))
         Assert.Equal("Liabilities", Query("select Bal from LGroup where LGroup='Sundry Creditors'").Rows(0)(0))
-        Assert.Equal(1, Query("select name from sqlite_master where name='L2'").Rows.Count)
+        Assert.Equal(1, Query("select name from sqlite_master where name='L" & LedgerId("Ram Traders") & "'").Rows.Count)
         Assert.Contains("Ledger Created.", Messages)
         Assert.Contains("Ram Traders", f.legL.Items.Cast(Of String))
         Assert.Contains("Sundry Creditors", f.grpL.Items.Cast(Of String))
@@ -59,20 +59,21 @@ Public Class LedgerEntryTests
         Open()
         Create("Shyam", "Sundry Debtors", f.rIn)
         f.leg.SelectedItem = "Shyam"
-        Assert.Equal("2", f.idno.Text)
+        Dim id As Integer = LedgerId("Shyam")
+        Assert.Equal(CStr(id), f.idno.Text)
         Assert.Equal("Sundry Debtors", f.grp.Text)
         Assert.True(f.rIn.Checked)
         f.ladd.Text = "Patna"
         f.rAs.Checked = True
         f.updat.PerformClick()
-        Dim row = Query("select * from Ledger where IDno=2").Rows(0)
+        Dim row = Query("select * from Ledger where IDno=" & id).Rows(0)
         Assert.Equal("Patna", row("Address"))
         Assert.Equal("Assets", row("Bal"))
         Assert.Contains("Ledger Updated.", Messages)
 
         f.remov.PerformClick()
-        Assert.Equal(0, Query("select * from Ledger where IDno=2").Rows.Count)
-        Assert.Equal(0, Query("select name from sqlite_master where name='L2'").Rows.Count)
+        Assert.Equal(0, Query("select * from Ledger where IDno=" & id).Rows.Count)
+        Assert.Equal(0, Query("select name from sqlite_master where name='L" & id & "'").Rows.Count)
     End Sub
 
     <Fact>
@@ -104,21 +105,21 @@ Public Class LedgerEntryTests
         f.lna.Text = "Shyam Lal"
         f.Button10.PerformClick()
         Assert.Equal("2", f.co.Text)
-        ' Rows are in LName order: Mohan (3) first.
+        ' Rows are in LName order: Mohan first.
         f.dg1.CurrentCell = f.dg1.Rows(0).Cells(1)
         f.dg1.Rows(0).Cells(1).Selected = True
         Dim click = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         click.Invoke(f.dg1, {New DataGridViewCellEventArgs(1, 0)})
         Assert.Equal("Mohan", f.leg.Text)
-        Assert.Equal("3", f.idno.Text)
+        Assert.Equal(CStr(LedgerId("Mohan")), f.idno.Text)
     End Sub
 
     <Fact>
     Public Sub HeadBalanceSumsOpeningAndPostingsPerLedger()
         Open()
         Create("Shyam", "Sundry Debtors", f.rAs, "100", "Shyam Lal")
-        Execute("insert into L2 values(1,'02-04-2025','Cr','Cash','Sale',250,0,'')")
-        Execute("insert into L2 values(2,'03-04-2025','Dr','Cash','Receipt',0,50,'')")
+        Execute("insert into L" & LedgerId("Shyam") & " values(1,'02-04-2025','Cr','Cash','Sale',250,0,'')")
+        Execute("insert into L" & LedgerId("Shyam") & " values(2,'03-04-2025','Dr','Cash','Receipt',0,50,'')")
         f.lna.Text = "Shyam Lal"
         f.Button11.PerformClick()
         Dim row = Query("select * from LedgerPrint").Rows(0)
@@ -136,9 +137,9 @@ Public Class LedgerEntryTests
         Open()
         Create("Shyam", "Sundry Debtors", f.rAs)
         Execute("insert into Voucher values(7,'02-04-2025')")
-        Execute("insert into L1 values(7,'02-04-2025','Cr','Shyam','Receipt',100,0,'')")
-        Execute("insert into L2 values(7,'02-04-2025','Dr','Cash','Receipt',0,100,'')")
-        Execute("insert into L2 values(8,'02-04-2025','Dr','Cash','Receipt',0,5,'')")
+        Execute("insert into L" & LedgerId("Cash") & " values(7,'02-04-2025','Cr','Shyam','Receipt',100,0,'')")
+        Execute("insert into L" & LedgerId("Shyam") & " values(7,'02-04-2025','Dr','Cash','Receipt',0,100,'')")
+        Execute("insert into L" & LedgerId("Shyam") & " values(8,'02-04-2025','Dr','Cash','Receipt',0,5,'')")
         f.Close()
         Open()
         f.vno.Text = "7"
@@ -146,12 +147,12 @@ Public Class LedgerEntryTests
         Assert.Equal({"Cash", "Shyam"}, f.lb1.Items.Cast(Of String).OrderBy(Function(x) x).ToArray)
         f.vty.Text = "Contra"
         f.Button8.PerformClick()
-        Assert.Equal("Contra", Query("select vType from L2 where vNo=7").Rows(0)(0))
-        Assert.Equal("Receipt", Query("select vType from L2 where vNo=8").Rows(0)(0))
+        Assert.Equal("Contra", Query("select vType from L" & LedgerId("Shyam") & " where vNo=7").Rows(0)(0))
+        Assert.Equal("Receipt", Query("select vType from L" & LedgerId("Shyam") & " where vNo=8").Rows(0)(0))
         f.Button4.PerformClick()
-        Assert.Equal(0, Query("select * from L1 where vNo=7").Rows.Count)
+        Assert.Equal(0, Query("select * from L" & LedgerId("Cash") & " where vNo=7").Rows.Count)
         Assert.Equal(0, Query("select * from Voucher").Rows.Count)
-        Assert.Equal(1, Query("select * from L2").Rows.Count)
+        Assert.Equal(1, Query("select * from L" & LedgerId("Shyam")).Rows.Count)
     End Sub
 
     <Fact>

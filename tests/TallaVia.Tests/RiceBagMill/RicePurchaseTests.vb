@@ -73,10 +73,10 @@ Public Class RicePurchaseTests
         f.fAmt.Text = "3100"
         f.finalS.PerformClick()
         f.Close()
-        Assert.Equal("Dr|Direct Purchase|Purchase", Query("select DrCr||'|'||Lname||'|'||vType from L1").Rows(0)(0))
-        Assert.Equal(3100.0, CDbl(Scalar("select Credit from L1")))
+        Assert.Equal("Dr|Direct Purchase|Purchase", Query("select DrCr||'|'||Lname||'|'||vType from L" & LedgerId("Cash")).Rows(0)(0))
+        Assert.Equal(3100.0, CDbl(Scalar("select Credit from L" & LedgerId("Cash"))))
         Assert.Equal("Cash", Scalar("select Lname from L3"))
-        Assert.Equal(1L, Scalar("select count(*) from L1"))
+        Assert.Equal(1L, Scalar("select count(*) from L" & LedgerId("Cash")))
         Assert.Equal("Cash", Scalar("select Ledger from PurchaseRiceMaster"))
     End Sub
 

@@ -159,7 +159,7 @@ Public Class SaleRegisterReceiptTests
         Receive(f, 630)
         Assert.Contains(" Successfully Saved.", Messages)
         Assert.Equal(1, Count("select count(*) from Voucher where VNo=1 and VDate='15-01-2026'"))
-        Dim cash = Query("select DrCr, Lname, vType, Debit from L1 where vNo=1")
+        Dim cash = Query("select DrCr, Lname, vType, Debit from L" & LedgerId("Cash") & " where vNo=1")
         Assert.Equal("Ram", cash.Rows(0)("Lname"))
         Assert.Equal(630.0, CDbl(cash.Rows(0)("Debit")))
         Assert.Equal(630.0, CDbl(Query("select Credit from L2 where vNo=1").Rows(0)(0)))
@@ -187,7 +187,7 @@ Public Class SaleRegisterReceiptTests
         Answer = DialogResult.Yes
         f.dele.PerformClick()
         Assert.Contains("Successfully Deleted.", Messages)
-        For Each t As String In New String() {"Voucher", "L1", "L2", "SaleMasterATTAReceGST"}
+        For Each t As String In New String() {"Voucher", "L" & LedgerId("Cash"), "L2", "SaleMasterATTAReceGST"}
             Assert.Equal(0, Count("select count(*) from " & t))
         Next
         f.Close()

@@ -38,7 +38,7 @@ Public Class CommonExpTests
         Assert.Empty(Messages)
         Assert.Equal(2, Count("select count(*) from Voucher"))
         Assert.Equal({"1 Cr Cash Payment 250 0", "2 Cr Cash Payment 100 0"}, Book(2))
-        Assert.Equal({"1 Dr Internet Expenses Payment 0 250", "2 Dr Internet Expenses Payment 0 100"}, Book(1))
+        Assert.Equal({"1 Dr Internet Expenses Payment 0 250", "2 Dr Internet Expenses Payment 0 100"}, Book(LedgerId("Cash")))
     End Sub
 
     <Fact>
@@ -138,7 +138,7 @@ Public Class CommonExpTests
         f.Close()
         Assert.Equal({"Successfully Deleted."}, Messages)
         Assert.Equal({"2 Cr Cash Payment 30 0"}, Book(2))
-        Assert.Equal({"2 Dr Internet Expenses Payment 0 30"}, Book(1))
+        Assert.Equal({"2 Dr Internet Expenses Payment 0 30"}, Book(LedgerId("Cash")))
         Assert.Equal(1, Count("select count(*) from Voucher"))
     End Sub
 
@@ -154,7 +154,7 @@ Public Class CommonExpTests
         f.Button4.PerformClick()
         f.Close()
         Assert.Equal({"2 Cr Cash Payment 30 0"}, Book(2))
-        Assert.Equal({"2 Dr Internet Expenses Payment 0 30"}, Book(1))
+        Assert.Equal({"2 Dr Internet Expenses Payment 0 30"}, Book(LedgerId("Cash")))
         Assert.Equal(2, Count("select count(*) from Voucher"))
     End Sub
 

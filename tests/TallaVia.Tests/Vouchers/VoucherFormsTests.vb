@@ -10,7 +10,7 @@ Public Class VoucherFormsTests
         AddLedger(5, "Ram Traders", "Sundry Debtors")
         AddLedger(6, "Staff Salary", "Indirect Expenses", 0, "Salary")
         AddLedger(7, "Mohan", "Staff")
-        AddLedger(8, "MILL OWNER A/c", "Capital Account")
+        AddLedger(10, "MILL OWNER A/c", "Capital Account")
     End Sub
 
     <Fact>
@@ -24,7 +24,7 @@ Public Class VoucherFormsTests
         Field(f, "pAmt").Text = "300" : f.Button8.PerformClick()
         Assert.Equal({"1 Dr Freight Receive Receive Cash 0 500", "2 Dr Freight Receive Receive Cash 0 300"}, Book(3))
         Assert.Equal({"1 Dr WB 01 1234 Receive Cash 0 500", "2 Dr WB 01 1234 Receive Cash 0 300"}, Book(2))
-        Assert.Equal({"1 Cr Freight Receive Receive Cash 500 0", "2 Cr Freight Receive Receive Cash 300 0"}, Book(1))
+        Assert.Equal({"1 Cr Freight Receive Receive Cash 500 0", "2 Cr Freight Receive Receive Cash 300 0"}, Book(LedgerId("Cash")))
         f.dp1.Value = Date.Today : f.dp2.Value = Date.Today
         f.pShow.PerformClick()
         Assert.Equal("2", f.co.Text)
@@ -34,7 +34,7 @@ Public Class VoucherFormsTests
         Field(f, "pAmt").Text = "10" : f.Button8.PerformClick()
         f.Close()
         Assert.Equal({"Save Successfully.", "Save Successfully.", "Delete Successfully.", " Vehicle Ledger Not Created. Create New Ledger."}, Messages)
-        Assert.Equal({"2 Cr Freight Receive Receive Cash 300 0"}, Book(1))
+        Assert.Equal({"2 Cr Freight Receive Receive Cash 300 0"}, Book(LedgerId("Cash")))
     End Sub
 
     <Fact>
@@ -48,7 +48,7 @@ Public Class VoucherFormsTests
         Field(f, "pAmt").Text = "50" : f.Button8.PerformClick()
         Assert.Equal({"1 Cr Vehicle Fuel Expenses Payment 700 0", "2 Cr Vehicle Fuel Expenses Payment 50 0"}, Book(3))
         Assert.Equal({"1 Cr WB 01 1234 Payment 700 0", "2 Cr WB 01 1234 Payment 50 0"}, Book(4))
-        Assert.Equal({"1 Dr Vehicle Fuel Expenses Payment 0 700", "2 Dr Vehicle Fuel Expenses Payment 0 50"}, Book(1))
+        Assert.Equal({"1 Dr Vehicle Fuel Expenses Payment 0 700", "2 Dr Vehicle Fuel Expenses Payment 0 50"}, Book(LedgerId("Cash")))
         f.dp1.Value = Date.Today : f.dp2.Value = Date.Today
         f.pShow.PerformClick()
         Assert.Equal("2", f.co.Text)
@@ -57,7 +57,7 @@ Public Class VoucherFormsTests
         IO.File.Delete("report.xls")
         Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Sub() f.exp_excel.PerformClick())
         f.Close()
-        Assert.Equal({"1 Dr Vehicle Fuel Expenses Payment 0 700"}, Book(1))
+        Assert.Equal({"1 Dr Vehicle Fuel Expenses Payment 0 700"}, Book(LedgerId("Cash")))
         Assert.True(IO.File.Exists("report.xls"))
     End Sub
 
@@ -74,7 +74,7 @@ Public Class VoucherFormsTests
         Dim month = f.cMon.Text
         Assert.Equal({"1 Cr Cash " & month & " 9000 0", "2 Cr Cash " & month & " 1000 0"}, Book(7))
         Assert.Equal({"1 Cr Mohan " & month & " 9000 0", "2 Cr Mohan " & month & " 1000 0"}, Book(6))
-        Assert.Equal({"1 Dr Staff Salary " & month & " 0 9000", "2 Dr Staff Salary " & month & " 0 1000"}, Book(1))
+        Assert.Equal({"1 Dr Staff Salary " & month & " 0 9000", "2 Dr Staff Salary " & month & " 0 1000"}, Book(LedgerId("Cash")))
         f.pShow.PerformClick()
         Assert.Equal("2", f.co.Text)
         f.Button5.PerformClick()
@@ -83,7 +83,7 @@ Public Class VoucherFormsTests
         f.Button6.PerformClick()
         f.Close()
         Assert.Equal({"2 Cr Cash " & month & " 1000 0"}, Book(7))
-        Assert.Equal(1, Book(1).Count)
+        Assert.Equal(1, Book(LedgerId("Cash")).Count)
     End Sub
 
     <Fact>
@@ -97,7 +97,7 @@ Public Class VoucherFormsTests
         f.dAmt.Text = "" : f.save.PerformClick()
         f.recFrom.Text = "Nobody" : f.dAmt.Text = "5" : f.save.PerformClick()
         Assert.Equal({"Empty  Amount.", "Nobody Invalid Ledger."}, Messages)
-        Assert.Equal({"1 Cr Ram Traders Receipt 400 0", "2 Cr Ram Traders Receipt 600 0"}, Book(1))
+        Assert.Equal({"1 Cr Ram Traders Receipt 400 0", "2 Cr Ram Traders Receipt 600 0"}, Book(LedgerId("Cash")))
         Assert.Equal({"1 Dr Cash Receipt 0 400", "2 Dr Cash Receipt 0 600"}, Book(5))
         Assert.Equal(2, Count("select count(*) from Mill_Owner where Category='Sales' and vType='Receipt'"))
         f.dp1.Value = Date.Today : f.dp2.Value = Date.Today
@@ -106,7 +106,7 @@ Public Class VoucherFormsTests
         f.recFrom.Text = "Ram Traders" : f.vno.Text = "1"
         f.dele.PerformClick()
         f.Close()
-        Assert.Equal({"2 Cr Ram Traders Receipt 600 0"}, Book(1))
+        Assert.Equal({"2 Cr Ram Traders Receipt 600 0"}, Book(LedgerId("Cash")))
         Assert.Equal(1, Count("select count(*) from Mill_Owner"))
         Assert.Equal(1, Count("select count(*) from Voucher"))
     End Sub
@@ -121,8 +121,8 @@ Public Class VoucherFormsTests
         f.rd11.PerformClick()
         f.cat.Text = "Home" : f.dAmt.Text = "200" : f.save.PerformClick()
         f.cat.Text = "Travel" : f.dAmt.Text = "70" : f.save.PerformClick()
-        Assert.Equal({"1 Cr Cash Payment 200 0", "2 Cr Cash Payment 70 0"}, Book(8))
-        Assert.Equal({"1 Dr MILL OWNER A/c Payment 0 200", "2 Dr MILL OWNER A/c Payment 0 70"}, Book(1))
+        Assert.Equal({"1 Cr Cash Payment 200 0", "2 Cr Cash Payment 70 0"}, Book(LedgerId("MILL OWNER A/c")))
+        Assert.Equal({"1 Dr MILL OWNER A/c Payment 0 200", "2 Dr MILL OWNER A/c Payment 0 70"}, Book(LedgerId("Cash")))
         f.cat.Text = "Home"
         f.Button1.PerformClick()
         Assert.Equal("1", f.co.Text)
@@ -146,7 +146,7 @@ Public Class VoucherFormsTests
         f.refr.PerformClick()
         f.Close()
         Assert.Equal({"1 Cr Cash Payment 1500 0", "2 Cr Cash Payment 500 0"}, Book(5))
-        Assert.Equal({"1 Dr Ram Traders Payment 0 1500", "2 Dr Ram Traders Payment 0 500"}, Book(1))
+        Assert.Equal({"1 Dr Ram Traders Payment 0 1500", "2 Dr Ram Traders Payment 0 500"}, Book(LedgerId("Cash")))
     End Sub
 
     <Fact>

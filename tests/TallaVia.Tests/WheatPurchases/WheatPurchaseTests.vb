@@ -16,10 +16,10 @@ Public Class WheatPurchaseTests
         Assert.Equal({"1|Dr|Purchase Journal|0|250000", "2|Cr|Payment|500|0", "3|Dr|Journal|0|200", "4|Cr|Payment|1000|0"},
                      Col(Query("select vNo||'|'||DrCr||'|'||vType||'|'||Debit||'|'||Credit as x from L2 order by vNo"), "x"))
         ' Cash pays the charges; each charge ledger takes its amount.
-        Assert.Equal(1700.0, CDbl(Scalar("select sum(Credit) from L1")))
+        Assert.Equal(1700.0, CDbl(Scalar("select sum(Credit) from L" & LedgerId("Cash"))))
         Assert.Equal(500.0, CDbl(Scalar("select Debit from L4 where vNo=2")))
         Assert.Equal(200.0, CDbl(Scalar("select Debit from L6 where vNo=3")))
-        Assert.Equal(1000.0, CDbl(Scalar("select Debit from L8 where vNo=4")))
+        Assert.Equal(1000.0, CDbl(Scalar("select Debit from L" & LedgerId("Advance") & " where vNo=4")))
     End Sub
 
     <Fact>

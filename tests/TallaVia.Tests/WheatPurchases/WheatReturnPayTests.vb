@@ -70,8 +70,8 @@ Public Class WheatReturnPayTests
         Assert.Equal({" Successfully Saved."}, Messages.ToArray)
         Assert.Equal("1|Ram Traders|20-02-2026|100000|Cash|3", String.Join("|", Query("select BILL_NO,Supplier,PayDate,PayAmt,PayThrough,VNo from WheatMasterPay").Rows(0).ItemArray))
         Assert.Equal("Cr|Cash|100000|0", Query("select DrCr||'|'||Lname||'|'||Debit||'|'||Credit from L2 where vNo=3").Rows(0)(0))
-        Assert.Equal("Dr|Ram Traders", Query("select DrCr||'|'||Lname from L1 where vNo=3").Rows(0)(0))
-        Assert.Equal(100000.0, CDbl(Scalar("select Credit from L1 where vNo=3")))
+        Assert.Equal("Dr|Ram Traders", Query("select DrCr||'|'||Lname from L" & LedgerId("Cash") & " where vNo=3").Rows(0)(0))
+        Assert.Equal(100000.0, CDbl(Scalar("select Credit from L" & LedgerId("Cash") & " where vNo=3")))
         ' The bill stays due until paid in full.
         f.lna.Text = "Shyam Agro"
         f.lna.Text = "Ram Traders"
@@ -84,6 +84,14 @@ Public Class WheatReturnPayTests
         f.disp.PerformClick()
         Assert.Equal("2", f.co.Text)
         f.Close()
+        ' The bill's Summary (wheat payments) lists it from the cash book.
+        Dim p As New PurchasePaddys
+        p.Show()
+        p.dp1.Value = New Date(2026, 2, 1)
+        p.dp2.Value = New Date(2026, 2, 28)
+        p.Button16.PerformClick()
+        p.Close()
+        Assert.Equal({"20-02-2026|Ram Traders|100000"}, OpenReport().Rows.Cast(Of DataRow).Select(Function(x) x("Challan_Date") & "|" & x("Buyer") & "|" & x("NetAmt")).ToArray)
     End Sub
 
     <Fact>

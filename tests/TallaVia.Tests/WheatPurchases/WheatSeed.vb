@@ -7,7 +7,7 @@ Public Module WheatSeed
         AddTraderLedger(5, "Freight Paid", "Indirect Expenses")
         AddTraderLedger(6, "Brokerage", "Indirect Expenses")
         AddTraderLedger(7, "Baksis", "Indirect Expenses")
-        AddTraderLedger(8, "Advance", "Loans & Advances")
+        AddTraderLedger(10, "Advance", "Loans & Advances")
         AddTraderLedger(9, "Bag Amount Less", "Indirect Incomes")
         fy = "2526"
     End Sub
