@@ -13,8 +13,8 @@ Imports System.Data.OleDb
 '''   PrintTable   the scratch table of the form's bill prints (SalePrintATTA / SalePrintATTAGST)
 '''   KeyName, DateName  the master's number and date columns (Invoice, Invoice_Date; a return form
 '''                uses ReturnNo, Return_Date, its master keeping the sale masters' column order)
-''' Finalize debits the paying ledger lna and credits each item's commodity ledger in the L tables,
-''' writes Voucher (and BankItem for NEFT / RTGS) and adds each quantity to Delivered in
+''' Finalize debits the paying ledger lna and credits each commodity's ledger (its lines summed) in
+''' the L tables, writes Voucher (and BankItem for NEFT / RTGS) and adds each quantity to Delivered in
 ''' stock&lt;Commodity&gt;; a return form sets VoucherType and ReturnPosting for the other way round.
 ''' A form then joins the shared handlers it has no method for: JoinRecord (new, save, items,
 ''' browse, delete, finalize, lists: every sale form), JoinCalc (the amount and bank handlers that
@@ -539,8 +539,10 @@ Public Class SaleBook
     ''' Finalize: gives the saved invoice a voucher, writes its totals, payment and ledger into the
     ''' head, debits the final amount to the paying ledger lna (Cash, the bank account's ledger for
     ''' NEFT / RTGS, the buyer for Credit; the forms without GST hide the radio buttons and take
-    ''' lna as picked), credits each item's amount to its commodity's ledger,
-    ''' writes the BankItem row for NEFT / RTGS and takes the quantities out of stock.
+    ''' lna as picked), credits each commodity's ledger with its lines' amounts summed (one row a
+    ''' commodity: vNo keys the L table), writes the BankItem row for NEFT / RTGS and takes the
+    ''' quantities out of stock. A row's tag names the side it is not on (Debit 'Cr', Credit 'Dr'),
+    ''' as the program's other postings.
     ''' </summary>
     Public Sub finalS_Click(ByVal sender As Object, ByVal e As EventArgs)
         If Not MasterExists() Then
@@ -585,17 +587,21 @@ Public Class SaleBook
 
             Dim amt As Double = Val(C("fAmt").Text)
             If ReturnPosting Then
-                Post(C("lna").Text, "Cr", di.Tables("cha").Rows(0).Item("Commodity").ToString, 0, amt)
+                Post(C("lna").Text, "Dr", di.Tables("cha").Rows(0).Item("Commodity").ToString, 0, amt)
             Else
-                Post(C("lna").Text, "Dr", di.Tables("cha").Rows(0).Item("Commodity").ToString, amt, 0)
+                Post(C("lna").Text, "Cr", di.Tables("cha").Rows(0).Item("Commodity").ToString, amt, 0)
             End If
+            adp = New OleDbDataAdapter("select Commodity,sum(Amount) as Amount,sum(Qty) as Qty from " & ItemTable & " where " & KeyName & "=? group by Commodity", cn)
+            adp.SelectCommand.Parameters.AddWithValue("?", Val(C("cNo").Text))
+            di = New DataSet
+            adp.Fill(di, "cha")
             For Each it As DataRow In di.Tables("cha").Rows
                 amt = Val(it.Item("Amount").ToString)
                 If ReturnPosting Then
-                    Post(it.Item("Commodity").ToString, "Dr", C("lna").Text, amt, 0)
+                    Post(it.Item("Commodity").ToString, "Cr", C("lna").Text, amt, 0)
                     Stock(it.Item("Commodity").ToString, C("cdat").Text, -Val(it.Item("Qty").ToString))
                 Else
-                    Post(it.Item("Commodity").ToString, "Cr", C("lna").Text, 0, amt)
+                    Post(it.Item("Commodity").ToString, "Dr", C("lna").Text, 0, amt)
                     Stock(it.Item("Commodity").ToString, C("cdat").Text, Val(it.Item("Qty").ToString))
                 End If
             Next

@@ -176,18 +176,29 @@ Public Class SaleRegisterReceiptTests
 
     <Fact>
     Public Sub ReceiptPickedInTheLedgerIsDeleted()
+        ' Invoice 1 finalized on credit: Ram's ledger has the sale (voucher 1) before the receipt.
+        Dim g As New SaleOthersAttaGST
+        g.Show()
+        g.cNo.SelectedItem = "1"
+        g.rd33.PerformClick()
+        g.finalS.PerformClick()
+        g.Close()
         Dim f = Receipt("1")
         Receive(f, 400)
         f.dp1.Text = "01-01-2026"
         f.dp2.Text = "31-01-2026"
         f.disp.PerformClick()
+        Assert.Equal("1050.00", f.totD.Text)
         Assert.Equal("400.00", f.totc.Text)
         ClickCell(f.dg1, 0, 1)
+        Assert.Equal("1050", f.dAmt.Text)
+        ClickCell(f.dg1, 1, 1)
+        Assert.Equal("400", f.dAmt.Text)
         Assert.Equal("Cash", f.lna.Text)
         Answer = DialogResult.Yes
         f.dele.PerformClick()
         Assert.Contains("Successfully Deleted.", Messages)
-        For Each t As String In New String() {"Voucher", "L1", "L2", "SaleMasterATTAReceGST"}
+        For Each t As String In New String() {"Voucher where VNo=2", "L" & LedgerId("Cash"), "L" & LedgerId("Ram") & " where vNo=2", "SaleMasterATTAReceGST"}
             Assert.Equal(0, Count("select count(*) from " & t))
         Next
         f.Close()

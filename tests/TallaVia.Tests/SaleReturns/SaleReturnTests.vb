@@ -95,7 +95,9 @@ Public Class SaleReturnTests
         Dim buyer = Query("select DrCr, vType, Debit, Credit from L2 where vNo=2")
         Assert.Equal("Sale Return", buyer.Rows(0)("vType"))
         Assert.Equal(3000.0, CDbl(buyer.Rows(0)("Credit")))
+        Assert.Equal("Dr", buyer.Rows(0)("DrCr"))
         Assert.Equal(3000.0, CDbl(Query("select Debit from L4 where vNo=2").Rows(0)(0)))
+        Assert.Equal("Cr", Query("select DrCr from L" & LedgerId("ATTA") & " where vNo=2").Rows(0)(0))
         Assert.Equal(-100.0, CDbl(Query("select Delivered from stockATTA where SDate='10-01-2026'").Rows(0)(0)))
         f.Close()
     End Sub
@@ -110,7 +112,15 @@ Public Class SaleReturnTests
         f.delete_item.PerformClick()
         Assert.Equal(1, Query("select * from SaleItemATTARetu").Rows.Count)
         Assert.Equal("3000", f.fAmt.Text)
+        ' A second ATTA line: one row in the commodity's ledger with both lines' amounts.
+        f.Button3.PerformClick()
+        ReturnItem(f, 0, 1)
         f.finalS.PerformClick()
+        Assert.Contains(" Successfully Finalized Invoice.", Messages)
+        Dim atta = Query("select Debit from L" & LedgerId("ATTA") & " where vNo=2")
+        Assert.Equal(1, atta.Rows.Count)
+        Assert.Equal(4500.0, CDbl(atta.Rows(0)(0)))
+        Assert.Equal(-150.0, CDbl(Query("select Delivered from stockATTA where SDate='10-01-2026'").Rows(0)(0)))
         f.cDELETE.PerformClick()
         Assert.Contains(" Invoice Deleted.", Messages)
         For Each t As String In New String() {"SaleMasterATTARetu", "SaleItemATTARetu", "L4 where vNo=2", "Voucher where VNo=2"}

@@ -64,7 +64,9 @@ Public Class SaleNoGstTests
         Assert.Equal(1, Query("select * from Voucher where VNo=1").Rows.Count)
         Dim buyer = Query("select DrCr, Lname, Debit, Credit from L2")
         Assert.Equal(19000.0, CDbl(buyer.Rows(0)("Debit")))
+        Assert.Equal("Cr", buyer.Rows(0)("DrCr"))
         Assert.Equal(15000.0, CDbl(Query("select Credit from L4 where Lname='Ram'").Rows(0)(0)))
+        Assert.Equal("Dr", Query("select DrCr from L" & LedgerId("ATTA")).Rows(0)(0))
         Assert.Equal(4000.0, CDbl(Query("select Credit from L5").Rows(0)(0)))
         Assert.Equal(500.0, CDbl(Query("select Delivered from stockATTA where SDate='05-01-2026'").Rows(0)(0)))
         f.finalS.PerformClick()
@@ -93,8 +95,15 @@ Public Class SaleNoGstTests
     <Fact>
     Public Sub DeleteInvoiceRemovesItsRowsPostingsAndStock()
         Dim f = AttaInvoice()
+        ' A second ATTA line: the commodity's ledger gets one row with both lines' amounts.
+        AddItem(f, "ATTA", "ATTA - 26 Kg", 4, 0, 35)
         f.rd33.PerformClick()
         f.finalS.PerformClick()
+        Assert.Contains(" Successfully Finalized Invoice.", Messages)
+        Dim atta = Query("select Credit from L" & LedgerId("ATTA"))
+        Assert.Equal(1, atta.Rows.Count)
+        Assert.Equal(18640.0, CDbl(atta.Rows(0)(0)))
+        Assert.Equal(604.0, CDbl(Query("select Delivered from stockATTA").Rows(0)(0)))
         f.cDELETE.PerformClick()
         Assert.Contains(" Invoice Deleted.", Messages)
         For Each t As String In New String() {"SaleMasterATTA", "SaleItemATTA", "L2", "L4", "L5", "Voucher"}
