@@ -159,4 +159,25 @@ Public Class SaleGstTests
         Assert.Equal("6000", f.fAmt.Text)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub BillOfSupplyDuesReportGivesTheBuyersNetAmount()
+        Dim f As New SaleOthersAttaGSTBoS
+        f.Show()
+        NewInvoice(f, "Ram", "05-01-2026")
+        f.sTy.SelectedItem = "BHUSHI - 40 Kg"
+        AddItem(f, "ATTA", "BHUSHI - 40 Kg", 10, 0, 15)
+        f.rd33.PerformClick()
+        f.finalS.PerformClick()
+        f.dp1.Text = "01-01-2026"
+        f.dp2.Text = "31-01-2026"
+        ' Periodic Dues is hidden in the owner's designer; the test shows it to click.
+        f.Button4.Visible = True
+        f.Button4.PerformClick()
+        Dim rows = ReportRows()
+        Assert.Equal("Ram", rows.Rows(0)("Buyer"))
+        Assert.Equal(6000.0, CDbl(rows.Rows(0)("NetAmt")))
+        Assert.Equal(6000.0, CDbl(rows.Rows(0)("Amount")))
+        f.Close()
+    End Sub
 End Class
