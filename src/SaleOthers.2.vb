@@ -201,8 +201,8 @@ Partial Public Class SaleOthers
             ' Dues are summed per buyer for the period, leaving out the Cash ledger and Direct
             ' Sale buyers.
             st = "insert into SalePrint(Buyer,NetAmt)" & _
-                " select Buyer,sum(NetAmt) from SaleItemOthers ii,SaleMasterOthers mm where cdate(Invoice_Date) between cdate(?) and cdate(?)" & _
-                " AND mm.Invoice=ii.Invoice and Ledger<>'Cash' AND Buyer<>'Direct Sale' "
+                " select Buyer,sum(NetAmt) from SaleMasterOthers mm where cdate(Invoice_Date) between cdate(?) and cdate(?)" & _
+                " AND mm.Invoice in (select Invoice from SaleItemOthers) and Ledger<>'Cash' AND Buyer<>'Direct Sale' "
             st = st & " group by Buyer"
             cmd = New OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("@d1", dp1.Text)

@@ -13,7 +13,7 @@ Partial Public Class SaleOthersAtta
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 
-            st = "insert into SalePrint(Buyer,NetAmt) select Buyer,sum(NetAmt) from SaleItemATTA ii,SaleMasterATTA mm where cdate(Invoice_Date) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') AND mm.Invoice=ii.Invoice and Ledger<>'Cash' AND Buyer<>'Direct Sale'  group by Buyer"
+            st = "insert into SalePrint(Buyer,NetAmt) select Buyer,sum(NetAmt) from SaleMasterATTA mm where cdate(Invoice_Date) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') AND mm.Invoice in (select Invoice from SaleItemATTA) and Ledger<>'Cash' AND Buyer<>'Direct Sale'  group by Buyer"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 

@@ -274,8 +274,8 @@ Partial Public Class SaleOthersAttaComp
 
             ' Cash-ledger and "Direct Sale" invoices are excluded, so only credit buyers appear.
             ' Each buyer gets one row holding the summed NetAmt.
-            st = "insert into SalePrint(Buyer,NetAmt) select Buyer,sum(NetAmt) from SaleItemATTAComp ii,SaleMasterATTAComp mm where " & _
-              "cdate(Invoice_Date) between cdate(?) and cdate(?) AND mm.Invoice=ii.Invoice and Ledger<>'Cash' AND Buyer<>'Direct Sale'  group by Buyer"
+            st = "insert into SalePrint(Buyer,NetAmt) select Buyer,sum(NetAmt) from SaleMasterATTAComp mm where " & _
+              "cdate(Invoice_Date) between cdate(?) and cdate(?) AND mm.Invoice in (select Invoice from SaleItemATTAComp) and Ledger<>'Cash' AND Buyer<>'Direct Sale'  group by Buyer"
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", dp1.Text)
             cmd.Parameters.AddWithValue("?", dp2.Text)

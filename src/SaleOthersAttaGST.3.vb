@@ -351,7 +351,7 @@ Partial Public Class SaleOthersAttaGST
             cmd.ExecuteNonQuery()
             ' Sums sale amounts per buyer for the range, leaving out cash ledger sales and "Direct
             ' Sale". This fills SalePrint, not SalePrintATTAGST, so the bill prints are untouched.
-            st = "insert into SalePrint(Buyer,NetAmt) select Buyer,sum(NetAmt) from SaleItemATTAGST ii,SaleMasterATTAGST mm where cdate(Invoice_Date) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') AND mm.Invoice=ii.Invoice and Ledger<>'Cash' AND Buyer<>'Direct Sale'  group by Buyer"
+            st = "insert into SalePrint(Buyer,NetAmt) select Buyer,sum(NetAmt) from SaleMasterATTAGST mm where cdate(Invoice_Date) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') AND mm.Invoice in (select Invoice from SaleItemATTAGST) and Ledger<>'Cash' AND Buyer<>'Direct Sale'  group by Buyer"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
             Dim ds As DataSet

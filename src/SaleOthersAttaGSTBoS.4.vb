@@ -358,7 +358,7 @@ Partial Public Class SaleOthersAttaGSTBoS
 
             ' Cash sales and "Direct Sale" are excluded, so only credit buyers appear in the dues
             ' report.
-            st = "insert into SalePrint(Buyer,NetAmt) select Buyer,sum(NetAmt) from SaleItemATTAGSTBoS ii,SaleMasterATTAGSTBoS mm where cdate(Invoice_Date) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') AND mm.Invoice=ii.Invoice and Ledger<>'Cash' AND Buyer<>'Direct Sale'  group by Buyer"
+            st = "insert into SalePrint(Buyer,NetAmt) select Buyer,sum(NetAmt) from SaleMasterATTAGSTBoS mm where cdate(Invoice_Date) between cdate('" & dp1.Text & "') and cdate('" & dp2.Text & "') AND mm.Invoice in (select Invoice from SaleItemATTAGSTBoS) and Ledger<>'Cash' AND Buyer<>'Direct Sale'  group by Buyer"
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 

@@ -161,23 +161,29 @@ Public Class SaleGstTests
     End Sub
 
     <Fact>
-    Public Sub BillOfSupplyDuesReportGivesTheBuyersNetAmount()
-        Dim f As New SaleOthersAttaGSTBoS
-        f.Show()
-        NewInvoice(f, "Ram", "05-01-2026")
-        f.sTy.SelectedItem = "BHUSHI - 40 Kg"
-        AddItem(f, "ATTA", "BHUSHI - 40 Kg", 10, 0, 15)
-        f.rd33.PerformClick()
-        f.finalS.PerformClick()
-        f.dp1.Text = "01-01-2026"
-        f.dp2.Text = "31-01-2026"
-        ' Periodic Dues is hidden in the owner's designer; the test shows it to click.
-        f.Button4.Visible = True
-        f.Button4.PerformClick()
-        Dim rows = ReportRows()
-        Assert.Equal("Ram", rows.Rows(0)("Buyer"))
-        Assert.Equal(6000.0, CDbl(rows.Rows(0)("NetAmt")))
-        Assert.Equal(6000.0, CDbl(rows.Rows(0)("Amount")))
-        f.Close()
+    Public Sub DuesReportGivesEachInvoicesNetAmountOnce()
+        For Each f As Form In New Form() {New SaleOthers, New SaleOthersAtta, New SaleOthersAttaComp, New SaleOthersAttaGST, New SaleOthersAttaGSTBoS}
+            f.Show()
+            NewInvoice(f, "Ram", "05-01-2026")
+            If TypeOf f Is SaleOthers Then
+                AddItem(f, "ATTA", "Kg", 0, 500, 10)
+                AddItem(f, "ATTA", "Kg", 0, 260, 10)
+            Else
+                AddItem(f, "ATTA", "ATTA - 50 Kg", 10, 0, 10)
+                AddItem(f, "ATTA", "ATTA - 26 Kg", 10, 0, 10)
+            End If
+            Ctl(f, "rd33").PerformClick()
+            Ctl(f, "finalS").PerformClick()
+            Dim net As Double = Val(Ctl(f, "fAmt").Text)
+            Ctl(f, "dp1").Text = "01-01-2026"
+            Ctl(f, "dp2").Text = "31-01-2026"
+            ' Periodic Dues is hidden in some of the owner's designers; the test shows it to click.
+            Ctl(f, "Button4").Visible = True
+            Ctl(f, "Button4").PerformClick()
+            Dim rows = ReportRows()
+            Assert.Equal("Ram", rows.Rows(0)("Buyer"))
+            Assert.Equal(net, CDbl(rows.Rows(0)("NetAmt")))
+            f.Close()
+        Next
     End Sub
 End Class
