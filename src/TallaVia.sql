@@ -161,8 +161,9 @@ CREATE TABLE ShortageItem(Id number, Commodity Text, Qty number);
 
 -- Sales without GST (issue 13)
 -- Every SaleMaster* has the same columns in the same order: the bill prints copy mm.* of several
--- of them into one SalePrint* table (SaleRegist mixes ATTA, ATTAGST and ATTAGSTBoS). Items carry
--- no NetAmt: the dues reports sum the master's NetAmt over a join of the two.
+-- of them into one SalePrint* table (SaleRegist mixes ATTA, ATTAGST and ATTAGSTBoS). NetAmt is the
+-- masters' (the bill-of-supply items keep the GST and net that Update Bran writes); the dues reports
+-- sum the masters' NetAmt of the invoices that have items.
 CREATE TABLE SaleMasterOthers(Invoice number primary key, Invoice_Date Text, Buyer Text, Address Text, State Text, StateCode Text, GSTNo Text, Vehicle Text, VNo number, Ledger Text, TransMode Text, SupplyDate Text, SupplyPlace Text, ShipTo Text, PayMode Text, BankName Text, AcNo Text, FreightRec number, Discount number, TaxableAmt number, CGSTRate number, CGSTAmt number, SGSTRate number, SGSTAmt number, TotalTax number, AmtAfterTax number, RoundOff number, NetAmt number, SaudaNo number, Note1 Text, Note2 Text, Oil number, FFA number, OilPrem number, OilRebate number, FFARebate number, NetAmount number, Remark Text);
 CREATE TABLE SaleItemOthers(Invoice number, Commodity Text, HSN Text, KgBag Text, Bags number, Qty number, Rate number, Amount number, BatchNo Text);
 CREATE TABLE SaleMasterOthersGST(Invoice number primary key, Invoice_Date Text, Buyer Text, Address Text, State Text, StateCode Text, GSTNo Text, Vehicle Text, VNo number, Ledger Text, TransMode Text, SupplyDate Text, SupplyPlace Text, ShipTo Text, PayMode Text, BankName Text, AcNo Text, FreightRec number, Discount number, TaxableAmt number, CGSTRate number, CGSTAmt number, SGSTRate number, SGSTAmt number, TotalTax number, AmtAfterTax number, RoundOff number, NetAmt number, SaudaNo number, Note1 Text, Note2 Text, Oil number, FFA number, OilPrem number, OilRebate number, FFARebate number, NetAmount number, Remark Text);
