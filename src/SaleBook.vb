@@ -18,8 +18,8 @@ Imports System.Data.OleDb
 ''' stock&lt;Commodity&gt;; a return form sets VoucherType and ReturnPosting for the other way round.
 ''' A form then joins the shared handlers it has no method for: JoinRecord (new, save, items,
 ''' browse, delete, finalize, lists: every sale form), JoinCalc (the amount and bank handlers that
-''' SaleOthersAttaGSTBoS.3.vb has), JoinForm (new/close/export), JoinPrints (bill prints), or one
-''' event with Join.
+''' SaleOthersAttaGSTBoS.3.vb has), JoinForm (new/close/export), JoinNew (new and refresh, also
+''' after a form's own handlers), JoinPrints (bill prints), or one event with Join.
 ''' </summary>
 Public Class SaleBook
     ' The sale form served.
@@ -145,10 +145,15 @@ Public Class SaleBook
 
     ''' <summary>New invoice, refresh, close and export, for a form without its own.</summary>
     Public Sub JoinForm()
-        Join("new_inv", "Click", AddressOf new_inv_Click)
-        Join("cnew", "Click", AddressOf new_inv_Click)
+        JoinNew()
         Join("Button9", "Click", AddressOf Button9_Click)
         Join("exp_excel", "Click", AddressOf exp_excel_Click)
+    End Sub
+
+    ''' <summary>New Invoice and Refresh empty the head and items (after a form's own handler, if any).</summary>
+    Public Sub JoinNew()
+        Join("new_inv", "Click", AddressOf new_inv_Click)
+        Join("cnew", "Click", AddressOf new_inv_Click)
     End Sub
 
     ''' <summary>Bill prints, bag quantity, buyer pick and Create Ledger, for a form without its own.</summary>

@@ -8,6 +8,7 @@ Partial Public Class SaleOthersAtta
     Private Sub SaleOthersAtta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         sale = New SaleBook(Me, "SaleMasterATTA", "SaleItemATTA", "SalePrintATTA")
         sale.JoinRecord()
+        sale.JoinNew()
         sale.JoinCalc()
         sale.JoinPrints()
         new_inv_Click(sender, e)

@@ -8,6 +8,7 @@ Partial Public Class SaleOthersAttaGST
     Private Sub SaleOthersAttaGST_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         sale = New SaleBook(Me, "SaleMasterATTAGST", "SaleItemATTAGST", "SalePrintATTAGST")
         sale.JoinRecord()
+        sale.JoinNew()
         sale.JoinCalc()
         new_inv_Click(sender, e)
     End Sub

@@ -8,6 +8,7 @@ Partial Public Class SaleOthersAttaGSTBoS
     Private Sub SaleOthersAttaGSTBoS_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         sale = New SaleBook(Me, "SaleMasterATTAGSTBoS", "SaleItemATTAGSTBoS", "SalePrintATTAGST")
         sale.JoinRecord()
+        sale.JoinNew()
         new_inv_Click(sender, e)
     End Sub
 
