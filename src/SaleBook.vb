@@ -34,6 +34,8 @@ Public Class SaleBook
     ' True for a return: finalize credits the paying ledger, debits the commodities and gives the
     ' quantities back to stock (cDELETE undoes either by voucher).
     Public ReturnPosting As Boolean = False
+    ' False where the designer lists the form's own goods in comm (SaleOthers): not Commo's.
+    Public CommoList As Boolean
 
     ''' <summary>Serves form f with its master, item and print tables; loads its lists.</summary>
     Public Sub New(ByVal f As Form, ByVal master As String, ByVal item As String, ByVal print As String)
@@ -68,8 +70,9 @@ Public Class SaleBook
     Public Sub LoadLists()
         Try
             FillList("bNam", "select LName from Ledger order by ucase(LName)")
-            FillList("toBan", "select distinct BName from BankMaster order by 1")
-            If C("comm").Items.Count = 0 Then FillList("comm", "select Commodity from Commo order by 1")
+            toBan_Click(Nothing, Nothing)
+            CommoList = C("comm").Items.Count = 0
+            If CommoList Then comm_Click(Nothing, Nothing)
             If C("comm1").Items.Count = 0 Then FillList("comm1", "select Commodity from Commo order by 1")
             If C("sTy").Items.Count = 0 Then C("sTy").Items.AddRange(PackTypes)
         Catch ex As Exception
@@ -97,6 +100,11 @@ Public Class SaleBook
         Join("cDELETE", "Click", AddressOf cDELETE_Click)
         Join("finalS", "Click", AddressOf finalS_Click)
         Join("cNo", "SelectedIndexChanged", AddressOf cNo_SelectedIndexChanged)
+        Join("cNo", "Click", AddressOf cNo_Click)
+        If CommoList Then
+            Join("comm", "Click", AddressOf comm_Click)
+            Join("comm", "SelectedIndexChanged", AddressOf comm_SelectedIndexChanged)
+        End If
         Join("upMemo", "Click", AddressOf upMemo_Click)
         Join("downMemo", "Click", AddressOf downMemo_Click)
         Join("rd11", "Click", AddressOf rd11_Click)
@@ -127,11 +135,16 @@ Public Class SaleBook
         Join("fAmt", "Leave", AddressOf ttax_Click)
         Join("CGSTrat", "Leave", AddressOf ttax_Click)
         Join("CGSTamt", "Click", AddressOf ttax_Click)
+        Join("CGSTamt", "TextChanged", AddressOf CGSTamt_TextChanged)
+        Join("SGSTamt", "TextChanged", AddressOf CGSTamt_TextChanged)
+        Join("net1", "TextChanged", AddressOf ttax_Click)
+        Join("state", "TextChanged", AddressOf state_TextChanged)
         Join("SGSTrat", "Leave", AddressOf ttax_Click)
         Join("SGSTamt", "Click", AddressOf ttax_Click)
         Join("oilP", "TextChanged", AddressOf oilP_TextChanged)
         Join("oilR", "TextChanged", AddressOf oilP_TextChanged)
         Join("ffaR", "TextChanged", AddressOf oilP_TextChanged)
+        Join("toBan", "Click", AddressOf toBan_Click)
         Join("toBan", "SelectedIndexChanged", AddressOf toBan_SelectedIndexChanged)
         Join("toAcno", "SelectedIndexChanged", AddressOf toAcno_SelectedIndexChanged)
         Join("bal", "Click", AddressOf bal_Click)
@@ -185,7 +198,7 @@ Public Class SaleBook
         C("dg1").DataSource = New DataSet
         C("saveMaster").Visible = True
         Try
-            FillList("cNo", "select " & KeyName & " from " & MasterTable & " order by " & KeyName)
+            cNo_Click(sender, e)
             adp = New OleDbDataAdapter("select max(" & KeyName & ") from " & MasterTable, cn)
             Dim ds As New DataSet
             adp.Fill(ds, "cha")
@@ -370,6 +383,11 @@ Public Class SaleBook
     End Sub
 
     '----- Browse -----
+
+    ''' <summary>The invoice list, read again at each click so that invoices saved since show.</summary>
+    Public Sub cNo_Click(ByVal sender As Object, ByVal e As EventArgs)
+        FillList("cNo", "select " & KeyName & " from " & MasterTable & " order by " & KeyName)
+    End Sub
 
     ''' <summary>Shows the saved invoice whose number is in cNo: its head, totals and items.</summary>
     Public Sub cNo_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -674,6 +692,27 @@ Public Class SaleBook
         C("tno").Text = t
     End Sub
 
+    ''' <summary>The commodity list (Milling and Paddy are not sold), read again at each click.</summary>
+    Public Sub comm_Click(ByVal sender As Object, ByVal e As EventArgs)
+        FillList("comm", "select Commodity from Commo where Commodity not in('Milling','Paddy') order by Commodity")
+    End Sub
+
+    ''' <summary>
+    ''' The commodity picked: its rate from its Commo row in srat; the bran quality panel shows for
+    ''' a bran (the tax rates stay with the pack type, sTy).
+    ''' </summary>
+    Public Sub comm_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+        adp = New OleDbDataAdapter("select * from Commo where Commodity=?", cn)
+        adp.SelectCommand.Parameters.AddWithValue("?", C("comm").Text)
+        Dim ds As New DataSet
+        If adp.Fill(ds, "cha") = 0 Then
+            MsgBox("Invalid Commodity. Create New Commo..")
+            Exit Sub
+        End If
+        C("srat").Text = ds.Tables("cha").Rows(0).Item(1).ToString
+        C("PanBran").Visible = C("comm").Text.ToLower.Contains("bran")
+    End Sub
+
     ''' <summary>Create Ledger: the buyer's ledger under Sundry Debtors in LedgerEntry.</summary>
     Public Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim L As New LedgerEntry
@@ -730,6 +769,11 @@ Public Class SaleBook
         C("SGSTamt").Text = Format(Val(C("net").Text) * Val(C("SGSTrat").Text) / 100, "0.00")
         C("ttax").Text = Format(Val(C("CGSTamt").Text) + Val(C("SGSTamt").Text), "0.00")
         ttax_TextChanged(sender, e)
+    End Sub
+
+    ''' <summary>Total tax = CGST + SGST amounts (as typed or computed), then the final amount.</summary>
+    Public Sub CGSTamt_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+        C("ttax").Text = Val(C("CGSTamt").Text) + Val(C("SGSTamt").Text)
     End Sub
 
     ''' <summary>
@@ -810,6 +854,11 @@ Public Class SaleBook
     End Sub
 
     '----- Bank -----
+
+    ''' <summary>The bank list, read again at each click so that banks added since show.</summary>
+    Public Sub toBan_Click(ByVal sender As Object, ByVal e As EventArgs)
+        FillList("toBan", "select distinct BName from BankMaster order by 1")
+    End Sub
 
     Public Sub toBan_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try

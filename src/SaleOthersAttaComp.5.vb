@@ -10,6 +10,7 @@ Partial Public Class SaleOthersAttaComp
         sale.JoinRecord()
         sale.JoinNew()
         sale.JoinCalc()
+        sale.Join("bNam", "SelectedIndexChanged", AddressOf sale.bNam_SelectedIndexChanged)
         new_inv_Click(sender, e)
     End Sub
 

@@ -2,7 +2,7 @@ Partial Public Class SaleOthersAttaGSTBoS
     Inherits System.Windows.Forms.Form
 
     Private Sub toBan_Click(sender As Object, e As EventArgs) Handles toBan.Click
-
+        sale.toBan_Click(sender, e)
     End Sub
 
     Private Sub rd22_CheckedChanged_1(sender As Object, e As EventArgs) Handles rd22.CheckedChanged

@@ -47,4 +47,61 @@ Public Class SaleFormTests
             f.Close()
         Next
     End Sub
+
+    <Fact>
+    Public Sub ListsAreReadAtTheClickAndPicksFillTheirFields()
+        Dim f As New SaleOthersAttaGST
+        f.Show()
+        Dim other As New SaleOthersAttaGST
+        other.Show()
+        NewInvoice(other, "Ram", "05-01-2026")
+        other.Close()
+        Execute("insert into BankMaster values(1,'SBI-C/A, 111','C/A','SBI','Park','111')")
+        Execute("insert into Commo values('MAIDA',31.5,0,'01-04-2025',0)")
+        Execute("insert into Commo values('BRAN',12,0,'01-04-2025',0)")
+        Raise(f.cNo, "Click")
+        Assert.Contains("1", f.cNo.Items.Cast(Of String))
+        Raise(f.toBan, "Click")
+        Assert.Contains("SBI", f.toBan.Items.Cast(Of String))
+        Raise(f.comm, "Click")
+        f.comm.SelectedItem = "MAIDA"
+        Assert.Equal("31.5", f.srat.Text)
+        Assert.False(f.PanBran.Visible)
+        f.comm.SelectedItem = "BRAN"
+        Assert.Equal("12", f.srat.Text)
+        Assert.True(f.PanBran.Visible)
+        f.Close()
+        Dim b As New SaleOthersAttaGSTBoS
+        b.Show()
+        Execute("insert into BankMaster values(2,'UCO-OD, 222','OD','UCO','Park','222')")
+        Raise(b.toBan, "Click")
+        Assert.Contains("UCO", b.toBan.Items.Cast(Of String))
+        b.Close()
+        Dim c As New SaleOthersAttaComp
+        c.Show()
+        c.bNam.SelectedItem = "Ram"
+        Assert.Equal("Park Street", c.bAdd.Text)
+        c.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TaxAmountsAndBranFiguresGiveTheTotals()
+        Dim f As New SaleOthersAttaGST
+        f.Show()
+        NewInvoice(f, "Ram", "05-01-2026")
+        f.sTy.SelectedItem = "ATTA - 1 Kg Pkt"
+        AddItem(f, "ATTA", "ATTA - 1 Kg Pkt", 100, 0, 10)
+        Assert.Equal("1050", f.fAmt.Text)
+        f.CGSTamt.Text = "30"
+        Assert.Equal("55", f.ttax.Text)
+        Assert.Equal("1055", f.fAmt.Text)
+        ' The bran figures change net1, and the tax is worked out again from net.
+        f.foil.Text = "24.65"
+        Assert.Equal("50", f.net1.Text)
+        Assert.Equal("25.00", f.CGSTamt.Text)
+        Assert.Equal("1050", f.fAmt.Text)
+        f.state.Text = "Bihar"
+        Assert.Equal("Bihar", f.lna.Text)
+        f.Close()
+    End Sub
 End Class
