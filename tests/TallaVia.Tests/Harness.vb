@@ -1,6 +1,7 @@
 Imports System.IO
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: TallaVia.Tests.FinalizersBetweenTests>
 
 ''' <summary>
 ''' What every test needs: a database file of its own, made from TallaVia.sql as the program makes
@@ -16,6 +17,7 @@ Public Module Harness
 
     ''' <summary>Points the program's cn at a new database and starts closing message boxes.</summary>
     Public Sub FreshDatabase(ByVal name As String)
+        HoldFinalizers()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "tallavia-tests-" & Process.GetCurrentProcess().Id)
         Directory.CreateDirectory(dir)
         Dim exeDir As String = AppDomain.CurrentDomain.BaseDirectory
@@ -37,6 +39,48 @@ Public Module Harness
             AddHandler closer.Tick, AddressOf CloseMessageBoxes
             closer.Start()
         End If
+    End Sub
+
+    ' Mono runs finalizers on a thread of their own. Those of System.Drawing (fonts, regions, string
+    ' formats, graphics) call libgdiplus there while the test thread draws through it, and that now
+    ' and then corrupts the native heap (free(): invalid pointer, SIGABRT mid-run). So from
+    ' FreshDatabase to the end of the test the finalizer thread waits in a Gate's finalizer, and what
+    ' was left to it runs between tests (FinalizersBetweenTests).
+    Private ReadOnly finalizersFree As New Threading.ManualResetEventSlim(True)
+    Private ReadOnly gateEntered As New Threading.ManualResetEventSlim(False)
+    Private gateGeneration As Integer
+
+    Private Class Gate
+        Private ReadOnly generation As Integer = gateGeneration
+
+        Protected Overrides Sub Finalize()
+            If generation <> gateGeneration Then Return
+            gateEntered.Set()
+            finalizersFree.Wait(TimeSpan.FromMinutes(1))
+        End Sub
+    End Class
+
+    ''' <summary>Runs the finalizers due, then holds the finalizer thread until RunFinalizers.</summary>
+    Public Sub HoldFinalizers()
+        RunFinalizers()
+        gateGeneration += 1
+        gateEntered.Reset()
+        finalizersFree.Reset()
+        Do
+            DropGate()
+            GC.Collect()
+        Loop Until gateEntered.Wait(100)
+    End Sub
+
+    Private Sub DropGate()
+        Dim g As New Gate()
+    End Sub
+
+    ''' <summary>Lets the finalizer thread go and waits until it has run all that is due.</summary>
+    Public Sub RunFinalizers()
+        finalizersFree.Set()
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>
@@ -66,7 +110,7 @@ Public Module Harness
     ''' <summary>Runs a query on the test's database.</summary>
     Public Function Query(ByVal sql As String) As DataTable
         Dim d As New DataTable
-        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Database), a As New Mono.Data.Sqlite.SqliteDataAdapter(sql, c)
+        Using c As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Database), command As New Mono.Data.Sqlite.SqliteCommand(sql, c), a As New Mono.Data.Sqlite.SqliteDataAdapter(command)
             a.Fill(d)
         End Using
         Return d
@@ -107,3 +151,13 @@ Public Module Harness
         Return CType(viewer.Grid.DataSource, DataTable)
     End Function
 End Module
+
+''' <summary>Runs after every test: the finalizers held since FreshDatabase run now.</summary>
+<AttributeUsage(AttributeTargets.Assembly)>
+Public Class FinalizersBetweenTests
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+
+    Public Overrides Sub After(ByVal methodUnderTest As Reflection.MethodInfo)
+        RunFinalizers()
+    End Sub
+End Class
