@@ -41,11 +41,12 @@ Public Module Harness
         End If
     End Sub
 
-    ' Mono runs finalizers on a thread of their own. Those of System.Drawing (fonts, regions, string
-    ' formats, graphics) call libgdiplus there while the test thread draws through it, and that now
-    ' and then corrupts the native heap (free(): invalid pointer, SIGABRT mid-run). So from
-    ' FreshDatabase to the end of the test the finalizer thread waits in a Gate's finalizer, and what
-    ' was left to it runs between tests (FinalizersBetweenTests).
+    ' Mono runs finalizers on a thread of their own, and there libgdiplus frees what Mono's controls
+    ' left undisposed (window Graphics, fonts, regions, string formats). Freeing a window's Graphics
+    ' talks to the X display while the test thread draws on it, and that now and then corrupts the
+    ' native heap or Xlib's request queue (free(): invalid pointer, "[xcb] Unknown sequence number",
+    ' SIGABRT mid-run). So from FreshDatabase to the end of the test the finalizer thread waits in a
+    ' Gate's finalizer, and what was left to it runs between tests (FinalizersBetweenTests).
     Private ReadOnly finalizersFree As New Threading.ManualResetEventSlim(True)
     Private ReadOnly gateEntered As New Threading.ManualResetEventSlim(False)
     Private gateGeneration As Integer
