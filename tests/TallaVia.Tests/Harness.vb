@@ -55,9 +55,10 @@ Public Module Harness
         Private ReadOnly generation As Integer = gateGeneration
 
         Protected Overrides Sub Finalize()
-            If generation <> gateGeneration Then Return
+            ' Only the first Gate of this hold waits; after 30 s it gives up (a test takes a few).
+            If generation <> gateGeneration OrElse gateEntered.IsSet Then Return
             gateEntered.Set()
-            finalizersFree.Wait(TimeSpan.FromMinutes(1))
+            finalizersFree.Wait(TimeSpan.FromSeconds(30))
         End Sub
     End Class
 
