@@ -105,7 +105,7 @@ Public Class Adjustment
             cmd.Parameters.AddWithValue("@VNo", vno.Text)
             cmd.Parameters.AddWithValue("@VDate", rdat.Text)
             r = cmd.ExecuteNonQuery()
-        Catch ex As Exception : MsgBox(ex.ToString)
+        Catch ex As Exception : MsgBox(ex.ToString) : Throw
         Finally
         End Try
     End Sub
