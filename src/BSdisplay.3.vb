@@ -162,7 +162,7 @@ Partial Public Class BSdisplay
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
         Dim stp As DataSet = New DataSet
@@ -210,7 +210,7 @@ Partial Public Class BSdisplay
 
                     Next
                     t = Format(t, "##,##,##,##0.00")
-                    s.Append("Total:(" & cellcnt & ") = " & t)
+                    s.Append("Total:(" & cellcnt & ") = " & Format(t, "##,##,##,##0.00"))
                     Dim d As Sum_Display = New Sum_Display
                     d.t1.Text = s.ToString
                     d.Text = "Selected Cells Values."
