@@ -123,6 +123,7 @@ Partial Public Class BSdisplay
             cmd.ExecuteNonQuery()
             Call DepoShow_Click(sender, e)
         Catch ex As Exception
+            MsgBox(ex.ToString)
         Finally
             cn.Close()
         End Try
@@ -391,7 +392,7 @@ Partial Public Class BSdisplay
             rr = New DataSet
             r = adp.Fill(rr, "cha")
             ' With no Ledger row the opening figures stay 0 and only the transactions count. An
-            ' empty opening cell makes CDbl throw, and the Catch leaves the result at 0.
+            ' empty opening cell makes CDbl throw, and the Catch shows the error.
             If r <> 0 Then
                 priod = rr.Tables("cha").Rows(0).Item(7).ToString()
                 lAmtc = CDbl(rr.Tables("cha").Rows(0).Item(8).ToString())
@@ -428,6 +429,7 @@ Partial Public Class BSdisplay
                 CreditBalance = 0
             End If
         Catch ex As Exception
+            MsgBox(ex.ToString)
         End Try
     End Function
     '*****Debit balance of the Ledger
@@ -476,6 +478,7 @@ Partial Public Class BSdisplay
                 DebitBalance = 0
             End If
         Catch ex As Exception
+            MsgBox(ex.ToString)
         End Try
     End Function
 
