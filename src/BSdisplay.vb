@@ -27,8 +27,11 @@ Partial Public Class BSdisplay
             Dim j As Integer
             Dim oMissing As Object = System.Reflection.Missing.Value
             Dim oExcel As New Excel.Application
-            Dim oBooks As Excel.Workbook
-            Dim oSheet As Excel.Worksheet
+            Dim oBooks As Excel.Workbook = Nothing
+            Dim oSheet As Excel.Worksheet = Nothing
+            Dim reportPath As String = IO.Path.GetFullPath("report.xls")
+            oExcel.DisplayAlerts = False
+            Try
             oBooks = oExcel.Workbooks.Add(oMissing)
 
             oSheet = oBooks.Sheets("sheet1")
@@ -63,9 +66,10 @@ Partial Public Class BSdisplay
             Next
             oSheet.Cells.EntireColumn.AutoFit()
             'Save File in defined location" 
-            oSheet.SaveAs("report.xls")
+            oSheet.SaveAs(reportPath)
 
-            oBooks.Close()
+            Finally
+            If oBooks IsNot Nothing Then oBooks.Close(False)
             oExcel.Quit()
 
             ' Excel is told to quit before its COM references are released, so its process can
@@ -73,9 +77,11 @@ Partial Public Class BSdisplay
             releaseObject(oExcel)
             releaseObject(oBooks)
             releaseObject(oSheet)
+            End Try
             MsgBox("You can find the file report.xls")
-            System.Diagnostics.Process.Start("excel.Exe", "report.xls")          'openning the created spreadsheet after creatiing
+            System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")          'openning the created spreadsheet after creatiing
         Catch ex As Exception
+            MsgBox(ex.ToString)
 
         End Try
     End Sub
@@ -119,6 +125,8 @@ Partial Public Class BSdisplay
 
 
             Catch ex As Exception
+                MsgBox(ex.ToString)
+                Exit Sub
             Finally
                 cn.Close()
             End Try
@@ -210,7 +218,7 @@ Partial Public Class BSdisplay
                 cn.Open()
             End If
 
-            st = "update PLToByMaster set to1='Opening Stock',to1amt=" & sumCH
+            st = "update PLToByMaster set to1='Opening Stock',to1amt=" & sumCH.ToString(System.Globalization.CultureInfo.InvariantCulture)
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 
