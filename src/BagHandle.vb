@@ -4,6 +4,7 @@ Imports System.Data.OleDb
 ''' fields, so each step builds its own command after calling a helper rather than reusing one.
 ''' </summary>
 Public Class BagHandle
+    Private bagDeleted As Boolean
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Me.Close()
@@ -84,11 +85,16 @@ Public Class BagHandle
             If rNo.Text.Trim = "" Or trn = "" Or cnam.Text = "" Or Val(bag.Text) = 0 Or bag.Text = "" Then
                 MsgBox(" Empty Data.") : Exit Sub
             End If
-            ' A sale needs the buyer ledger to exist before anything is written.
+            ' A sale needs the buyer ledger, and a pay-through ledger unless it is Credit Sale, to
+            ' exist before anything is written.
             If trn = "Sale" Then
                 tno = LedgerPresent(rBuy.Text)
                 If tno = 0 Then
                     MsgBox("Buyer Ledger is New One. At first Create its Ledger.")
+                    Exit Sub
+                End If
+                If lna.Text <> "Credit Sale" AndAlso LedgerId(lna.Text) = 0 Then
+                    MsgBox("Invalid Pay-Through Ledger. Create New Ledger.")
                     Exit Sub
                 End If
             End If
@@ -96,6 +102,7 @@ Public Class BagHandle
             ' postings read the new number back from vno.Text. This runs for every transaction
             ' type, not only sales.
             Call VoucherSave()
+            If Val(vno.Text) = 0 Then Exit Sub
             If cn.State = ConnectionState.Closed Then cn.Open()
             ' Values are positional and must match the Bag column order: TranNo, TranDate, type,
             ' bags, vNo, buyer, remark, bag name, blank, pay-through ledger, blank, rate, amount,
@@ -123,8 +130,8 @@ Public Class BagHandle
                 ' pay-through posting, so only the buyer ledger is written.
                 If lna.Text <> "Credit Sale" Then
                     no1 = LedgerId(lna.Text)
-                    ' By this point the voucher and the Bag row are already written, and leaving
-                    ' here does not remove them.
+                    ' The ledger was checked before the voucher was written, so this only catches
+                    ' one removed meanwhile.
                     If no1 = 0 Then
                         MsgBox("Invalid Pay-Through Ledger. Create New Ledger.")
                         Exit Sub
@@ -147,7 +154,7 @@ Public Class BagHandle
                             cmd = New OleDbCommand(st, cn)
                             cmd.Parameters.AddWithValue("?", Val(damt.Text))
                             cmd.Parameters.AddWithValue("?", Val(vno.Text))
-                            cmd.ExecuteNonQuery()
+                            If cmd.ExecuteNonQuery() = 0 Then Throw
                         End Try
                     End If
                 End If
@@ -173,7 +180,7 @@ Public Class BagHandle
                         cmd = New OleDbCommand(st, cn)
                         cmd.Parameters.AddWithValue("?", Val(damt.Text))
                         cmd.Parameters.AddWithValue("?", Val(vno.Text))
-                        cmd.ExecuteNonQuery()
+                        If cmd.ExecuteNonQuery() = 0 Then Throw
                     End Try
                 End If
                 
@@ -301,7 +308,8 @@ Public Class BagHandle
     End Function
     ''' <summary>
     ''' Writes the new number into vno.Text, which later steps read, and inserts the Voucher row
-    ''' (number, date). The connection is left open.
+    ''' (number, date). After an error vno.Text is "0", and the save stops. The connection is left
+    ''' open.
     ''' </summary>
     Sub VoucherSave()
         Try
@@ -317,6 +325,7 @@ Public Class BagHandle
             r = cmd.ExecuteNonQuery()
         Catch any As Exception
             MsgBox(any.ToString)
+            vno.Text = "0"
         End Try
     End Sub
 
@@ -500,6 +509,7 @@ Public Class BagHandle
             cmd = New OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("?", Val(vno.Text))
             cmd.ExecuteNonQuery()
+            bagDeleted = True
             MsgBox(" Successfully Delete.")
         Catch any As Exception
             MsgBox("Empty Data or Improper Data Enter. Check Properly.")
@@ -523,7 +533,9 @@ Public Class BagHandle
                 MsgBox(" Empty Data.")
                 Exit Sub
             End If
+            bagDeleted = False
             Call dele_Click(sender, e)
+            If Not bagDeleted Then Exit Sub
             Call saveMaster_Click(sender, e)
         Catch any As Exception
             MsgBox("Empty Data or Improper Data Enter. Check Properly.")
@@ -574,8 +586,10 @@ Public Class BagHandle
             End If
             rNo.Text = dg1.Rows(e.RowIndex).Cells(0).Value
             rdat.Text = dg1.Rows(e.RowIndex).Cells(1).Value
-            If dg1.Rows(e.RowIndex).Cells(2).Value = "Return" Then
+            If dg1.Rows(e.RowIndex).Cells(2).Value = "Sale" Then
                 Trd1.Checked = True
+            ElseIf dg1.Rows(e.RowIndex).Cells(2).Value = "Receive" Then
+                Trd2.Checked = True
             ElseIf dg1.Rows(e.RowIndex).Cells(2).Value = "Loss" Then
                 Trd3.Checked = True
             End If
