@@ -75,6 +75,9 @@ Public Class BankBook
             leg.Text = toBan.Text & "-C/A, " & toAcno.Text
         Else
             MsgBox("A/C Type Not Given.")
+            leg.Text = ""
+            Bal.Text = ""
+            Exit Sub
         End If
         calBalance(leg.Text)
     End Sub
@@ -242,6 +245,7 @@ Public Class BankBook
                         st = "select * from BonusSalaryItem where vNo=" & (ii)
                         adp = New OleDbDataAdapter(st, cn)
                         r1 = adp.Fill(dc1, "INV")
+                        If r1 = 0 Then Continue For
                         Dim empN As String
                         empN = dc1.Tables("INV").Rows(0).Item(4).ToString
                         ' The name is prefixed in place, turning "Salary, Wages, Bonus & Advance"
@@ -262,7 +266,7 @@ Public Class BankBook
                 Dim head As String
                 ' Names built by toAcno_SelectedIndexChanged contain "-OD," or "-C/A,", so bank
                 ' ledgers get the "Book" heading and a blank Type.
-                If leg.Text.Contains("C/A") Or leg.Text.Contains("OD") Or leg.Text.Contains("Cash") Then
+                If leg.Text.Contains("C/A") Or leg.Text.Contains("-OD,") Or leg.Text.Contains("Cash") Then
                     st = "update LedgerPrint set HeadLedger=?,Type=''"
                     head = leg.Text & " Book"
                 Else
