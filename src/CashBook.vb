@@ -60,14 +60,14 @@ Public Class CashBook
             Dim srs As Integer = adp.Fill(snld, "INV")
             Try
                 ' Each salary row gets its BonusSalaryItem name (column 4) and "-" put in front.
-                ' If any step fails, the empty Catch ends the loop, and the remaining rows keep
-                ' the plain name.
+                ' A voucher with no BonusSalaryItem row keeps the plain name.
                 For i = 0 To srs - 1
                     Dim vno As Integer = Val(snld.Tables("INV").Rows(i).Item(0).ToString)
                     sim = New DataSet
                     st = "select * from BonusSalaryItem where vNo=" & vno
                     adp = New OleDbDataAdapter(st, cn)
                     Dim sm As Integer = adp.Fill(sim, "INV")
+                    If sm = 0 Then Continue For
                     Dim nn As String = sim.Tables("INV").Rows(0).Item(4).ToString
                     ' The WHERE matches only names that have not been prefixed yet, so a repeated
                     ' vNo is not prefixed twice.
