@@ -73,6 +73,7 @@ Public Class CashReceive
             r = cmd.ExecuteNonQuery
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
     End Sub
