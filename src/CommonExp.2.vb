@@ -84,11 +84,11 @@ Partial Public Class CommonExp
             BankFind = 0
         Else
             If ds.Tables("cha").Rows(0).Item(2).ToString = "OD" Then
-                ' rd11 and rd22 are the same radios that save_Click reads as payment mode, so this
-                ' call changes how the next save is posted.
-                rd11.Checked = True
+                ' rd1 and rd2 are the same radios that save_Click reads as the account type, so
+                ' this call sets the account type used by the next bank save.
+                rd1.Checked = True
             ElseIf ds.Tables("cha").Rows(0).Item(2).ToString = "C/A" Then
-                rd22.Checked = True
+                rd2.Checked = True
             Else
                 MsgBox("A/C Type Not Given.")
             End If
@@ -177,6 +177,10 @@ Partial Public Class CommonExp
             ' The voucher is written before any item, bank or ledger row, and those rows reuse
             ' vno.Text as their key. Any Exit Sub after this point leaves the voucher without
             ' ledger rows.
+            If fual.Visible = True And (fNam.Text = "" Or fQty.Text = "") Then
+                MsgBox("Fual Type Not Selected.")
+                Exit Sub
+            End If
             VoucherSave()
 
             m = LedgerId(lna.Text)
