@@ -161,6 +161,8 @@ Partial Public Class CommonExp
         Dim misValue As Object = System.Reflection.Missing.Value
         Dim xlBook As Excel.Workbook = xlApp.Workbooks.Add(misValue)
         Dim xlSheet1 As Excel.Worksheet = xlBook.Sheets("sheet1")
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
         For i = 0 To dg1.ColumnCount - 1
 
 
@@ -177,8 +179,9 @@ Partial Public Class CommonExp
 
         Next i
 
-        xlSheet1.SaveAs("report.xls", Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value)
-        xlBook.Close()
+        xlSheet1.SaveAs(reportPath, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value, Reflection.Missing.Value)
+        Finally
+        xlBook.Close(False)
         xlApp.Quit()
         ' Quit comes before the releases, and all three objects are released so no reference keeps
         ' Excel alive.
@@ -187,10 +190,11 @@ Partial Public Class CommonExp
         releaseObject(xlBook)
 
         releaseObject(xlSheet1)
+        End Try
 
         MsgBox("You can find the file report.xls")
 
-        Process.Start("excel.Exe", "report.xls")
+        Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     Private Sub cnam_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cnam.TextChanged
@@ -343,6 +347,8 @@ Partial Public Class CommonExp
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            cn.Close()
         End Try
 
 
@@ -474,7 +480,9 @@ Partial Public Class CommonExp
             ' LineLimit makes the measurement count only whole lines, so stringMeasured never
             ' splits a line across pages.
             e.Graphics.MeasureString(Mid(TextToPrint, a + 1), printFont, New SizeF(rightMargin, leftMargin), stringToPrintFormat, stringMeasured, linesFilled)
-            e.Graphics.DrawString(TextToPrint.Substring(a, stringMeasured), New System.Drawing.Font("Courier New", 8, System.Drawing.FontStyle.Bold), Brushes.Black, printMarginBounds, stringToPrintFormat)
+            e.Graphics.DrawString(TextToPrint.Substring(a, stringMeasured), printFont, Brushes.Black, printMarginBounds, stringToPrintFormat)
+            printFont.Dispose()
+            stringToPrintFormat.Dispose()
 
             ' The field a keeps the character offset between PrintPage calls, so each page starts
             ' where the last one stopped.
