@@ -164,7 +164,7 @@ Partial Public Class CommonExp
                 cMon.Items.Add(mon(i) & yr)
             Next i
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -233,9 +233,11 @@ Partial Public Class CommonExp
             ' ExecuteNonQuery needs an open connection, unlike Fill, which opens and closes the
             ' connection itself.
             If cn.State = ConnectionState.Closed Then cn.Open()
-            ' The number is taken just before the insert. If VoucherNo fails it returns 0 and that
-            ' value is inserted.
-            vno.Text = VoucherNo()
+            ' The number is taken just before the insert. If VoucherNo fails it returns 0, and
+            ' then nothing is inserted and the save stops.
+            Dim nv As Long = VoucherNo()
+            If nv = 0 Then Throw New InvalidOperationException("Voucher number not available.")
+            vno.Text = nv
             ' Values are positional: the voucher number first, then the picker's date text.
             st = "insert into Voucher values(" & vno.Text & ",?)"
             cmd = New OleDbCommand(st, cn)
@@ -244,22 +246,25 @@ Partial Public Class CommonExp
             Exit Sub
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
     End Sub
     ''' <summary>
-    ''' Clicking either list refills both lists with every ledger outside the stock groups.
+    ''' Clicking either list refills both lists with every ledger outside the stock groups;
+    ''' on the deposits form lna keeps its deposit ledgers.
     ''' </summary>
     Public Sub payTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles payTo.Click, lna.Click
         Try
+            Dim keepLna As Boolean = (Text = "Advance & Security Deposits")
             st = "select * from Ledger where gName not in('Stock-in-hand','Stock-in-Trade') order by Lname"
             adp = New OleDbDataAdapter(st, cn)
             ds1 = New DataSet
             r = adp.Fill(ds1, "cha")
-            lna.Items.Clear()
+            If Not keepLna Then lna.Items.Clear()
             payTo.Items.Clear()
             For i As Integer = 0 To r - 1
-                lna.Items.Add(ds1.Tables("cha").Rows(i).Item(1).ToString)
+                If Not keepLna Then lna.Items.Add(ds1.Tables("cha").Rows(i).Item(1).ToString)
                 payTo.Items.Add(ds1.Tables("cha").Rows(i).Item(1).ToString)
             Next i
         Catch ex As Exception
