@@ -25,10 +25,13 @@ Partial Public Class DailySheetBank
 
 
         Dim xls As Microsoft.Office.Interop.Excel.Application
-        Dim xlw As Microsoft.Office.Interop.Excel.Workbook
-        Dim xlh As Microsoft.Office.Interop.Excel.Worksheet
+        Dim xlw As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim xlh As Microsoft.Office.Interop.Excel.Worksheet = Nothing
         Dim misValue As Object = System.Reflection.Missing.Value
+        Dim fileName As String = System.IO.Path.GetFullPath("report.xls")
         xls = New Microsoft.Office.Interop.Excel.Application
+        xls.DisplayAlerts = False
+        Try
         xlw = xls.Workbooks.Add(misValue)
         xlh = xlw.Sheets("sheet1")
 
@@ -46,21 +49,23 @@ Partial Public Class DailySheetBank
         For y = 0 To dg1.RowCount - 2
             For j = 0 To dg1.ColumnCount - 1
 
-                xlh.Cells(y + 2, j + 1) = dg1.Item(j, y).Value.ToString
+                xlh.Cells(y + 2, j + 1) = Convert.ToString(dg1.Item(j, y).Value)
             Next
         Next
 
 
-        xlh.SaveAs("report.xls")
+        xlh.SaveAs(fileName)
+        Finally
         ' The workbook is closed and Excel quit before their COM references are released.
-        xlw.Close()
+        If xlw IsNot Nothing Then xlw.Close(False)
         xls.Quit()
         releaseObject(xls)
         releaseObject(xlw)
         releaseObject(xlh)
+        End Try
         MsgBox("You can find the file report.xls")
         ' Opens the saved file in a separate Excel process.
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
 
     End Sub
 
