@@ -31,11 +31,15 @@ Partial Public Class DailySheetCash
         ' workbook.
         Dim misValue As Object = Reflection.Missing.Value
         Dim exApp As New Microsoft.Office.Interop.Excel.Application
-        Dim exBook As Microsoft.Office.Interop.Excel.Workbook = exApp.Workbooks.Add(misValue) 'adds new workbook
-        Dim exSheet As Microsoft.Office.Interop.Excel.Worksheet = exBook.Sheets("sheet1")
+        Dim exBook As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim exSheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
         Dim i As Integer
         Dim j As Integer
-        Dim sourcefile As String
+        Dim sourcefile As String = Path.GetFullPath("report.xls")
+        exApp.DisplayAlerts = False
+        Try
+        exBook = exApp.Workbooks.Add(misValue) 'adds new workbook
+        exSheet = exBook.Sheets("sheet1")
         For colIndex = 0 To dg1.ColumnCount - 1
             exSheet.Cells(1, colIndex + 1) = dg1.Columns(colIndex).HeaderText
         Next
@@ -47,18 +51,20 @@ Partial Public Class DailySheetCash
             Next
         Next
 
-        exSheet.SaveAs("report.xls") ' save it as report 
+        exSheet.SaveAs(sourcefile) ' save it as report 
         exBook.Close()
+        Finally
         ' Quit is called before the references are released so the Excel process can close once
         ' they are freed.
         exApp.Quit()
         releaseObject(exApp)
         releaseObject(exBook)
         releaseObject(exSheet)
+        End Try
 
         'show & open the excel file path
         MsgBox("You can find the file report.xls", , )
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & sourcefile & """")
     End Sub 'functional -ok
 
 

@@ -13,6 +13,7 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Application
         Public Property Visible As Boolean
+        Public Property DisplayAlerts As Boolean = True
         Public ReadOnly Property Workbooks As Workbooks
 
         Public Sub New()
