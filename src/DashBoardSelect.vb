@@ -81,12 +81,15 @@ Public Class DashBoardSelect
 
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
         ' Any failure, including Excel not being installed or a missing "sheet1", ends the export
-        ' with no message.
+        ' with a message.
+        Dim x1 As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim workBook As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim xlWorkSheet1 As Microsoft.Office.Interop.Excel.Worksheet = Nothing
         Try
             Dim misValue As Object = System.Reflection.Missing.Value
-            Dim x1 As New Microsoft.Office.Interop.Excel.Application
-            Dim workBook As Microsoft.Office.Interop.Excel.Workbook = x1.Workbooks.Add(misValue)
-            Dim xlWorkSheet1 As Microsoft.Office.Interop.Excel.Worksheet = workBook.Sheets("sheet1")
+            x1 = New Microsoft.Office.Interop.Excel.Application
+            workBook = x1.Workbooks.Add(misValue)
+            xlWorkSheet1 = workBook.Sheets("sheet1")
 
             ' Row 1 holds the headers. Excel cells are 1-based and grid indexes are 0-based, hence
             ' the +1.
@@ -117,20 +120,40 @@ Public Class DashBoardSelect
             Next
 
             xlWorkSheet1.Cells.EntireColumn.AutoFit()
-            ' The name is relative. Process.Start below passes the same bare name to a new Excel
-            ' process, so both must resolve to the same folder.
-            xlWorkSheet1.SaveAs("report.xls")
+            ' The full path is built once, so SaveAs and Process.Start below use the same folder.
+            Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+            xlWorkSheet1.SaveAs(reportPath)
             workBook.Close()
             x1.Quit()
 
             releaseObject(x1)
             releaseObject(workBook)
             releaseObject(xlWorkSheet1)
-            MsgBox("You can find the file report.xls")
+            x1 = Nothing
+            workBook = Nothing
+            xlWorkSheet1 = Nothing
+            MsgBox("You can find the file " & reportPath)
 
-            System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+            System.Diagnostics.Process.Start("excel.Exe", Chr(34) & reportPath & Chr(34))
         Catch ex As Exception
-
+            MsgBox("Export failed." & ex.Message)
+            If xlWorkSheet1 IsNot Nothing Then
+                releaseObject(xlWorkSheet1)
+            End If
+            If workBook IsNot Nothing Then
+                Try
+                    workBook.Close(False)
+                Catch
+                End Try
+                releaseObject(workBook)
+            End If
+            If x1 IsNot Nothing Then
+                Try
+                    x1.Quit()
+                Catch
+                End Try
+                releaseObject(x1)
+            End If
         End Try
     End Sub
 
@@ -234,13 +257,13 @@ Public Class DashBoardSelect
                     daudaQty = ds1.Tables("cha").Rows(0).Item(4).ToString
                     daudaAmt = ds1.Tables("cha").Rows(0).Item(5).ToString
                     Dim amopor As String
-                    amopor = SqlNumber(ds1.Tables("cha").Rows(0).Item(6).ToString)
+                    amopor = SqlNumber(Convert.ToString(ds1.Tables("cha").Rows(0).Item(6), CultureInfo.InvariantCulture))
                     Dim broke As Double
                     broke = ds1.Tables("cha").Rows(0).Item(7).ToString
-                    st = "INSERT INTO SaudaSalTemp(SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(" & sno & ",'" & SqlText(doda) & "','" & SqlText(valdate) & "','" & SqlText(delidate) & "','" & SqlText(buyer) & "','" & SqlText(broker) & "'," & daudaRate & ",'" & SqlText(comm1) & "'," & amopor & "," & daudaQty & "," & daudaBroPer & ",'" & SqlText(comm) & "')"
+                    st = "INSERT INTO SaudaSalTemp(SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(" & sno & ",'" & SqlText(doda) & "','" & SqlText(valdate) & "','" & SqlText(delidate) & "','" & SqlText(buyer) & "','" & SqlText(broker) & "'," & daudaRate.ToString(CultureInfo.InvariantCulture) & ",'" & SqlText(comm1) & "'," & amopor & "," & daudaQty.ToString(CultureInfo.InvariantCulture) & "," & daudaBroPer.ToString(CultureInfo.InvariantCulture) & ",'" & SqlText(comm) & "')"
                     ' Only this statement runs. SaudaRate gets item column 6, SaudaBag item column
                     ' 4, CDRate item column 5, and Status item column 7 written as text.
-                    st = "INSERT INTO SaudaSalTemp(SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(" & sno & ",'" & SqlText(doda) & "','" & SqlText(valdate) & "','" & SqlText(delidate) & "','" & SqlText(buyer) & "','" & SqlText(broker) & "'," & daudaRate & ",'" & SqlText(comm1) & "'," & amopor & "," & daudaQty & "," & daudaAmt & ",'" & broke & "')"
+                    st = "INSERT INTO SaudaSalTemp(SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(" & sno & ",'" & SqlText(doda) & "','" & SqlText(valdate) & "','" & SqlText(delidate) & "','" & SqlText(buyer) & "','" & SqlText(broker) & "'," & daudaRate.ToString(CultureInfo.InvariantCulture) & ",'" & SqlText(comm1) & "'," & amopor & "," & daudaQty.ToString(CultureInfo.InvariantCulture) & "," & daudaAmt.ToString(CultureInfo.InvariantCulture) & ",'" & broke & "')"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                     st = "select Invoice_Date, sum(Bags), sum(Qty) from SaleItemATTA ii,SaleMasterATTA mm where mm.Invoice=ii.Invoice and SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "' group by Invoice_Date"
@@ -290,11 +313,10 @@ Public Class DashBoardSelect
 
                     Next
                     st = "select Invoice_Date, sum(Bags), sum(Qty) from SaleItemATTAGST ii,SaleMasterATTAGST mm where mm.Invoice=ii.Invoice and SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "' group by Invoice_Date"
+                    Dim colBase As Integer = dddd
                     adp = New OleDbDataAdapter(st, cn)
                     dsDepo = New DataSet
                     dddd = adp.Fill(dsDepo, "cha")
-                    TdepiBag = 0
-                    TdepiQty = 0
                     TGradewiseamt = 0
                     Vamt = 0
                     Brokamt = 0
@@ -306,31 +328,30 @@ Public Class DashBoardSelect
                         TdepiQty += depiQty
 
                         Try
-                            st = "Alter table SaudaSalTemp ADD COLUMN DespatchDate" & j + 1 & " Text"
+                            st = "Alter table SaudaSalTemp ADD COLUMN DespatchDate" & colBase + j + 1 & " Text"
                             cmd = New OleDbCommand(st, cn)
                             cmd.ExecuteNonQuery()
                         Catch ex As Exception
 
                         End Try
                         Try
-                            st = "Alter table SaudaSalTemp ADD COLUMN Bag" & j + 1 & " number"
+                            st = "Alter table SaudaSalTemp ADD COLUMN Bag" & colBase + j + 1 & " number"
                             cmd = New OleDbCommand(st, cn)
                             cmd.ExecuteNonQuery()
                         Catch ex As Exception
 
                         End Try
-                        st = "update SaudaSalTemp set DespatchDate" & j + 1 & "='" & SqlText(depiDate) & "', " & "Bag" & j + 1 & "=" & depiBag & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
+                        st = "update SaudaSalTemp set DespatchDate" & colBase + j + 1 & "='" & SqlText(depiDate) & "', " & "Bag" & colBase + j + 1 & "=" & depiBag & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
                         cmd = New OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
 
 
                     Next
                     st = "select Invoice_Date, sum(Bags), sum(Qty) from SaleItemATTAGSTBoS ii,SaleMasterATTAGSTBoS mm where mm.Invoice=ii.Invoice and SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "' group by Invoice_Date"
+                    colBase += dddd
                     adp = New OleDbDataAdapter(st, cn)
                     dsDepo = New DataSet
                     dddd = adp.Fill(dsDepo, "cha")
-                    TdepiBag = 0
-                    TdepiQty = 0
                     TGradewiseamt = 0
                     Vamt = 0
                     Brokamt = 0
@@ -342,20 +363,20 @@ Public Class DashBoardSelect
                         TdepiQty += depiQty
 
                         Try
-                            st = "Alter table SaudaSalTemp ADD COLUMN DespatchDate" & j + 1 & " Text"
+                            st = "Alter table SaudaSalTemp ADD COLUMN DespatchDate" & colBase + j + 1 & " Text"
                             cmd = New OleDbCommand(st, cn)
                             cmd.ExecuteNonQuery()
                         Catch ex As Exception
 
                         End Try
                         Try
-                            st = "Alter table SaudaSalTemp ADD COLUMN Bag" & j + 1 & " number"
+                            st = "Alter table SaudaSalTemp ADD COLUMN Bag" & colBase + j + 1 & " number"
                             cmd = New OleDbCommand(st, cn)
                             cmd.ExecuteNonQuery()
                         Catch ex As Exception
 
                         End Try
-                        st = "update SaudaSalTemp set DespatchDate" & j + 1 & "='" & SqlText(depiDate) & "', " & "Bag" & j + 1 & "=" & depiBag & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
+                        st = "update SaudaSalTemp set DespatchDate" & colBase + j + 1 & "='" & SqlText(depiDate) & "', " & "Bag" & colBase + j + 1 & "=" & depiBag & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
                         cmd = New OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
 
@@ -394,7 +415,7 @@ Public Class DashBoardSelect
                     Brokamt = TdepiQty * daudaRate
                     ' DueBag is contracted bags minus delivered bags, e.g. 500 − 320 = 180.00. It
                     ' goes negative when more bags were delivered than contracted.
-                    st = "update SaudaSalTemp set BrokerageAmt=" & Brokamt & ",DespatchBag=" & TdepiBag & ", DueBag=" & Format((daudaQty - TdepiBag), "0.00") & ", SaleAmt=" & TGradewiseamt & ", AmtAfterCD=" & Vamt & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
+                    st = "update SaudaSalTemp set BrokerageAmt=" & Brokamt.ToString(CultureInfo.InvariantCulture) & ",DespatchBag=" & TdepiBag.ToString(CultureInfo.InvariantCulture) & ", DueBag=" & (daudaQty - TdepiBag).ToString("0.00", CultureInfo.InvariantCulture) & ", SaleAmt=" & TGradewiseamt.ToString(CultureInfo.InvariantCulture) & ", AmtAfterCD=" & Vamt.ToString(CultureInfo.InvariantCulture) & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                     Dim ds3 As DataSet
@@ -415,7 +436,7 @@ Public Class DashBoardSelect
                     ' Balance after receipts, e.g. 49,000 − 30,000 = 19,000. Overpayment gives a
                     ' negative due.
                     totalamtdue = Vamt - totalpaid1
-                    st = "update SaudaSalTemp set AmtReceive=" & totalpaid1 & ", AmtDue=" & totalamtdue & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
+                    st = "update SaudaSalTemp set AmtReceive=" & totalpaid1.ToString(CultureInfo.InvariantCulture) & ", AmtDue=" & totalamtdue.ToString(CultureInfo.InvariantCulture) & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
 
