@@ -20,10 +20,12 @@ Public Class DashPurSauda
         End Try
     End Sub
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
+        Dim ObjExcel As Excel.ApplicationClass = Nothing
+        Dim ObjBook As Excel.Workbook = Nothing
         Try
             Dim missvalue As Object = System.Reflection.Missing.Value
-            Dim ObjExcel As New Excel.ApplicationClass
-            Dim ObjBook As Excel.Workbook = ObjExcel.Workbooks.Add(missvalue)
+            ObjExcel = New Excel.ApplicationClass
+            ObjBook = ObjExcel.Workbooks.Add(missvalue)
             Dim ObjSheet As Excel.Worksheet
             ObjSheet = ObjBook.Sheets("sheet1")
             Dim i, j As Integer
@@ -49,15 +51,28 @@ Public Class DashPurSauda
                 Next
             Next
             ObjSheet.Cells.EntireColumn.AutoFit()
-            ObjSheet.SaveAs("report.xls")
+            Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+            ObjSheet.SaveAs(reportPath)
             ObjBook.Close()
             ObjExcel.Quit()
             releaseObject(ObjExcel)
             releaseObject(ObjBook)
             releaseObject(ObjSheet)
-            MsgBox("You can find the file report.xls")
-            System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+            ObjExcel = Nothing
+            ObjBook = Nothing
+            MsgBox("You can find the file " & reportPath)
+            System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
         Catch ex As Exception
+            If ObjExcel IsNot Nothing Then
+                Try
+                    If ObjBook IsNot Nothing Then ObjBook.Close(False)
+                    ObjExcel.Quit()
+                Catch
+                End Try
+                If ObjBook IsNot Nothing Then releaseObject(ObjBook)
+                releaseObject(ObjExcel)
+            End If
+            MsgBox("Error present." & ex.ToString)
         End Try
     End Sub
     Private Sub dgSum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgSum.Click
