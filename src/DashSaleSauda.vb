@@ -30,10 +30,11 @@ Public Class DashSaleSauda
 #Disable Warning IDE1006 ' Naming Styles
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
 #Enable Warning IDE1006 ' Naming Styles
+        Dim XcelApp As Excel.Application = Nothing
         Try
             ''//////////////////  Export DATA GRIDE VIEW TO EXCEL  ////////////////////////////////
             Dim missing As Object = System.Reflection.Missing.Value
-            Dim XcelApp As New Excel.Application
+            XcelApp = New Excel.Application
             Dim Workbook As Excel.Workbook = XcelApp.Workbooks.Add(missing)
             Dim worksheet = CType(Workbook.Sheets("sheet1"), Excel.Worksheet)
             For i = 0 To dg1.ColumnCount - 1
@@ -41,7 +42,7 @@ Public Class DashSaleSauda
             Next
 
             ' Stops at RowCount - 2 so the grid's blank new-row line is not exported. A cell whose
-            ' Value is Nothing throws, and the empty Catch ends the export with no message.
+            ' Value is Nothing throws, and the Catch ends the export with the error message.
             For j = 0 To dg1.RowCount - 2
                 For i = 0 To dg1.ColumnCount - 1
                     ' Headers containing "dat" or "code" get a leading apostrophe so Excel keeps
@@ -59,19 +60,27 @@ Public Class DashSaleSauda
 
             Next
             worksheet.Cells.EntireColumn.AutoFit()
-            ' Only dg1 is exported. The relative name "report.xls" is resolved by Excel, and the
-            ' same name is passed when reopening it.
-            worksheet.SaveAs("report.xls")
+            ' Only dg1 is exported. "report.xls" is resolved to a full path in the current working
+            ' directory, and the same full path is passed when reopening it.
+            Dim reportPath As String = Path.GetFullPath("report.xls")
+            worksheet.SaveAs(reportPath)
             Workbook.Close()
             XcelApp.Quit()
             releaseObject(XcelApp)
+            XcelApp = Nothing
             releaseObject(Workbook)
             releaseObject(worksheet)
             MsgBox("You can find the file report.xls")
-            Process.Start("excel.Exe", "report.xls")
+            Process.Start("excel.Exe", """" & reportPath & """")
             ''//////////////////////////////////////////////////////
 
         Catch ex As Exception
+            If XcelApp IsNot Nothing Then
+                XcelApp.DisplayAlerts = False
+                XcelApp.Quit()
+                releaseObject(XcelApp)
+            End If
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -228,7 +237,7 @@ Public Class DashSaleSauda
                     dsDepo = New DataSet
                     Dim r2 As Integer = adp.Fill(dsDepo, "cha")
 
-                    Dim a1, a2 As Int64
+                    Dim a1 As Int64, a2 As Double
                     Dim BrokerageAmt As Double
                     mm = 0 : bb = 0
                     SaleAmt = 0
