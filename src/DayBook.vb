@@ -59,6 +59,7 @@ Public Class DayBook
                         If (Not (vtype.ToLower() = "contra" Or vtype.ToLower() = "receipt" Or
                             vtype.ToLower() = "sale" Or vtype.ToLower() = "purchase" Or
                             vtype.ToLower() = "payment") And Val(cr) = 0) Then
+                            If dr.Trim() = "" Then dr = "0"
                             st = "insert into LedgerPrint(vNo,vDate,Lname,vType,Debit,Credit) values(" & vno & ",?,?,?," & dr & ",0)"
                             cmd = New OleDb.OleDbCommand(st, cn)
                             ' OLE DB parameters are positional, so they must be added in the order
@@ -110,9 +111,10 @@ Public Class DayBook
                         ' The summary line is deleted only after the invoice has item rows, so a
                         ' voucher with no matching invoice keeps its summary line. New detail
                         ' lines have a longer Lname, so this exact-name delete leaves them alone.
-                        st = "delete from LedgerPrint where Lname=? and vNo=" & vno
+                        st = "delete from LedgerPrint where Lname=? and vType=? and vNo=" & vno
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.Parameters.AddWithValue("?", commodity)
+                        cmd.Parameters.AddWithValue("?", vtype)
                         cmd.ExecuteNonQuery()
                         For II As Integer = 0 To k - 1
                             ' The column indexes depend on the select list. ii.* comes first, and
@@ -312,8 +314,9 @@ Public Class DayBook
                     st = "select * from BonusSalaryItem where vNo=" & vno
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     Dim k As Integer = adp.Fill(ds2, "INV")
-                    ' If no BonusSalaryItem row has this voucher, Rows(0) throws. The outer Catch
-                    ' then shows the error, and the remaining salary lines keep their plain name.
+                    ' If no BonusSalaryItem row has this voucher, that salary line keeps its plain
+                    ' name.
+                    If k = 0 Then Continue For
                     Dim nname As String = ds2.Tables("INV").Rows(0).Item(4).ToString
                     ' & joins text in this SQL, so the parameter is put in front of the current
                     ' Lname. The WHERE clause matches only unrenamed rows, so a second pass on the
