@@ -109,7 +109,7 @@ Partial Public Class DrawExp
                 MsgBox(ex.ToString)
             End Try
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -202,17 +202,20 @@ Partial Public Class DrawExp
         Try
             st = "select * from Ledger  order by 2"
             ' Clicking either list refills both with every ledger except those in Stock-in-Trade,
-            ' ordered by name.
+            ' ordered by name; a list already narrowed by the journal option or the deposits title
+            ' is left as it is.
             st = "select * from Ledger where gName not in('Stock-in-Trade') order by Lname"
+            Dim keepPay As Boolean = rd22.Checked
+            Dim keepLna As Boolean = (Me.Text = "Advance & Security Deposits")
 
             adp = New OleDbDataAdapter(st, cn)
             ds1 = New DataSet
             r = adp.Fill(ds1, "cha")
-            lna.Items.Clear()
-            payTo.Items.Clear()
+            If Not keepLna Then lna.Items.Clear()
+            If Not keepPay Then payTo.Items.Clear()
             For i = 0 To r - 1
-                lna.Items.Add(ds1.Tables("cha").Rows(i)(1).ToString)
-                payTo.Items.Add(ds1.Tables("cha").Rows(i)(1).ToString)
+                If Not keepLna Then lna.Items.Add(ds1.Tables("cha").Rows(i)(1).ToString)
+                If Not keepPay Then payTo.Items.Add(ds1.Tables("cha").Rows(i)(1).ToString)
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
