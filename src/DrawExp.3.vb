@@ -64,13 +64,13 @@ Partial Public Class DrawExp
             MsgBox("Bnak Data Not Valid.")
             BankFind = 0
         Else
-            ' Besides returning the id, this checks rd11 for an OD account and rd22 for a C/A
+            ' Besides returning the id, this checks rd1 for an OD account and rd2 for a C/A
             ' account. Any other type only warns and leaves both as they were. Only the first
             ' matching row is read.
             If ds0.Tables("cha").Rows(0).Item(2).ToString = "OD" Then
-                rd11.Checked = True
+                rd1.Checked = True
             ElseIf ds0.Tables("cha").Rows(0).Item(2).ToString = "C/A" Then
-                rd22.Checked = True
+                rd2.Checked = True
             Else
                 MsgBox("A/C Type Not Given.")
             End If
@@ -517,7 +517,7 @@ Partial Public Class DrawExp
     End Sub
     Public Sub showGrid(ByVal ss As String)
         Try
-            adp = New OleDbDataAdapter(st, cn)
+            adp = New OleDbDataAdapter(ss, cn)
             Dim ds As DataSet
             ds = New DataSet
             dg1.DataSource = ds
