@@ -482,8 +482,8 @@ Partial Public Class DrawExp
             With PrintDocument1.DefaultPageSettings
                 Dim xLeft As Integer = 0
                 Dim yTop As Integer = 0
-                Dim Width As Integer = 0
-                Dim Height As Integer = 0
+                Dim Width As Integer = e.PageSettings.PrintableArea.Width
+                Dim Height As Integer = e.PageSettings.PrintableArea.Height
                 Dim yBottom As Integer = CInt(Height / 1)
                 Dim t_lineCount As Integer
                 Dim t_textHeight As Integer
@@ -498,7 +498,8 @@ Partial Public Class DrawExp
                 ' Substring(b).
                 e.Graphics.MeasureString(Mid(TextToPrint, b + 1), printFont, New SizeF(Width, Height), drawFormat, t_lineCount, t_textHeight)
 
-                e.Graphics.DrawString(TextToPrint.Substring(b, t_lineCount), New Font("Courier New", 8, FontStyle.Bold), Brushes.Black, drawRectangle, drawFormat)
+                e.Graphics.DrawString(TextToPrint.Substring(b, t_lineCount), printFont, Brushes.Black, drawRectangle, drawFormat)
+                drawFormat.Dispose()
                 b = b + t_lineCount
 
                 If b < TextToPrint.Length Then
@@ -510,6 +511,7 @@ Partial Public Class DrawExp
                     b = 0
                 End If
             End With
+            printFont.Dispose()
 
 
         Catch ex As Exception
