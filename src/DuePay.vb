@@ -260,7 +260,7 @@ Public Class DuePay
                     cmd.ExecuteNonQuery()
                 Else
                     ds3 = New DataSet
-                    st = "SELECT * from L" & lid & " where cdate(vDate)<= cdate('" & dp2.Text & "')"
+                    st = "SELECT * from L" & lid & " where cdate(vDate)< cdate('" & dp1.Text & "')"
                     adp = New OleDbDataAdapter(st, cn)
                     r = adp.Fill(ds3, "INV")
                     op = 0 : cr = 0
@@ -269,8 +269,8 @@ Public Class DuePay
                         op = op + Val(ds3.Tables("INV").Rows(j).Item(5).ToString)
                         cr = cr + Val(ds3.Tables("INV").Rows(j).Item(6).ToString)
                     Next
-                    ' oc covers every entry up to the end date, including the period itself, plus
-                    ' the stored ledger amounts. Debits of 70000 plus ob 5000, against credits of
+                    ' oc covers every entry before the start date, plus the stored ledger
+                    ' amounts. Debits of 70000 plus ob 5000, against credits of
                     ' 60000 plus os 0, give oc = 15000, written as 'Cr' in OpenDebit.
                     op = op + ob : cr = cr + os
                     'Update Opening Bal CB St
@@ -294,14 +294,15 @@ Public Class DuePay
                             od = d7.Tables("cha").Rows(0).Item(7).ToString
                             ob = d7.Tables("cha").Rows(0).Item(8).ToString
                             os = d7.Tables("cha").Rows(0).Item(9).ToString
-                            ' When ob and os are both non-zero, no branch builds an update, so the
-                            ' opening written from oc above is not replaced.
+                            ' These branches set only the open date, and when ob and os are both
+                            ' non-zero no branch builds an update, so the opening written from oc
+                            ' above is not replaced.
                             If ob = 0 And os <> 0 Then
-                                st = "update LedgerPrint set OpenDate='" & od & "',OpenDrCr='Dr',OpenDebit=0,OpenCredit=" & os
+                                st = "update LedgerPrint set OpenDate='" & od & "'"
                             ElseIf os = 0 And ob <> 0 Then
-                                st = "update LedgerPrint set OpenDate='" & od & "',OpenDrCr='Cr',OpenDebit=" & ob & ",OpenCredit=0"
+                                st = "update LedgerPrint set OpenDate='" & od & "'"
                             ElseIf os = 0 And ob = 0 Then
-                                st = "update LedgerPrint set OpenDate='" & od & "',OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                                st = "update LedgerPrint set OpenDate='" & od & "'"
                             End If
                             cmd = New OleDbCommand(st, cn)
                             cmd.ExecuteNonQuery()
@@ -410,9 +411,15 @@ Public Class DuePay
             st = "select Lname from Ledger where Lname='" & SqlText(rBuy.Text) & "' and gName='Sundry Creditors' order by 1"
         End If
 
-        ' This refreshes DueRecePrint but not dg1, so the sheet gets whatever the last summary
-        ' load left in the grid.
+        ' This refreshes DueRecePrint and reloads dg1 from it, so the sheet gets the summary for
+        ' the current period and filter.
         dueFuncSumm(st)
+        st = "select Buyer, NetAmt as BillAmt_With_PrevBal, RecAmt, PendingAmt   from DueRecePrint order by Buyer,Invoice"
+        adp = New OleDbDataAdapter(st, cn)
+        dsDepo = New DataSet
+        adp.Fill(dsDepo, "cha")
+        dg1.DataSource = dsDepo
+        dg1.DataMember = "cha"
         Try
 
             Dim oSheet(3) As Microsoft.Office.Interop.Excel.Worksheet
@@ -474,7 +481,13 @@ Public Class DuePay
         End If
         Dim xlBook As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Add()
         Dim xlSheet As New Microsoft.Office.Interop.Excel.Worksheet()
-        No = InputBox("enter no of sheet=")
+        If Not Integer.TryParse(InputBox("enter no of sheet="), No) Then
+            xlBook.Close(False)
+            xlApp.Quit()
+            releaseObject(xlBook)
+            releaseObject(xlApp)
+            Exit Sub
+        End If
         xlSheet = xlApp.Worksheets.Add(Count:=No)
 
         For I = 1 To No
@@ -486,12 +499,12 @@ Public Class DuePay
             xlSheet.Cells(1, 2).Value = "EmpName"
             xlSheet.Cells(1, 3).Value = "HireDate"
             xlSheet.Cells(1, 4).Value = "VacNo"
-            xlSheet.Cells(1, 4).Value = "VacName"
-            xlSheet.Cells(1, 5).Value = "VacDaysNo"
-            xlSheet.Cells(1, 6).Value = "BalanceDate"
-            xlSheet.Cells(1, 7).Value = "DueDate"
-            xlSheet.Cells(1, 8).Value = "Bal"
-            xlSheet.Cells(1, 9).Value = "ToDate"
+            xlSheet.Cells(1, 5).Value = "VacName"
+            xlSheet.Cells(1, 6).Value = "VacDaysNo"
+            xlSheet.Cells(1, 7).Value = "BalanceDate"
+            xlSheet.Cells(1, 8).Value = "DueDate"
+            xlSheet.Cells(1, 9).Value = "Bal"
+            xlSheet.Cells(1, 10).Value = "ToDate"
             Dim k, j As Integer
             For k = 0 To 2
                 For j = 0 To 3
@@ -698,8 +711,7 @@ Public Class DuePay
                 os = d31.Tables("cha").Rows(0).Item(9).ToString
             End If
             ds3 = New DataSet
-            ' The opening here counts only entries before the start date, whereas dueFuncSumm
-            ' counts entries up to the end date.
+            ' The opening here counts only entries before the start date, as dueFuncSumm does.
             st = "SELECT * from L" & lid & " where cdate(vDate)< cdate('" & dp1.Text & "')"
             adp = New OleDbDataAdapter(st, cn)
             rc = adp.Fill(ds3, "INV")
