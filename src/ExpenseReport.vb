@@ -65,6 +65,7 @@ Public Class ExpenseReport
                     st = "select * from BonusSalaryItem where vNo=" & invid1
                     adp = New OleDbDataAdapter(st, cn)
                     RowCount1 = adp.Fill(ds2, "INV")
+                    If RowCount1 = 0 Then Continue For
                     name11 = ds2.Tables("INV").Rows(0).Item(4).ToString
                     st = "update LedgerPrint set Lname=? & '-' & Lname where Lname='" & "Salary, Wages, Bonus & Advance" & "' and vNo=" & invid1
                     cmd = New OleDbCommand(st, cn)
@@ -316,6 +317,7 @@ Public Class ExpenseReport
                     st = "select * from BonusSalaryItem where vNo=" & invid1
                     adp = New OleDbDataAdapter(st, cn)
                     RowCount1 = adp.Fill(ds2, "INV")
+                    If RowCount1 = 0 Then Continue For
                     name11 = ds2.Tables("INV").Rows(0).Item(4).ToString
                     st = "update LedgerPrint set Lname=? & '-' & Lname where Lname='" & "Salary, Wages, Bonus & Advance" & "' and vNo=" & invid1
                     cmd = New OleDbCommand(st, cn)
@@ -673,7 +675,7 @@ Public Class ExpenseReport
                         For i1 = 0 To r - 1
                             date1 = ds2.Tables("INV").Rows(i1).Item(1).ToString
                             dr = ds2.Tables("INV").Rows(i1).Item(5).ToString
-                            month1 = CInt(date1.Substring(3, 2))
+                            If Not Integer.TryParse(If(date1.Length >= 5, date1.Substring(3, 2), ""), month1) OrElse month1 < 1 Then month1 = CDate(date1).Month
 
                             Select Case month1
                                 Case 1 : st = "update ExpMonthTemp set JAN=JAN+" & dr & " where Ledger=?"
@@ -771,7 +773,7 @@ Public Class ExpenseReport
                         For i1 = 0 To r - 1
                             date1 = ds2.Tables("INV").Rows(i1).Item(1).ToString
                             dr = ds2.Tables("INV").Rows(i1).Item(5).ToString
-                            month1 = CInt(date1.Substring(3, 2))
+                            If Not Integer.TryParse(If(date1.Length >= 5, date1.Substring(3, 2), ""), month1) OrElse month1 < 1 Then month1 = CDate(date1).Month
                             Select Case month1
                                 Case 1 : st = "update ExpMonthTemp set JAN=JAN+" & dr & " where Ledger=?"
                                 Case 2 : st = "update ExpMonthTemp set FEB=FEB+" & dr & " where Ledger=?"
