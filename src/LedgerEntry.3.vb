@@ -50,7 +50,7 @@ Partial Public Class LedgerEntry
                 Else
                     rat = 0
                 End If
-                st = "insert into L" & id & " values(" & k & ",?,'Cr','Goods','Receipt'," & rat & ",0,?)"
+                st = "insert into L" & id & " values(" & k & ",?,'Cr','Goods','Receipt'," & rat.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,?)"
                 cmd = New OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", ss)
                 cmd.Parameters.AddWithValue("?", rema.Text)
@@ -81,7 +81,7 @@ Partial Public Class LedgerEntry
                 End If
                 ' RationAddi memo numbers are offset by 10000, so memo 25 becomes voucher 10025. A
                 ' quavivia memo 10025 would get that same voucher number.
-                st = "insert into L" & id & " values(" & k + 10000 & ",?,'Cr','Goods','Receipt'," & rat & ",0,?)"
+                st = "insert into L" & id & " values(" & k + 10000 & ",?,'Cr','Goods','Receipt'," & rat.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,?)"
                 cmd = New OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", ss)
                 cmd.Parameters.AddWithValue("?", rema.Text)
