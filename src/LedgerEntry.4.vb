@@ -61,11 +61,12 @@ Partial Public Class LedgerEntry
                     adp = New OleDbDataAdapter(st, cn)
                     r = adp.Fill(ds, "INV")
 
-                    If r = 0 Then Continue For
+                    If r > 0 Then
                     For cz As Integer = 0 To r - 1
                         Debit = Debit + Val(ds.Tables("INV").Rows(cz).Item(5).ToString)
                         Credit = Credit + Val(ds.Tables("INV").Rows(cz).Item(6).ToString)
                     Next
+                    End If
 
                 Catch ex As Exception
                     Continue For
@@ -266,11 +267,12 @@ Partial Public Class LedgerEntry
                     adp = New OleDbDataAdapter(st, cn)
                     r = adp.Fill(ds, "INV")
 
-                    If r = 0 Then Continue For
+                    If r > 0 Then
                     For cz As Integer = 0 To r - 1
                         Debit = Debit + Val(ds.Tables("INV").Rows(cz).Item(5).ToString)
                         Credit = Credit + Val(ds.Tables("INV").Rows(cz).Item(6).ToString)
                     Next
+                    End If
 
                 Catch ex As Exception
                     Continue For
