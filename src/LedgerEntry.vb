@@ -20,13 +20,16 @@ Partial Public Class LedgerEntry
 
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
         Dim xlApp As New Excel.ApplicationClass
-        Dim xlWorkSheet1 As Excel.Worksheet
-        Dim xlWorkBook As Excel.Workbook
+        Dim xlWorkSheet1 As Excel.Worksheet = Nothing
+        Dim xlWorkBook As Excel.Workbook = Nothing
         Dim misValue As Object = System.Reflection.Missing.Value
+        Dim reportPath As String = IO.Path.GetFullPath("report.xls")
 
         Dim i As Integer
         Dim j As Integer
 
+        xlApp.DisplayAlerts = False
+        Try
         xlWorkBook = xlApp.Workbooks.Add(misValue)
         xlWorkSheet1 = xlWorkBook.Sheets("sheet1")
 
@@ -43,17 +46,19 @@ Partial Public Class LedgerEntry
             Next
         Next
 
-        xlWorkSheet1.SaveAs("report.xls")
-        xlWorkBook.Close()
+        xlWorkSheet1.SaveAs(reportPath)
+        Finally
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
         xlApp.Quit()
 
         ' Each COM reference is released so the Excel process is not held open by this form.
         releaseObject(xlApp)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet1)
+        End Try
 
         MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+        Process.Start("excel.Exe", """" & reportPath & """")
 
     End Sub
     Private Sub dgSum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgSum.Click
@@ -219,6 +224,7 @@ Partial Public Class LedgerEntry
 
                 ' OLE DB binds "?" placeholders by position and ignores the parameter names, so
                 ' the AddWithValue calls below must follow the column order of Ledger after IDno.
+                Try
                 st = "insert into Ledger values(" & idno.Text & ",?,?,?,?,?,?,?,?,?,?)"
                 cmd = New OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("@LName", leg.Text)
@@ -232,6 +238,11 @@ Partial Public Class LedgerEntry
                 cmd.Parameters.AddWithValue("@OpCr", opCr.Text)
                 cmd.Parameters.AddWithValue("@Remark", rema.Text)
                 cmd.ExecuteNonQuery()
+                Catch
+                    cmd = New OleDbCommand("Drop table L" & idno.Text, cn)
+                    cmd.ExecuteNonQuery()
+                    Throw
+                End Try
                 MsgBox("Ledger Created.")
 
                 ' Any error from the group insert is swallowed here, so the ledger stays created
