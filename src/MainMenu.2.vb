@@ -294,8 +294,8 @@ Partial Public Class MainMenu
 
         Dim ff As New CommonExp
         ff.CommonExp_Load(sender, e)
-        ff.Text = "Courier && Post Expenses"
-        ff.ti.Text = "Courier & Post Expenses"
+        ff.Text = "Courier & Post Expenses"
+        ff.ti.Text = "Courier && Post Expenses"
         ff.lna.Text = "Courier & Post Expenses"
         ff.Show()
 
@@ -518,7 +518,7 @@ Partial Public Class MainMenu
 
         Dim ff As New CommonExp
         ff.CommonExp_Load(sender, e)
-        ff.Text = "Insurance && Pollution Exp."
+        ff.Text = "Insurance & Pollution Exp."
         ff.ti.Text = "Insurance && Pollution Exp."
         ' lna is cleared rather than preset, so no ledger name is filled in for this voucher.
         ff.lna.Text = ""
