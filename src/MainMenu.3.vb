@@ -91,8 +91,7 @@ Partial Public Class MainMenu
                 cmd.ExecuteNonQuery()
 
                 ' This block overwrites the opening fields just written, using the ledger's own
-                ' opening values. If both are non-zero, no branch sets st, and the statement from
-                ' above runs again.
+                ' opening values. If both are non-zero, both are written as they are.
                 od1 = 0 : oc1 = 0
                 Try
                     st = "select * from Ledger where LName=?"
@@ -110,6 +109,8 @@ Partial Public Class MainMenu
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='Cr',OpenDebit=" & od1 & ",OpenCredit=0"
                         ElseIf oc1 = 0 And od1 = 0 Then
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                        Else
+                            st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=" & od1 & ",OpenCredit=" & oc1
                         End If
                         cmd = New OleDbCommand(st, cn)
                         cmd.Parameters.AddWithValue("?", l2)
@@ -120,7 +121,7 @@ Partial Public Class MainMenu
                 End Try
 
                 ds1 = New DataSet
-                st = "select * from LedgerPrint order by cdate(vDate)"
+                st = "select * from LedgerPrint order by iif(isdate(vDate),cdate(vDate),null)"
                 stPrint = st
                 adp = New OleDbDataAdapter(st, cn)
                 r = adp.Fill(ds1, "INV")
@@ -228,6 +229,8 @@ Partial Public Class MainMenu
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='Cr',OpenDebit=" & od1 & ",OpenCredit=0"
                         ElseIf oc1 = 0 And od1 = 0 Then
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                        Else
+                            st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=" & od1 & ",OpenCredit=" & oc1
                         End If
                         cmd = New OleDbCommand(st, cn)
                         cmd.Parameters.AddWithValue("?", l2)
@@ -238,7 +241,7 @@ Partial Public Class MainMenu
                 End Try
 
                 ds1 = New DataSet
-                st = "select * from LedgerPrint order by cdate(vDate)"
+                st = "select * from LedgerPrint order by iif(isdate(vDate),cdate(vDate),null)"
                 stPrint = st
                 adp = New OleDbDataAdapter(st, cn)
                 r = adp.Fill(ds1, "INV")
