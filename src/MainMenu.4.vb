@@ -131,8 +131,7 @@ Partial Public Class MainMenu
                         OpenDebit = ds.Tables("cha").Rows(0).Item(8).ToString
                         OpenCredit = ds.Tables("cha").Rows(0).Item(9).ToString
                         ' This rewrites the opening columns from the party's own Ledger
-                        ' record. When one of the three branches matches, it replaces the
-                        ' balance written just above.
+                        ' record, replacing the balance written just above.
                         If OpenDebit = 0 And OpenCredit <> 0 Then
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='Dr',OpenDebit=0,OpenCredit=" & OpenCredit
 
@@ -140,6 +139,8 @@ Partial Public Class MainMenu
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='Cr',OpenDebit=" & OpenDebit & ",OpenCredit=0"
                         ElseIf OpenCredit = 0 And OpenDebit = 0 Then
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                        Else
+                            st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=" & OpenDebit & ",OpenCredit=" & OpenCredit
                         End If
                         cmd = New OleDbCommand(st, cn)
                         ' OleDb parameters are bound by position, not by name. The one value
@@ -153,7 +154,7 @@ Partial Public Class MainMenu
 
 
                 ds2 = New DataSet
-                st = "select * from LedgerPrint order by cdate(vDate)"
+                st = "select * from LedgerPrint order by IIf(IsDate(vDate),CDate(vDate),Null)"
                 stPrint = st
                 adp = New OleDbDataAdapter(st, cn)
                 r = adp.Fill(ds2, "INV")
@@ -332,6 +333,8 @@ Partial Public Class MainMenu
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='Cr',OpenDebit=" & OpenDebit & ",OpenCredit=0"
                         ElseIf OpenCredit = 0 And OpenDebit = 0 Then
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                        Else
+                            st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=" & OpenDebit & ",OpenCredit=" & OpenCredit
                         End If
                         cmd = New OleDbCommand(st, cn)
                         cmd.Parameters.AddWithValue("@OpenDate", DD)
@@ -343,7 +346,7 @@ Partial Public Class MainMenu
 
 
                 ds2 = New DataSet
-                st = "select * from LedgerPrint order by cdate(vDate)"
+                st = "select * from LedgerPrint order by IIf(IsDate(vDate),CDate(vDate),Null)"
                 stPrint = st
                 adp = New OleDbDataAdapter(st, cn)
                 r = adp.Fill(ds2, "INV")
