@@ -126,6 +126,7 @@ Partial Public Class MillingProcess
     End Sub
 
     Private Sub lupdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lupdate.Click
+        Dim tr As OleDbTransaction = Nothing
         Try
             Try
                 If bNo.Text = "" Then
@@ -136,17 +137,18 @@ Partial Public Class MillingProcess
                 ' An update is a delete followed by a re-insert. If no row was deleted, the batch
                 ' does not exist and nothing is inserted.
                 st = "delete from MillingMaster where BatchNo=?"
-                cmd = New OleDb.OleDbCommand(st, cn)
+                tr = cn.BeginTransaction()
+                cmd = New OleDb.OleDbCommand(st, cn, tr)
                 cmd.Parameters.AddWithValue("?", bNo.Text)
                 Dim r1 As Integer = cmd.ExecuteNonQuery()
-                If r1 = 0 Then MsgBox("Invalid Batch No.") : Exit Sub
+                If r1 = 0 Then MsgBox("Invalid Batch No.") : tr.Rollback() : Exit Sub
 
                 ' There are 19 parameters followed by an empty final column. The order of the
                 ' array below must follow the table's column order, because
                 ' bNo_SelectedIndexChanged reads the row back by position.
                 st = "insert into MillingMaster values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,'')"
 
-                cmd = New OleDb.OleDbCommand(st, cn)
+                cmd = New OleDb.OleDbCommand(st, cn, tr)
                 For Each v As String In New String() {bNo.Text, tdat.Text, ricN.Text, padQ.Text, padB.Text, _
                                                       attaQ.Text, bhusQ.Text, bhusB.Text, rejeQ.Text, rejeB.Text, _
                                                       Bag1Pkt.Text, Bag1.Text, Bag5.Text, Bag10.Text, Bag26.Text, _
@@ -154,8 +156,10 @@ Partial Public Class MillingProcess
                     cmd.Parameters.AddWithValue("?", v)
                 Next
                 r = cmd.ExecuteNonQuery()
+                tr.Commit()
                 MsgBox(" Successfully Updated.")
             Catch ex As Exception
+                If tr IsNot Nothing AndAlso tr.Connection IsNot Nothing Then tr.Rollback()
                 MsgBox("Invalid Data." & ex.ToString)
             End Try
         Finally
@@ -303,6 +307,7 @@ Partial Public Class MillingProcess
                 cmd.ExecuteNonQuery()
                 LiabShow_Click(sender, e)
             Catch ex As Exception
+                MsgBox(ex.ToString)
             End Try
         Finally
             cn.Close()

@@ -89,9 +89,34 @@ Namespace Global.System.Data.OleDb
             If inner IsNot Nothing Then inner.Close()
         End Sub
 
+        Public Function BeginTransaction() As OleDbTransaction
+            Return New OleDbTransaction(Me, Sqlite.BeginTransaction())
+        End Function
+
         Public Sub Dispose() Implements IDisposable.Dispose
             If inner IsNot Nothing Then inner.Dispose()
             inner = Nothing
+        End Sub
+    End Class
+
+    ' A transaction on the SQLite connection; once committed or rolled back it has no connection.
+    Public Class OleDbTransaction
+        Friend ReadOnly Sqlite As SqliteTransaction
+        Public Property Connection As OleDbConnection
+
+        Friend Sub New(ByVal connection As OleDbConnection, ByVal transaction As SqliteTransaction)
+            Me.Connection = connection
+            Sqlite = transaction
+        End Sub
+
+        Public Sub Commit()
+            Sqlite.Commit()
+            Connection = Nothing
+        End Sub
+
+        Public Sub Rollback()
+            Sqlite.Rollback()
+            Connection = Nothing
         End Sub
     End Class
 
@@ -133,6 +158,13 @@ Namespace Global.System.Data.OleDb
             Me.Connection = connection
         End Sub
 
+        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
+            Me.New(cmdText, connection)
+            Me.Transaction = transaction
+        End Sub
+
+        Public Property Transaction As OleDbTransaction
+
         ' The SQLite command: the Access text made SQLite text, the parameters in order.
         Friend Function ToSqlite() As SqliteCommand
             Dim c As New SqliteCommand(AccessSql.NameColumns(AccessSql.NumberAsDouble(AccessSql.Translate(CommandText)), Connection.Sqlite), Connection.Sqlite)
@@ -146,6 +178,7 @@ Namespace Global.System.Data.OleDb
                 End If
                 c.Parameters.Add(New SqliteParameter() With {.Value = v})
             Next
+            If Transaction IsNot Nothing Then c.Transaction = Transaction.Sqlite
             Return c
         End Function
 
