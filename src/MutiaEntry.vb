@@ -21,9 +21,12 @@ Public Class MutiaEntry
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
         Dim xlapp As New Excel.Application
         Dim missing As Object = System.Reflection.Missing.Value
-        Dim xlwb As Excel.Workbook
-        Dim xlws As Excel.Worksheet
+        Dim xlwb As Excel.Workbook = Nothing
+        Dim xlws As Excel.Worksheet = Nothing
         Dim i, j As Integer
+        Dim reportPath As String = Path.GetFullPath("report.xls")
+        xlapp.DisplayAlerts = False
+        Try
         xlwb = xlapp.Workbooks.Add(missing)
         xlws = xlwb.Sheets("sheet1")
         For j = 0 To dg1.ColumnCount - 1
@@ -38,16 +41,18 @@ Public Class MutiaEntry
             Next
         Next
         xlws.Cells.EntireColumn.AutoFit()
-        xlws.SaveAs("report.xls")
-        xlwb.Close()
+        xlws.SaveAs(reportPath)
+        Finally
+        If xlwb IsNot Nothing Then xlwb.Close(False)
         xlapp.Quit()
         ' The workbook is closed and Excel quit before the references are released, so no Excel
         ' process is left holding the file.
         releaseObject(xlapp)
         releaseObject(xlwb)
         releaseObject(xlws)
+        End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
@@ -202,11 +207,9 @@ Public Class MutiaEntry
                 cmd.ExecuteNonQuery()
                 MsgBox(" Successfully New Work Saved.")
             Else
-                st = "update  Commo  set OpeningQty=?, Rate=?, OpeningDate=? where commodity=?"
+                st = "update  Mutia  set rate=? where WorkName=?"
                 cmd = New OleDbCommand(st, cn)
-                cmd.Parameters.AddWithValue("?", CDbl(qty11.Text))
                 cmd.Parameters.AddWithValue("?", CDbl(rat.Text))
-                cmd.Parameters.AddWithValue("?", sdat.Text)
                 cmd.Parameters.AddWithValue("?", cnam.Text)
                 cmd.ExecuteNonQuery()
 
@@ -474,6 +477,7 @@ Public Class MutiaEntry
             If cn.State = ConnectionState.Closed Then cn.Open()
             For Each da As DataGridViewRow In dg1.Rows
                 Dim work As String, bag As String, d As String, rt As String
+                If da.IsNewRow Then Continue For
                 ' The grid must have the MutiaWorkTem layout. Cells 1 to Count-4 are the day
                 ' columns and Cells(Count-2) is Rate. For example, 3 days give 7 cells, days at
                 ' 1..3 and Rate at 5.
@@ -517,6 +521,8 @@ Public Class MutiaEntry
                 Next
             Next
         Catch ex As Exception
+            MsgBox("Wrong Data Input." + ex.ToString())
+            Exit Sub
         Finally
             cn.Close()
         End Try
