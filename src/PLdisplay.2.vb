@@ -29,8 +29,11 @@ Partial Public Class PLdisplay
         misval = System.Reflection.Missing.Value
 
         Dim xlApp As Excel.Application = New Excel.ApplicationClass
-        Dim xlWBook As Excel.Workbook = xlApp.Workbooks.Add(misval)
-        Dim xlSheet As Excel.Worksheet
+        Dim xlWBook As Excel.Workbook = Nothing
+        Dim xlSheet As Excel.Worksheet = Nothing
+        Dim reportPath As String = IO.Path.GetFullPath("report.xls")
+        Try
+        xlWBook = xlApp.Workbooks.Add(misval)
         ' The new workbook must contain a sheet with this name.
         xlSheet = xlWBook.Sheets("sheet1")
 
@@ -51,14 +54,17 @@ Partial Public Class PLdisplay
             Next
         Next
 
-        xlSheet.SaveAs("report.xls")
+        xlSheet.SaveAs(reportPath)
         xlWBook.Close()
+        Finally
+        xlApp.DisplayAlerts = False
         xlApp.Quit()
         releaseObject(xlApp)
         releaseObject(xlWBook)
         releaseObject(xlSheet)
-        MsgBox("You can find the file report.xls")
-        Diagnostics.Process.Start("excel.Exe", "report.xls")
+        End Try
+        MsgBox("You can find the file " & reportPath)
+        Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     ''' <summary>
