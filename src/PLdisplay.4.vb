@@ -4,7 +4,7 @@ Partial Public Class PLdisplay
 
     ''' <summary>
     ''' Rebuilds the whole screen on every load. Each table section has its own Try, so one failing
-    ''' section does not stop the others. The outer Catch swallows errors from the header steps, and
+    ''' section does not stop the others. The outer Catch reports errors from the header steps, and
     ''' the connection is always closed in Finally.
     ''' </summary>
     Private Sub PLdisplay_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -54,7 +54,7 @@ Partial Public Class PLdisplay
             p = 0
             For p = 0 To k - 1
                 ' Adding cell text to a Double relies on implicit conversion. An empty cell
-                ' throws, and the outer Catch then skips every later step without a message.
+                ' throws, and the outer Catch then reports it and skips every later step.
                 amt1 = amt1 + ds.Tables("cha").Rows(p).Item(12).ToString
             Next
 
@@ -287,6 +287,7 @@ Partial Public Class PLdisplay
             End Try
 
         Catch ex As Exception
+            MsgBox(ex.ToString)
         Finally
             cn.Close()
         End Try
@@ -294,7 +295,7 @@ Partial Public Class PLdisplay
 
     ''' <summary>
     ''' Returns the total of the credit-side nets for the ledgers in group gro. A null gro is sent
-    ''' as an empty string. Any error ends the loop silently and returns the partial total.
+    ''' as an empty string. Any error ends the loop and is passed on to the caller.
     ''' </summary>
     Public Function GroupCreditBalance(ByVal gro As String) As Double
         GroupCreditBalance = 0
@@ -319,7 +320,7 @@ Partial Public Class PLdisplay
 
                 lId = LedgerId(gName)
                 ' Ledgers with id 0, ledgers with no Ledger row, and ledgers whose L table is
-                ' empty or unreadable are skipped entirely.
+                ' unreadable, or empty with zero item 8 and item 9, are skipped entirely.
                 If lId = 0 Then GoTo jk
                 rs1 = New DataSet
                 closeBalance = 0
@@ -346,9 +347,9 @@ Partial Public Class PLdisplay
                     st = "SELECT * from L" + lId.ToString
                     adp = New OleDbDataAdapter(st, cn)
                     r = adp.Fill(rs1, "INV")
-                    ' An empty L table skips the ledger even when its item 8 and item 9 are
-                    ' non-zero.
-                    If r = 0 Then GoTo jk
+                    ' An empty L table skips the ledger only when its item 8 and item 9 are
+                    ' also zero.
+                    If r = 0 And openBalance = 0 And closeBalance = 0 Then GoTo jk
                     For n = 0 To r - 1
                         dd = dd + Val(rs1.Tables("INV").Rows(n).Item(5).ToString)
                         cd = cd + Val(rs1.Tables("INV").Rows(n).Item(6).ToString)
@@ -368,11 +369,12 @@ Partial Public Class PLdisplay
 jk:
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
     ''' <summary>
-    ''' Mirror of GroupCreditBalance with the same skips and silent error handling, except that only
+    ''' Mirror of GroupCreditBalance with the same skips and error handling, except that only
     ''' positive nets are summed.
     ''' </summary>
     Public Function GroupDebitBalance(ByVal gro As String) As Double
@@ -421,7 +423,7 @@ jk:
                     st = "SELECT * from L" + lId.ToString
                     adp = New OleDbDataAdapter(st, cn)
                     r = adp.Fill(rs1, "INV")
-                    If r = 0 Then GoTo jk
+                    If r = 0 And openBalance = 0 And closeBalance = 0 Then GoTo jk
                     For n = 0 To r - 1
                         dd = dd + Val(rs1.Tables("INV").Rows(n).Item(5).ToString)
                         cd = cd + Val(rs1.Tables("INV").Rows(n).Item(6).ToString)
@@ -439,6 +441,7 @@ jk:
 jk:
             Next
         Catch ex As Exception
+            Throw
         End Try
     End Function
 
