@@ -83,9 +83,9 @@ Partial Public Class PLdisplay
                         If ss2 > 0 Then
                             rat = ds2.Tables("cha").Rows(0).Item(0).ToString
                         End If
-                        ' Closing value is the average rate times column 14 of the latest row in
+                        ' Closing value is the average rate times column 5 (closing) of the latest row in
                         ' range. The query orders rows by date, so eb2 - 1 is the last day.
-                        stock = stock + rat * ds.Tables("cha").Rows(eb2 - 1).Item(14).ToString
+                        stock = stock + rat * ds.Tables("cha").Rows(eb2 - 1).Item(5).ToString
                     End If
                 End If
 
