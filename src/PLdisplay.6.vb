@@ -28,7 +28,7 @@ Partial Public Class PLdisplay
             Dim cname As String
             r = adp.Fill(ds1, "cha")
             ' Only the first Ledger row with this name is read. Assigning the text of columns 8
-            ' and 9 to Double throws when it is not numeric, and the Catch then returns 0.
+            ' and 9 to Double throws when it is not numeric, and the Catch then passes the error on.
             If Not r = 0 Then
                 cname = ds1.Tables("cha").Rows(0).Item(7).ToString
                 creditAmt = ds1.Tables("cha").Rows(0).Item(8).ToString
@@ -61,7 +61,7 @@ Partial Public Class PLdisplay
                 actCredBal1 = Math.Abs(actCredBal1)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return actCredBal1
     End Function
@@ -76,6 +76,9 @@ Partial Public Class PLdisplay
         Dim debit As Double = 0
         Dim debit1 As Double
         Dim cred1 As Double
+        ' A ledger that does not exist (id 0), such as a missing "Bani Charge", has no table and
+        ' no balance.
+        If id = 0 Then Return 0
         Try
             st = "select * from Ledger where LName=?"
             adp = New OleDbDataAdapter(st, cn)
@@ -106,7 +109,7 @@ Partial Public Class PLdisplay
                 actDebtBal1 = Math.Abs(actDebtBal1)
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return actDebtBal1
     End Function
@@ -200,9 +203,9 @@ Partial Public Class PLdisplay
         dg4.DataMember = "cha"
         Dim tot As Double = 0
         For i As Integer = 0 To r - 1
-            ' There is no Try in this handler, so a blank or non-numeric amount in column 1 raises
-            ' an error out of the click.
-            tot += Ds.Tables("cha").Rows(i).Item(1).ToString
+            ' Val turns a blank or non-numeric amount in column 1 into 0, so such rows add
+            ' nothing.
+            tot += Val(Ds.Tables("cha").Rows(i).Item(1).ToString)
         Next
         ' For example, a total of 1234.5 is shown as "(Amt:1,234.50)".
         totD.Text = "(Amt:" & Format((tot), "0,000.00") & ")"
