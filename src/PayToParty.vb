@@ -141,7 +141,7 @@ Public Class PayToParty
             End Try
 
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
 
     End Sub
@@ -224,7 +224,7 @@ Public Class PayToParty
             r = cmd.ExecuteNonQuery()
 
         Catch ex As Exception
-            MsgBox(ex.ToString) 'wrong entry
+            Throw 'wrong entry
         Finally
         End Try
     End Sub
@@ -422,9 +422,9 @@ Public Class PayToParty
         Else
 
             If ds.Tables("cha").Rows(0).Item(2).ToString = "OD" Then
-                rd11.Checked = True
+                rd1.Checked = True
             ElseIf ds.Tables("cha").Rows(0).Item(2).ToString = "C/A" Then
-                rd22.Checked = True
+                rd2.Checked = True
             Else
                 MsgBox("A/C Type Not Given.")
             End If
@@ -528,7 +528,7 @@ Public Class PayToParty
                 End Try
             End If
 
-            If rd22.Checked Then 'paying through banking account
+            If rd22.Checked Or rd33.Checked Then 'paying through banking account, or on credit
                 i = LedgerId(lna.Text)
                 st = "insert into L" & i & " values(?,'" & dDat.Text & "','" & "Cr" & "','" & SqlStr(payTo.Text) & "','Payment Journal',?,0,'" & SqlStr(rema.Text) & "')"
                 cmd = New OleDbCommand(st, cn)
@@ -844,7 +844,7 @@ Public Class PayToParty
     Public Sub showGrid(ByVal ss As String)
         Try   'SHOW THE ITEMS
 
-            adp = New OleDbDataAdapter(st, cn)
+            adp = New OleDbDataAdapter(ss, cn)
             Dim ds As DataSet = New DataSet
             dg1.DataSource = ds
             r = adp.Fill(ds, "cha")
@@ -1063,27 +1063,30 @@ Public Class PayToParty
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
 
         Dim exap As New Microsoft.Office.Interop.Excel.Application
-        Dim appbook As Microsoft.Office.Interop.Excel.Workbook
+        Dim appbook As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim missing As Object = System.Reflection.Missing.Value
-        appbook = exap.Workbooks.Add(missing)
-        Dim appsheet As Microsoft.Office.Interop.Excel.Worksheet
-        appsheet = appbook.Sheets("sheet1")
-        Dim i As Integer
-        Dim j As Integer
-        For i = 0 To Me.dg1.ColumnCount - 1
-            appsheet.Cells(1, i + 1) = Me.dg1.Columns(i).HeaderText
-        Next
-        For i = 0 To Me.dg1.RowCount - 2
-            For j = 0 To Me.dg1.ColumnCount - 1
-                appsheet.Cells(i + 2, j + 1) = Me.dg1(j, i).Value.ToString()
+        Dim appsheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Try
+            appbook = exap.Workbooks.Add(missing)
+            appsheet = appbook.Sheets("sheet1")
+            Dim i As Integer
+            Dim j As Integer
+            For i = 0 To Me.dg1.ColumnCount - 1
+                appsheet.Cells(1, i + 1) = Me.dg1.Columns(i).HeaderText
             Next
-        Next
-        appsheet.SaveAs("report.xls")
-        appbook.Close()
-        exap.Quit()
-        releaseObject(exap)
-        releaseObject(appbook)
-        releaseObject(appsheet)
+            For i = 0 To Me.dg1.RowCount - 2
+                For j = 0 To Me.dg1.ColumnCount - 1
+                    appsheet.Cells(i + 2, j + 1) = Me.dg1(j, i).Value.ToString()
+                Next
+            Next
+            appsheet.SaveAs("report.xls")
+        Finally
+            If appbook IsNot Nothing Then appbook.Close(False)
+            exap.Quit()
+            releaseObject(exap)
+            releaseObject(appbook)
+            releaseObject(appsheet)
+        End Try
         MsgBox("You can find the file report.xls")
         System.Diagnostics.Process.Start("excel.Exe", "report.xls")
     End Sub
