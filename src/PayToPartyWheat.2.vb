@@ -279,6 +279,10 @@ Partial Public Class PayToPartyWheat
 
             Else
                 MsgBox("A/C Type Not Given.")
+                payTo.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
             calBalance(payTo.Text)
         End If
