@@ -3,7 +3,7 @@ Partial Public Class PayToPartyWheat
 
     ''' <summary>
     ''' Returns the first column of the matching BankMaster row, or 0 when no row matches. Column 2
-    ''' holds the account type, which also sets rd11 or rd22.
+    ''' holds the account type, which also sets rd1 or rd2.
     ''' </summary>
     Public Function BankFind(ByVal na As String, ByVal ac As String) As Long
         Dim aa As String
@@ -20,9 +20,9 @@ Partial Public Class PayToPartyWheat
         End If
         ' An unknown account type only warns; the id is still returned.
         If c.Tables("cha").Rows(0).Item(2).ToString = "OD" Then
-            rd11.Checked = True
+            rd1.Checked = True
         ElseIf c.Tables("cha").Rows(0).Item(2).ToString = "C/A" Then
-            rd22.Checked = True
+            rd2.Checked = True
         Else
             MsgBox("A/C Type Not Given.")
         End If
@@ -244,7 +244,7 @@ Partial Public Class PayToPartyWheat
             Next
             '**************************************************************************************
             Try
-                ' The inner Try swallows errors, but Finally always restores the cursor.
+                ' The inner Try shows errors, and Finally always restores the cursor.
                 Me.Cursor = Cursors.WaitCursor
                 st = "select BILL_NO  from WheatMaster where Supplier=? order by 1"
                 adp = New OleDb.OleDbDataAdapter(st, cn)
@@ -275,12 +275,13 @@ Partial Public Class PayToPartyWheat
                 Next
 
             Catch ex As Exception
-
+                MsgBox(ex.ToString)
             Finally
                 Me.Cursor = Cursors.Default
             End Try
             '**************************************************************************************
         Catch ex As Exception
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -470,7 +471,7 @@ Partial Public Class PayToPartyWheat
     End Sub
     Public Sub showGrid(ByVal ss As String)
         Try
-            adp = New OleDb.OleDbDataAdapter(st, cn)
+            adp = New OleDb.OleDbDataAdapter(ss, cn)
             Dim ds As New DataSet
             dg1.DataSource = ds
             r = adp.Fill(ds, "cha")
