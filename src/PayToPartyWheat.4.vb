@@ -303,6 +303,8 @@ Partial Public Class PayToPartyWheat
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            cn.Close()
         End Try
     End Sub
 
@@ -409,7 +411,8 @@ Partial Public Class PayToPartyWheat
             ' Mid is 1-based and Substring is 0-based, so both start at offset h. h carries the
             ' position in TextToPrint from one page to the next.
             e.Graphics.MeasureString(Mid(TextToPrint, h + 1), newFont, New SizeF(printableWidth, printableHeight), format, charsFitted, linesFilled)
-            e.Graphics.DrawString(TextToPrint.Substring(h, charsFitted), New Font("Courier New", 8, FontStyle.Bold), Brushes.Black, rectf, format)
+            e.Graphics.DrawString(TextToPrint.Substring(h, charsFitted), newFont, Brushes.Black, rectf, format)
+            newFont.Dispose()
             h += charsFitted
             ' In a single-line If, the ": h = 0" belongs to the Else branch, so the offset is
             ' reset only after the last page and the next print starts from the top.
