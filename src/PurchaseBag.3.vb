@@ -55,7 +55,7 @@ Partial Public Class PurchaseBag
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", fAmt.Text)
                     cmd.Parameters.AddWithValue("?", vno.Text)
-                    cmd.ExecuteNonQuery()
+                    If cmd.ExecuteNonQuery() = 0 Then Throw
                 End Try
             Else
                 len = LedgerId(cBuy.Text)
@@ -79,7 +79,7 @@ Partial Public Class PurchaseBag
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", fAmt.Text)
                     cmd.Parameters.AddWithValue("?", vno.Text)
-                    cmd.ExecuteNonQuery()
+                    If cmd.ExecuteNonQuery() = 0 Then Throw
 
                 End Try
 
