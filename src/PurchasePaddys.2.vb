@@ -364,7 +364,7 @@ Partial Public Class PurchasePaddys
             teen(9) = " Nineteen"
 
 
-            ' Same steps as cnew_Click. Any failure in this handler is ignored without a message.
+            ' Same steps as cnew_Click. Any failure in this handler is shown in a message.
             st = "select  * from WheatMaster order by BILL_NO"
             adp = New OleDbDataAdapter(st, cn)
             ds1 = New DataSet
@@ -384,6 +384,7 @@ Partial Public Class PurchasePaddys
                 rNo.Text = m
             End If
         Catch ex As Exception
+            MsgBox(ex.ToString())
         End Try
     End Sub
     Private Sub cNam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pNam.Click
