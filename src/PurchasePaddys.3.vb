@@ -147,6 +147,8 @@ Partial Public Class PurchasePaddys
         Dim itmtAmt As Double
         Dim itmqtyTot As Double
         Dim i As Integer
+        count = 0
+        totamt = 0
         Try
             st = "select  * from PaddyItem  where BILL_NO=?"
             adp = New OleDbDataAdapter(st, cn)
@@ -161,7 +163,7 @@ Partial Public Class PurchasePaddys
             ' With no item rows the loop is skipped, leaving count 0 and a total of 0.
             For i = 0 To r - 1
                 ' CDbl throws on empty or non-numeric text; the catch then skips the remaining
-                ' rows and leaves count and totamt unchanged.
+                ' rows and leaves count and totamt at 0.
                 itmqtyTot = itmqtyTot + CDbl(ds1.Tables("cha").Rows(i).Item(4).ToString)
                 itmtAmt = itmtAmt + CDbl(ds1.Tables("cha").Rows(i).Item(6).ToString)
 
@@ -267,7 +269,9 @@ Partial Public Class PurchasePaddys
             ' Mid is 1-based, so j + 1 starts at the same character as Substring(j).
             e.Graphics.MeasureString(Mid(TextToPrint, j + 1), printFont, New SizeF(pageWidth, pageHeight), fmt, charsFitted, linesFilled)
 
-            e.Graphics.DrawString(TextToPrint.Substring(j, charsFitted), New System.Drawing.Font("Courier New", 8, FontStyle.Bold), Brushes.Black, rectPrintingArea, fmt)
+            e.Graphics.DrawString(TextToPrint.Substring(j, charsFitted), printFont, Brushes.Black, rectPrintingArea, fmt)
+            printFont.Dispose()
+            fmt.Dispose()
 
             j += charsFitted
 
