@@ -205,6 +205,7 @@ Partial Public Class PurchasePaddys
                 End If
             Catch ex As Exception
                 MsgBox(st & ex.ToString)
+                Exit Sub
             End Try
             MsgBox("Successfully Saved.")
         Catch ex As Exception
@@ -350,7 +351,11 @@ Partial Public Class PurchasePaddys
         lpq.Text = IIf(lpq.Text = "", "0", lpq.Text)
         ' lessq = cqt * lpq, to two decimals. For example, 120 and 0.5 give 60.00. The net
         ' quantity is then recalculated from it.
-        lessq.Text = Format(CDbl(cqt.Text) * CDbl(lpq.Text), "0.00")
-        calNetQ()
+        Try
+            lessq.Text = Format(CDbl(cqt.Text) * CDbl(lpq.Text), "0.00")
+            calNetQ()
+        Catch ex As Exception
+
+        End Try
     End Sub
 End Class
