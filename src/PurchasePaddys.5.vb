@@ -179,6 +179,10 @@ Partial Public Class PurchasePaddys
                             st = "update LedgerPrint set OpenDate='" & da & "',OpenDrCr='Cr',OpenDebit=" & op & ",OpenCredit=0"
                         ElseIf cp = 0 And op = 0 Then
                             st = "update LedgerPrint set OpenDate='" & da & "',OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                        ElseIf op - cp > 0 Then
+                            st = "update LedgerPrint set OpenDate='" & da & "',OpenDrCr='Cr',OpenDebit=" & (op - cp) & ",OpenCredit=0"
+                        Else
+                            st = "update LedgerPrint set OpenDate='" & da & "',OpenDrCr='Dr',OpenDebit=0,OpenCredit=" & Math.Abs(op - cp)
                         End If
                         cmd = New OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
