@@ -363,8 +363,13 @@ finloop:
 
     Private Sub kless_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kless.Leave, pQty.Click
         ' Net quantity is gross weight minus kless percent of it. For example, 1000 with 2 gives
-        ' 980.00. A blank or non-numeric trwt or kless raises an exception here.
-        pQty.Text = Format(CDbl(trwt.Text) - ((CDbl(trwt.Text) * CDbl(kless.Text)) / 100), "0.00")
+        ' 980.00. If trwt or kless is blank or non-numeric, the exception is swallowed and pQty
+        ' keeps its old text.
+        Try
+            pQty.Text = Format(CDbl(trwt.Text) - ((CDbl(trwt.Text) * CDbl(kless.Text)) / 100), "0.00")
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Private Sub kless_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kless.TextChanged
