@@ -448,7 +448,7 @@ Partial Public Class PurchasePaddysRetu
 
 
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
 
 
