@@ -143,9 +143,13 @@ Partial Public Class PurchasePaddysRetu
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    ' tables lists every table, and most have no VNo column; only a ledger
+                    ' table (L and its id) that fails is reported.
+                    If tables(i) Like "L#*" Then MsgBox("Ledger entry not deleted from " & tables(i) & "." & Environment.NewLine & ex.ToString)
                 End Try
             Next
         Catch ex As Exception
+            MsgBox(ex.ToString)
         Finally
             cn.Close()
         End Try
