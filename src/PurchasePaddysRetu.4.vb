@@ -225,11 +225,11 @@ Partial Public Class PurchasePaddysRetu
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Try
-            Dim printFont As New System.Drawing.Font("Courier New", 8, System.Drawing.FontStyle.Bold)
+            Using printFont As New System.Drawing.Font("Courier New", 8, System.Drawing.FontStyle.Bold)
 
             Dim pagesetup As System.Drawing.Printing.PageSettings = PrintDocument1.DefaultPageSettings
-            Dim xMargin As Integer = 0
-            Dim yMargin As Integer = 0
+            Dim xMargin As Integer = e.PageSettings.PrintableArea.Width
+            Dim yMargin As Integer = e.PageSettings.PrintableArea.Height
             Dim pWidth As Integer = 0
             Dim pheight As Integer = 0
             Dim lineNumber, charsOnPage As Integer
@@ -244,7 +244,8 @@ Partial Public Class PurchasePaddysRetu
             ' charsOnPage receives the number of lines.
             e.Graphics.MeasureString(Mid(TextToPrint, k + 1), printFont, New SizeF(xMargin, yMargin), fmt, lineNumber, charsOnPage)
 
-            e.Graphics.DrawString(TextToPrint.Substring(k, lineNumber), New System.Drawing.Font("Courier New", 8, System.Drawing.FontStyle.Bold), System.Drawing.Brushes.Black, rectPrintingArea, fmt)
+            e.Graphics.DrawString(TextToPrint.Substring(k, lineNumber), printFont, System.Drawing.Brushes.Black, rectPrintingArea, fmt)
+            fmt.Dispose()
             k += lineNumber
             If k < TextToPrint.Length Then
                 e.HasMorePages = True
@@ -254,6 +255,7 @@ Partial Public Class PurchasePaddysRetu
                 ' last page makes the next print start from the beginning.
                 k = 0
             End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
@@ -534,10 +536,14 @@ Partial Public Class PurchasePaddysRetu
     Private Sub lessq_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lpq.Leave, lessq.Click
         ' A blank lpq counts as 0, so the loss becomes 0.00.
         lpq.Text = IIf(lpq.Text = "", "0", lpq.Text)
-        ' The loss is the gross quantity times the per-unit figure: 120 × 0.01 = 1.20. This line
-        ' has no Try, so a non-numeric cqt raises the error to the caller.
-        lessq.Text = Format(CDbl(cqt.Text) * CDbl(lpq.Text), "0.00")
-        calNetQ()
+        ' The loss is the gross quantity times the per-unit figure: 120 × 0.01 = 1.20. On bad
+        ' input the error is ignored and lessq keeps its old value.
+        Try
+            lessq.Text = Format(CDbl(cqt.Text) * CDbl(lpq.Text), "0.00")
+            calNetQ()
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
