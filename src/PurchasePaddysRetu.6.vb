@@ -120,6 +120,10 @@ Partial Public Class PurchasePaddysRetu
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='Cr',OpenDebit=" & debit & ",OpenCredit=0"
                         ElseIf credit = 0 And debit = 0 Then
                             st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                        ElseIf debit - credit > 0 Then
+                            st = "update LedgerPrint set OpenDate=?,OpenDrCr='Cr',OpenDebit=" & (debit - credit) & ",OpenCredit=0"
+                        Else
+                            st = "update LedgerPrint set OpenDate=?,OpenDrCr='Dr',OpenDebit=0,OpenCredit=" & Math.Abs(debit - credit)
                         End If
                         cmd = New OleDbCommand(st, cn)
                         cmd.Parameters.AddWithValue("?", Rdat)
