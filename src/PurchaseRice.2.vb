@@ -23,11 +23,16 @@ Partial Public Class PurchaseRice
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
         Dim missValue As Object = System.Reflection.Missing.Value
         Dim app As New Excel.Application
-        Dim book As Excel.Workbook
+        Dim book As Excel.Workbook = Nothing
+        Dim sheet As Excel.Worksheet = Nothing
         Dim i As Integer
         Dim j As Integer
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        ' report.xls is written again on every export; Excel asks nothing before replacing it.
+        app.DisplayAlerts = False
+        Try
         book = app.Workbooks.Add(missValue)
-        Dim sheet As Excel.Worksheet = CType(book.Sheets("sheet1"), Excel.Worksheet)
+        sheet = CType(book.Sheets("sheet1"), Excel.Worksheet)
 
         For i = 0 To dg1.ColumnCount - 1
             sheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
@@ -39,17 +44,19 @@ Partial Public Class PurchaseRice
                 sheet.Cells(i + 2, j + 1) = dg1(j, i).Value.ToString()
             Next
         Next
-        ' Without a folder, SaveAs writes report.xls to Excel's default location rather than the
-        ' program's folder.
-        sheet.SaveAs("report.xls")
-        book.Close()
+        ' A full path makes SaveAs write report.xls to the program's working folder rather than
+        ' Excel's default location.
+        sheet.SaveAs(reportPath)
+        Finally
+        If book IsNot Nothing Then book.Close(False)
         app.Quit()
         ' Each COM object is released so no Excel process stays running after Quit.
         releaseObject(app)
         releaseObject(book)
         releaseObject(sheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
     Public Sub init()
         dchno.Text = ""
