@@ -193,8 +193,8 @@ Partial Public Class PurchaseRice
         End If
         idno.Text = ds.Tables("cha").Rows(0).Item(0).ToString
         ' The ledger name is built as "<bank>-OD, <acno>" or "<bank>-C/A, <acno>" and must match
-        ' Ledger.Lname for the balance lookup. For an unknown type, lna keeps its previous text
-        ' and that ledger's balance is shown.
+        ' Ledger.Lname for the balance lookup. For an unknown type, lna and the balances are
+        ' cleared and no balance is looked up.
         If ds.Tables("cha").Rows(0).Item(2).ToString = "OD" Then
             rd1.Checked = True
             lna.Text = toBan.Text + "-OD, " + toAcno.Text
@@ -203,6 +203,10 @@ Partial Public Class PurchaseRice
             lna.Text = toBan.Text + "-C/A, " + toAcno.Text
         Else
             MsgBox("A/C Type Not Given.")
+            lna.Text = ""
+            toBal.Text = ""
+            bal.Text = ""
+            Exit Sub
         End If
         calBalance(lna.Text)
     End Sub
