@@ -30,39 +30,45 @@ Partial Public Class PurchaseRiceRetu
     End Sub
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
         Dim xlApp As Excel.Application
-        Dim xlWorkBook As Excel.Workbook
-        Dim xlWorkSheet As Excel.Worksheet
+        Dim xlWorkBook As Excel.Workbook = Nothing
+        Dim xlWorkSheet As Excel.Worksheet = Nothing
         Dim misValue As Object = System.Reflection.Missing.Value
         Dim i As Integer
         Dim j As Integer
+        Dim fileName As String = Path.GetFullPath("report.xls")
 
         xlApp = New Excel.ApplicationClass
-        xlWorkBook = xlApp.Workbooks.Add(misValue)
-        xlWorkSheet = xlWorkBook.Sheets("sheet1")
+        ' report.xls is written again on every export; Excel asks nothing before replacing it.
+        xlApp.DisplayAlerts = False
+        Try
+            xlWorkBook = xlApp.Workbooks.Add(misValue)
+            xlWorkSheet = xlWorkBook.Sheets("sheet1")
 
-        For i = 0 To dg1.ColumnCount - 1
-            xlWorkSheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
-        Next
-
-        ' The loop stops one short of RowCount, so the grid's last row is left out, which is the
-        ' blank new-row line when adding rows is allowed.
-        For i = 0 To dg1.RowCount - 2
-            For j = 0 To dg1.ColumnCount - 1
-                xlWorkSheet.Cells(i + 2, j + 1) = dg1(j, i).Value.ToString()
+            For i = 0 To dg1.ColumnCount - 1
+                xlWorkSheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
             Next
-        Next
 
-        xlWorkSheet.SaveAs("report.xls")
-        xlWorkBook.Close()
-        xlApp.Quit()
+            ' The loop stops one short of RowCount, so the grid's last row is left out, which is the
+            ' blank new-row line when adding rows is allowed.
+            For i = 0 To dg1.RowCount - 2
+                For j = 0 To dg1.ColumnCount - 1
+                    xlWorkSheet.Cells(i + 2, j + 1) = dg1(j, i).Value.ToString()
+                Next
+            Next
 
-        ' Quit runs before the references are released so the Excel process can close.
-        releaseObject(xlApp)
-        releaseObject(xlWorkBook)
-        releaseObject(xlWorkSheet)
+            xlWorkSheet.SaveAs(fileName)
+        Finally
+            If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            xlApp.Quit()
 
-        MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+            ' Quit runs before the references are released so the Excel process can close.
+            releaseObject(xlApp)
+            releaseObject(xlWorkBook)
+            releaseObject(xlWorkSheet)
+        End Try
+
+        MsgBox("You can find the file " & fileName)
+        Process.Start("excel.Exe", """" & fileName & """")
 
     End Sub
     ''' <summary>
