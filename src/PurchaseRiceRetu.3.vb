@@ -152,7 +152,14 @@ Partial Public Class PurchaseRiceRetu
     Private Sub print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles print.Click
         ' PrintHeader must run first. It fills oi, ff, oiP, oiR, ffR, OthChar, OthAmt and totamt,
         ' which the items and footer print.
-        PrintHeader()
+        Try
+            PrintHeader()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
+        ' r is 0 when PrintHeader found no master row for the challan.
+        If r = 0 Then Exit Sub
         ItemsToBePrinted()
         printFooter()
         ' pFlag is 1 only after the user accepts the preview in printFooter.
@@ -238,7 +245,7 @@ Partial Public Class PurchaseRiceRetu
             TextToPrint = TextToPrint & st & Environment.NewLine
 
         Else
-            ' Only the header stops here. The item and footer steps still run.
+            ' The header stops here, and print_Click then skips the item and footer steps.
             MsgBox("Id for Print Not Created.")
             Exit Sub
         End If
@@ -385,7 +392,7 @@ Partial Public Class PurchaseRiceRetu
             ' With LineLimit, NextChar returns how many characters fit whole lines on the page.
             ' Mid is 1-based, so m + 1 measures from the same place Substring(m) draws from.
             e.Graphics.MeasureString(Mid(TextToPrint, m + 1), lnFont, New SizeF(pWt, pHt), sf, NextChar, linesFilled)
-            e.Graphics.DrawString(TextToPrint.Substring(m, NextChar), New System.Drawing.Font("Courier New", 8, FontStyle.Bold), Brushes.Black, drect, sf)
+            e.Graphics.DrawString(TextToPrint.Substring(m, NextChar), lnFont, Brushes.Black, drect, sf)
             ' m carries the print position from one page to the next. On the last page it goes
             ' back to 0, so the next print starts at the top.
             m = m + NextChar
@@ -397,6 +404,9 @@ Partial Public Class PurchaseRiceRetu
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            If sf IsNot Nothing Then sf.Dispose()
+            If lnFont IsNot Nothing Then lnFont.Dispose()
         End Try
     End Sub
     Private Sub bsave_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bsave_1.Click
@@ -426,7 +436,7 @@ Partial Public Class PurchaseRiceRetu
             cmd.Parameters.AddWithValue("?", CDbl(ckg.Text))
             cmd.Parameters.AddWithValue("?", CDbl(qt.Text))
             cmd.Parameters.AddWithValue("?", CDbl(rat.Text))
-            cmd.Parameters.AddWithValue("?", CDbl(net.Text))
+            cmd.Parameters.AddWithValue("?", CDbl(amt.Text))
             cmd.Parameters.AddWithValue("?", CDbl(CGSTrat.Text))
             cmd.Parameters.AddWithValue("?", CDbl(lessRat.Text))
             cmd.Parameters.AddWithValue("?", CDbl(CGSTamt.Text))
@@ -446,8 +456,8 @@ Partial Public Class PurchaseRiceRetu
                 MsgBox(comm.Text & " Invalid Ledger. Create New Ledger.")
                 Exit Sub
             End If
-            ' A failed ledger insert is ignored, so the success message and grid refresh still
-            ' follow.
+            ' A failed ledger insert is reported instead of the success message; the saved item
+            ' is still listed.
             Try
                 Dim pName As String
                 ' rd11 posts as 'Purchase' against lna. rd22 posts as 'Purchase Journal' against
@@ -474,7 +484,9 @@ Partial Public Class PurchaseRiceRetu
                 cmd.Parameters.AddWithValue("?", crem.Text)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(comm.Text & " Ledger entry not saved." & Environment.NewLine & ex.Message)
+                showItem("select  * from PurchaseRiceItemRetu where Challan=" & CDbl(cNo.Text))
+                Exit Sub
             End Try
             MsgBox(" Successfully Saved Data.")
             ' The challan goes into the query as a number from CDbl, so it needs no quotes.
