@@ -23,9 +23,9 @@ Partial Public Class PurchaseRiceRetu
                 ' zeros elsewhere. With a row present, qn is added instead, so 40 + 12.5 gives
                 ' 52.5.
                 If r = 0 Then
-                    st = "insert into stock" & chh & " values(?,0," & qn & ",0,0)"
+                    st = "insert into stock" & chh & " values(?,0," & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,0)"
                 Else
-                    st = "update stock" & chh & " set Production=Production+" & qn & "  where cdate(SDate)=cdate(?)"
+                    st = "update stock" & chh & " set Production=Production+" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where cdate(SDate)=cdate(?)"
                 End If
                 cmd = New OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("@SDate", cdat.Text)
@@ -39,7 +39,7 @@ Partial Public Class PurchaseRiceRetu
                 ' On delete, nothing changes when the date has no stock row, so no row is created
                 ' just to hold a negative figure.
                 If Not r = 0 Then
-                    st = "update stock" & chh & " set Production=Production-" & qn & "  where cdate(SDate)=cdate(?)"
+                    st = "update stock" & chh & " set Production=Production-" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where cdate(SDate)=cdate(?)"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@SDate", cdat.Text)
                     r = cmd.ExecuteNonQuery()
@@ -218,6 +218,7 @@ Partial Public Class PurchaseRiceRetu
             r = cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
             ' This closes the shared connection, so callers must reopen it before their own
             ' commands.
@@ -548,6 +549,7 @@ Partial Public Class PurchaseRiceRetu
         ' This click handler leaves lna empty, so a cheque return needs the ledger name entered
         ' before final save.
         PanelBnk.Visible = True
+        PanelBnk.Enabled = True
         cBuy.Text = "Direct Purchase"
     End Sub
 End Class
