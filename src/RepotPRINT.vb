@@ -174,10 +174,15 @@ Public Class RepotPRINT
                             pds = New DataSet
                             r = adp.Fill(pds, "INV")
                             Dim CR As New SaleBillPrint
-                            CR.SetDataSource(pds.Tables("INV"))
-                            ' Sends one uncollated copy straight to the printer without showing it
-                            ' in the viewer. A page range of 0, 0 means every page.
-                            CR.PrintToPrinter(1, False, 0, 0)
+                            Try
+                                CR.SetDataSource(pds.Tables("INV"))
+                                ' Sends one uncollated copy straight to the printer without showing it
+                                ' in the viewer. A page range of 0, 0 means every page.
+                                CR.PrintToPrinter(1, False, 0, 0)
+                            Finally
+                                CR.Close()
+                                CR.Dispose()
+                            End Try
                         Catch EX As Exception
                             MsgBox(EX.ToString)
                         End Try

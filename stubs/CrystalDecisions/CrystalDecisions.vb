@@ -25,6 +25,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
         End Sub
+
+        ' Lets go of the table the report was given.
+        Public Sub Close()
+            DataSource = Nothing
+        End Sub
     End Class
 
     Public Class ReportClass
