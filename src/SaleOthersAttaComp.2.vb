@@ -30,8 +30,10 @@ Partial Public Class SaleOthersAttaComp
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
         Dim misValue As Object = System.Reflection.Missing.Value
         Dim XlObj As Excel.Application = New Excel.Application
-        Dim Xlbook As Excel.Workbook
-        Dim XlSheet As Excel.Worksheet
+        Dim Xlbook As Excel.Workbook = Nothing
+        Dim XlSheet As Excel.Worksheet = Nothing
+        Dim filePath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
         Xlbook = XlObj.Workbooks.Add(misValue)
         ' Expects a new workbook to contain a sheet named sheet1.
         XlSheet = Xlbook.Sheets("sheet1")
@@ -49,16 +51,18 @@ Partial Public Class SaleOthersAttaComp
             Next
         Next
 
-        XlSheet.SaveAs("report.xls")
+        XlSheet.SaveAs(filePath)
+        Finally
         ' Excel is closed and quit before its objects are released, so nothing is released while
         ' it still holds the workbook.
-        Xlbook.Close()
+        If Xlbook IsNot Nothing Then Xlbook.Close(False)
         XlObj.Quit()
         releaseObject(XlObj)
         releaseObject(Xlbook)
         releaseObject(XlSheet)
-        MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        End Try
+        MsgBox("You can find the file " & filePath)
+        System.Diagnostics.Process.Start("excel.Exe", """" & filePath & """")
     End Sub
     ''' <summary>
     ''' Resets the entry fields, using 0 for numeric boxes and an empty string for text boxes.
