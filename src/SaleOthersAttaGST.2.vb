@@ -30,8 +30,10 @@ Partial Public Class SaleOthersAttaGST
         Dim xlWorkBook As Excel.Workbook
         Dim xlWorkSheet As Excel.Worksheet
         Dim misValue As Object = System.Reflection.Missing.Value
+        Dim reportPath As String = Path.GetFullPath("report.xls")
         'Create an instance of Excel.  
         xlApp = New Excel.ApplicationClass()
+        Try
         'Add a new workbook.  
         xlWorkBook = xlApp.Workbooks.Add(misValue)
         'Add a worksheet.  
@@ -48,15 +50,18 @@ Partial Public Class SaleOthersAttaGST
                 xlWorkSheet.Cells(j + 2, i + 1) = dg1(i, j).Value.ToString
             Next
         Next
-        xlWorkSheet.SaveAs("report.xls")
+        xlWorkSheet.SaveAs(reportPath)
         'Exit from the application  
         xlWorkBook.Close(misValue, misValue, misValue)
+        Finally
+        xlApp.DisplayAlerts = False
         xlApp.Quit()
         releaseObject(xlApp)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
-        MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        End Try
+        MsgBox("You can find the file " & reportPath)
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     ''' <summary>
