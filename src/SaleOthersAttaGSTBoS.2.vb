@@ -34,36 +34,45 @@ Partial Public Class SaleOthersAttaGSTBoS
 
         Dim xlApp As New Excel.ApplicationClass
 
-        Dim xlBook As Excel.Workbook = xlApp.Workbooks.Add(misvalue)
-        Dim xlSheet As Excel.Worksheet = CType(xlBook.Sheets("sheet1"), Excel.Worksheet)
+        Dim xlBook As Excel.Workbook = Nothing
+        Dim xlSheet As Excel.Worksheet = Nothing
+        ' The name is made absolute against the working directory; the launch below passes
+        ' the same full path.
+        Dim reportPath As String = Path.GetFullPath("report.xls")
+        Try
+            xlBook = xlApp.Workbooks.Add(misvalue)
+            xlSheet = CType(xlBook.Sheets("sheet1"), Excel.Worksheet)
 
-        For i = 0 To dg1.ColumnCount - 1
-            ' Excel cells are 1-based, so headers go in row 1 and grid row i lands in sheet row i
-            ' + 2.
-            xlSheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
-        Next
-
-        ' Stops one row short of RowCount, so the last grid row is not exported; in an editable
-        ' grid that is the blank new-entry row.
-        For i = 0 To dg1.RowCount - 2
-            For j = 0 To dg1.ColumnCount - 1
-                xlSheet.Cells(i + 2, j + 1) = dg1(j, i).Value.ToString()
+            For i = 0 To dg1.ColumnCount - 1
+                ' Excel cells are 1-based, so headers go in row 1 and grid row i lands in sheet row i
+                ' + 2.
+                xlSheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
             Next
-        Next
 
-        ' This is a relative name resolved against the working directory; the launch below passes
-        ' the same relative name.
-        xlSheet.SaveAs("report.xls")
-        xlBook.Close()
-        xlApp.Quit()
+            ' Stops one row short of RowCount, so the last grid row is not exported; in an editable
+            ' grid that is the blank new-entry row.
+            For i = 0 To dg1.RowCount - 2
+                For j = 0 To dg1.ColumnCount - 1
+                    xlSheet.Cells(i + 2, j + 1) = dg1(j, i).Value.ToString()
+                Next
+            Next
 
-        ' Each interop reference is released so the Excel process started above can exit after
-        ' Quit.
-        releaseObject(xlApp)
-        releaseObject(xlBook)
-        releaseObject(xlSheet)
-        MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+            xlSheet.SaveAs(reportPath)
+        Finally
+            Try
+                If xlBook IsNot Nothing Then xlBook.Close(False)
+            Finally
+                xlApp.Quit()
+
+                ' Each interop reference is released so the Excel process started above can exit after
+                ' Quit.
+                releaseObject(xlApp)
+                releaseObject(xlBook)
+                releaseObject(xlSheet)
+            End Try
+        End Try
+        MsgBox("You can find the file " & reportPath)
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
     ''' <summary>
     ''' Returns the entry fields to defaults: text fields empty, numeric fields "0", transport mode
