@@ -133,7 +133,11 @@ Partial Public Class SaleOthersAttaGSTBoS
     End Sub
 
     Private Sub ttax_Click(sender As Object, e As EventArgs) Handles ttax.Click
-        ttax.Text = Format(Val(CDbl(CGSTamt.Text) + 0 + CDbl(SGSTamt.Text)), "0.00")
+        Try
+            ttax.Text = Format(Val(CDbl(CGSTamt.Text) + 0 + CDbl(SGSTamt.Text)), "0.00")
+        Catch ex As Exception
+
+        End Try
         netCalcu()
     End Sub
 
@@ -154,7 +158,11 @@ Partial Public Class SaleOthersAttaGSTBoS
     Private Sub less_Leave(sender As Object, e As EventArgs) Handles sless.Leave
         ' Net is the subtotal minus the deduction. A later change to stotAmt overwrites net with
         ' the undeducted subtotal.
-        net.Text = CDbl(stotAmt.Text) - 0 - CDbl(sless.Text)
+        Try
+            net.Text = CDbl(stotAmt.Text) - 0 - CDbl(sless.Text)
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Private Sub less_TextChanged(sender As Object, e As EventArgs) Handles sless.TextChanged
@@ -188,9 +196,13 @@ Partial Public Class SaleOthersAttaGSTBoS
 
         End Try
 
-        ' Both amounts must already be numeric here, because this line sits outside the Try
-        ' blocks.
-        ttax.Text = Format(Val(CDbl(CGSTamt.Text) + 0 + CDbl(SGSTamt.Text)), "0.00")
+        ' The total is written only when both amounts are numeric; otherwise ttax keeps its old
+        ' value.
+        Try
+            ttax.Text = Format(Val(CDbl(CGSTamt.Text) + 0 + CDbl(SGSTamt.Text)), "0.00")
+        Catch ex As Exception
+
+        End Try
 
     End Sub
 
@@ -248,7 +260,11 @@ Partial Public Class SaleOthersAttaGSTBoS
         End Try
 
 
-        ttax.Text = Format(Val(CDbl(CGSTamt.Text) + 0 + CDbl(SGSTamt.Text)), "0.00")
+        Try
+            ttax.Text = Format(Val(CDbl(CGSTamt.Text) + 0 + CDbl(SGSTamt.Text)), "0.00")
+        Catch ex As Exception
+
+        End Try
     End Sub
 
 
