@@ -32,8 +32,12 @@ Partial Public Class SaleOthersAttaRetuGST
 
         Dim misValue As Object = System.Reflection.Missing.Value
         Dim oExcel As New Microsoft.Office.Interop.Excel.Application
-        Dim wb As Microsoft.Office.Interop.Excel.Workbook = oExcel.Workbooks.Add(misValue)
-        Dim ws As Microsoft.Office.Interop.Excel.Worksheet = wb.Sheets("sheet1")
+        Dim wb As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim ws As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Dim fileName As String = System.IO.Path.GetFullPath("report.xls")
+        Try
+        wb = oExcel.Workbooks.Add(misValue)
+        ws = wb.Sheets("sheet1")
 
         Dim r As Integer
         Dim c As Integer
@@ -51,15 +55,17 @@ Partial Public Class SaleOthersAttaRetuGST
             Next
         Next
 
-        ws.SaveAs("report.xls", misValue, misValue, misValue, misValue, misValue, misValue, misValue, misValue, misValue)
-        wb.Close(misValue, misValue, misValue)
+        ws.SaveAs(fileName, misValue, misValue, misValue, misValue, misValue, misValue, misValue, misValue, misValue)
+        Finally
+        If wb IsNot Nothing Then wb.Close(False, misValue, misValue)
         ' Excel is quit before its objects are released, after the workbook has been closed.
         oExcel.Quit()
         releaseObject(oExcel)
         releaseObject(wb)
         releaseObject(ws)
-        MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        End Try
+        MsgBox("You can find the file " & fileName)
+        System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
 
     End Sub
 
