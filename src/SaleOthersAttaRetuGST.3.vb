@@ -95,6 +95,8 @@ Partial Public Class SaleOthersAttaRetuGST
                 sqt.Text = (sBag.Text * 30)
             End If
         Catch ex As Exception
+            sqt.Text = ""
+            MsgBox("Invalid Bags.")
         End Try
 
     End Sub
