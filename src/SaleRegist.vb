@@ -28,7 +28,7 @@ Public Class SaleRegist
             st = "update SalePrintATTA  set Note1=?,Note2=?&Format(Invoice,'0000') where Buyer='Direct Sale'"
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.Parameters.AddWithValue("@n1", dp1.Text & "  To  " & dp2.Text)
-            cmd.Parameters.AddWithValue("@n2", "GALRERIO" & fy)
+            cmd.Parameters.AddWithValue("@n2", "CS" & fy)
             cmd.ExecuteNonQuery()
 
             st = "update SalePrintATTA  set Note1=?,Note2=?&Format(Invoice,'0000') where Buyer<>'Direct Sale'"
