@@ -32,7 +32,7 @@ Partial Public Class SaudaSale
                 STBuyer = dsMaster.Tables("cha").Rows(p).Item(4).ToString
                 ' The dates are stored as text, so cdate is needed to sort them by dispatch date
                 ' rather than alphabetically.
-                st = "select ii.SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, CDRate, Commodity, sum(Qty), sum(Amount)  from SaudaSaleItem ii,SaudaSaleMaster mm where mm.SaudaNo=ii.SaudaNo and Buyer='" & Replace(STBuyer, "'", "''") & "' and  Status='Valid' group by ii.SaudaNo,Commodity,SaudaDate,DespatchDate,ValidityDate,Buyer,CDRate order by cdate(DespatchDate),ii.SaudaNo"
+                st = "select ii.SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, CDRate, Commodity, sum(Qty), sum(Amount)  from SaudaSaleItem ii,SaudaSaleMaster mm where mm.SaudaNo=ii.SaudaNo and Buyer='" & Replace(STBuyer, "'", "''") & "' and ii.SaudaNo=" & dsMaster.Tables("cha").Rows(p).Item(0).ToString & " and  Status='Valid' group by ii.SaudaNo,Commodity,SaudaDate,DespatchDate,ValidityDate,Buyer,CDRate order by cdate(DespatchDate),ii.SaudaNo"
                 adp = New OleDbDataAdapter(st, cn)
                 ds1 = New DataSet
                 r = adp.Fill(ds1, "cha")
