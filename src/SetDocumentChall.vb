@@ -25,13 +25,17 @@ Public Class SetDocumentChall
             pic1.Image = Nothing
             If IO.File.Exists(str) Then
                 Dim bitmap1 As Image = Bitmap.FromFile(str)
-                ' This replaces whatever was on the user's clipboard with the picked image.
-                Clipboard.SetImage(bitmap1)
+                ' This replaces whatever was on the user's clipboard with a copy of the picked
+                ' image, so the picked file can be released at once (Mono's clipboard keeps the
+                ' image it is given).
+                Clipboard.SetImage(New Bitmap(bitmap1))
+                bitmap1.Dispose()
                 bitmap1 = Nothing
                 Dim iData As IDataObject = Clipboard.GetDataObject()
                 Dim tempImage As Image = CType(iData.GetData(GetType(Bitmap)), Image)
                 pic1.Image = tempImage
                 pic1.Image = Nothing
+                If tempImage IsNot Nothing Then tempImage.Dispose()
                 ' Overwrite is True, so picking again replaces this slot's stored document. The
                 ' Papers folder must already exist, or the copy throws and the Catch shows the
                 ' error.
@@ -67,12 +71,14 @@ Public Class SetDocumentChall
             pic2.Image = Nothing
             If IO.File.Exists(str) Then
                 Dim bitmap1 As Image = Bitmap.FromFile(str)
-                Clipboard.SetImage(bitmap1)
+                Clipboard.SetImage(New Bitmap(bitmap1))
+                bitmap1.Dispose()
                 bitmap1 = Nothing
                 Dim iData As IDataObject = Clipboard.GetDataObject()
                 Dim tempImage As Image = CType(iData.GetData(GetType(Bitmap)), Image)
                 pic2.Image = tempImage
                 pic2.Image = Nothing
+                If tempImage IsNot Nothing Then tempImage.Dispose()
                 System.IO.File.Copy(str, Application.StartupPath + "\Papers\" & bno & "-Document2.jpg", True)
 
                 pic2.SizeMode = PictureBoxSizeMode.Zoom
@@ -99,12 +105,14 @@ Public Class SetDocumentChall
             pic3.Image = Nothing
             If IO.File.Exists(str) Then
                 Dim bitmap1 As Image = Bitmap.FromFile(str)
-                Clipboard.SetImage(bitmap1)
+                Clipboard.SetImage(New Bitmap(bitmap1))
+                bitmap1.Dispose()
                 bitmap1 = Nothing
                 Dim iData As IDataObject = Clipboard.GetDataObject()
                 Dim tempImage As Image = CType(iData.GetData(GetType(Bitmap)), Image)
                 pic3.Image = tempImage
                 pic3.Image = Nothing
+                If tempImage IsNot Nothing Then tempImage.Dispose()
                 System.IO.File.Copy(str, Application.StartupPath + "\Papers\" & bno & "-Document3.jpg", True)
 
                 pic3.SizeMode = PictureBoxSizeMode.Zoom
@@ -131,12 +139,14 @@ Public Class SetDocumentChall
             pic4.Image = Nothing
             If IO.File.Exists(str) Then
                 Dim bitmap1 As Image = Bitmap.FromFile(str)
-                Clipboard.SetImage(bitmap1)
+                Clipboard.SetImage(New Bitmap(bitmap1))
+                bitmap1.Dispose()
                 bitmap1 = Nothing
                 Dim iData As IDataObject = Clipboard.GetDataObject()
                 Dim tempImage As Image = CType(iData.GetData(GetType(Bitmap)), Image)
                 pic4.Image = tempImage
                 pic4.Image = Nothing
+                If tempImage IsNot Nothing Then tempImage.Dispose()
                 System.IO.File.Copy(str, Application.StartupPath + "\Papers\" & bno & "-Document4.jpg", True)
 
                 pic4.SizeMode = PictureBoxSizeMode.Zoom
@@ -163,12 +173,14 @@ Public Class SetDocumentChall
             pic5.Image = Nothing
             If IO.File.Exists(str) Then
                 Dim bitmap1 As Image = Bitmap.FromFile(str)
-                Clipboard.SetImage(bitmap1)
+                Clipboard.SetImage(New Bitmap(bitmap1))
+                bitmap1.Dispose()
                 bitmap1 = Nothing
                 Dim iData As IDataObject = Clipboard.GetDataObject()
                 Dim tempImage As Image = CType(iData.GetData(GetType(Bitmap)), Image)
                 pic5.Image = tempImage
                 pic5.Image = Nothing
+                If tempImage IsNot Nothing Then tempImage.Dispose()
                 System.IO.File.Copy(str, Application.StartupPath + "\Papers\" & bno & "-Document5.jpg", True)
 
                 pic5.SizeMode = PictureBoxSizeMode.Zoom
@@ -195,12 +207,14 @@ Public Class SetDocumentChall
             pic6.Image = Nothing
             If IO.File.Exists(str) Then
                 Dim bitmap1 As Image = Bitmap.FromFile(str)
-                Clipboard.SetImage(bitmap1)
+                Clipboard.SetImage(New Bitmap(bitmap1))
+                bitmap1.Dispose()
                 bitmap1 = Nothing
                 Dim iData As IDataObject = Clipboard.GetDataObject()
                 Dim tempImage As Image = CType(iData.GetData(GetType(Bitmap)), Image)
                 pic6.Image = tempImage
                 pic6.Image = Nothing
+                If tempImage IsNot Nothing Then tempImage.Dispose()
                 System.IO.File.Copy(str, Application.StartupPath + "\Papers\" & bno & "-Document6.jpg", True)
 
                 pic6.SizeMode = PictureBoxSizeMode.Zoom
@@ -247,11 +261,12 @@ Public Class SetDocumentChall
             ' Nothing, this line throws, and nothing is deleted.
             pic1.Image.Dispose()
             pic1.Image = Nothing
-            ' Every failure from here on is ignored by the empty Catch, so no message is ever
-            ' shown for a remove.
+            ' A failure from here on is shown only when the stored file is still there
+            ' afterwards.
             System.IO.File.Delete(Application.StartupPath + "\Papers\" & bno & "-Document1.jpg")
             My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Papers\" & bno & "-Document1.jpg")
         Catch ex As Exception
+            If IO.File.Exists(Application.StartupPath + "\Papers\" & bno & "-Document1.jpg") Then MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -265,6 +280,7 @@ Public Class SetDocumentChall
             System.IO.File.Delete(Application.StartupPath + "\Papers\" & bno & "-Document2.jpg")
             My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Papers\" & bno & "-Document2.jpg")
         Catch ex As Exception
+            If IO.File.Exists(Application.StartupPath + "\Papers\" & bno & "-Document2.jpg") Then MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -278,6 +294,7 @@ Public Class SetDocumentChall
             System.IO.File.Delete(Application.StartupPath + "\Papers\" & bno & "-Document3.jpg")
             My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Papers\" & bno & "-Document3.jpg")
         Catch ex As Exception
+            If IO.File.Exists(Application.StartupPath + "\Papers\" & bno & "-Document3.jpg") Then MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -291,6 +308,7 @@ Public Class SetDocumentChall
             System.IO.File.Delete(Application.StartupPath + "\Papers\" & bno & "-Document4.jpg")
             My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Papers\" & bno & "-Document4.jpg")
         Catch ex As Exception
+            If IO.File.Exists(Application.StartupPath + "\Papers\" & bno & "-Document4.jpg") Then MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -304,6 +322,7 @@ Public Class SetDocumentChall
             System.IO.File.Delete(Application.StartupPath + "\Papers\" & bno & "-Document5.jpg")
             My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Papers\" & bno & "-Document5.jpg")
         Catch ex As Exception
+            If IO.File.Exists(Application.StartupPath + "\Papers\" & bno & "-Document5.jpg") Then MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -317,6 +336,7 @@ Public Class SetDocumentChall
             System.IO.File.Delete(Application.StartupPath + "\Papers\" & bno & "-Document6.jpg")
             My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Papers\" & bno & "-Document6.jpg")
         Catch ex As Exception
+            If IO.File.Exists(Application.StartupPath + "\Papers\" & bno & "-Document6.jpg") Then MsgBox(ex.ToString)
         End Try
     End Sub
 
