@@ -70,6 +70,7 @@ Public Class VehicleExpense
 
             st = "insert into Voucher values(?,?)"
             cmd = New OleDbCommand(st, cn)
+            If VoucherValue() = 0 Then Throw New InvalidOperationException("Voucher number not available.")
             cmd.Parameters.AddWithValue("?", VoucherValue())
             ' The Voucher table row holds the voucher number followed by the payment date.
             cmd.Parameters.AddWithValue("?", pDat.Text)
@@ -78,7 +79,7 @@ Public Class VehicleExpense
             Exit Sub
         Catch ex As Exception
             MsgBox(ex.ToString)
-            Exit Sub
+            Throw
         Finally
 
         End Try
@@ -262,9 +263,6 @@ Public Class VehicleExpense
 
         Try
             If cn.State = ConnectionState.Closed Then cn.Open()
-            ' This must run before the ledger inserts. It writes the new voucher number into vno,
-            ' and VoucherValue reads it back for every row of this payment.
-            Me.VoucherSave()
 
 
             Dim id As Integer
@@ -277,6 +275,10 @@ Public Class VehicleExpense
                 MsgBox("Vehicle Ledger Empty/Not-Created.")
                 Exit Sub
             End If
+
+            ' This must run before the ledger inserts. It writes the new voucher number into vno,
+            ' and VoucherValue reads it back for every row of this payment.
+            Me.VoucherSave()
 
 
             Try
@@ -298,7 +300,7 @@ Public Class VehicleExpense
                 cmd = New OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", AmountValue())
                 cmd.Parameters.AddWithValue("?", VoucherValue())
-                cmd.ExecuteNonQuery()
+                If cmd.ExecuteNonQuery() = 0 Then Throw
             End Try
 
             id = LedgerId(lna.Text)
@@ -319,7 +321,7 @@ Public Class VehicleExpense
                 cmd = New OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", AmountValue())
                 cmd.Parameters.AddWithValue("?", VoucherValue())
-                cmd.ExecuteNonQuery()
+                If cmd.ExecuteNonQuery() = 0 Then Throw
 
             End Try
 
@@ -343,7 +345,7 @@ Public Class VehicleExpense
                 cmd = New OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", AmountValue())
                 cmd.Parameters.AddWithValue("?", VoucherValue())
-                cmd.ExecuteNonQuery()
+                If cmd.ExecuteNonQuery() = 0 Then Throw
 
             End Try
 
@@ -351,7 +353,7 @@ Public Class VehicleExpense
             Exit Sub
 
         Catch ex As Exception
-            MsgBox("Payment Already Present.")
+            MsgBox("Not Saved." + ex.ToString)
         Finally
             ' The connection is closed after every save attempt, success or failure. Each handler
             ' reopens it only when it finds it closed.
@@ -518,6 +520,8 @@ Public Class VehicleExpense
         Dim Misvalue As Object = System.Reflection.Missing.Value
         Dim excelApp As New Excel.Application
         Dim i, j As Integer
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
         ' Add a new Workbook
         Dim newWorkbook As Excel.Workbook = excelApp.Workbooks.Add(Misvalue)
         ' Add a new worksheet from the Sheets collection
@@ -559,18 +563,24 @@ Public Class VehicleExpense
         Next i
         ' save to disk
         excelSheet.Cells.EntireColumn.AutoFit()
-        ' The same bare file name is passed to Process.Start below, so the two must stay
+        ' The same full path is passed to Process.Start below, so the two must stay
         ' identical.
-        excelSheet.SaveAs("report.xls")
+        excelSheet.SaveAs(reportPath)
         newWorkbook.Close()
         excelApp.Quit()
         ' Excel is quit before its COM references are released.
         releaseObject(excelApp)
         releaseObject(newWorkbook)
         releaseObject(excelSheet)
+        Catch ex As Exception
+            excelApp.DisplayAlerts = False
+            excelApp.Quit()
+            releaseObject(excelApp)
+            Throw
+        End Try
 
         MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+        Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
 End Class
