@@ -4,6 +4,7 @@ Imports System.Data.OleDb
 Imports Microsoft.Office.Interop
 Partial Public Class WorkerSalary
     Dim ds2 As New DataSet
+    Private loadedVoucher As Boolean
 
     ''' <summary>
     ''' Loads the payThr list with every distinct ledger name and fills cMon with the twelve months
@@ -199,6 +200,7 @@ Partial Public Class WorkerSalary
             payThr.Text = dg1.Rows(e.RowIndex).Cells(3).Value.ToString
             cMon.Text = dg1.Rows(e.RowIndex).Cells(4).Value.ToString
             pRem.Text = dg1.Rows(e.RowIndex).Cells(7).Value.ToString
+            loadedVoucher = True
         Catch ex As Exception
             MsgBox("Check Selection." & ex.ToString)
         Finally
@@ -246,9 +248,6 @@ Partial Public Class WorkerSalary
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
             End If
-            ' The voucher row is written before the ledger checks, so an early exit below still
-            ' leaves that number used in Voucher.
-            VoucherSave()
             Dim i As Integer = LedgerId(payTo.Text)
             If i = 0 Then
                 MsgBox("Receiver-Name Ledger Empty/Not-Created.")
@@ -259,6 +258,13 @@ Partial Public Class WorkerSalary
                 MsgBox("Bank/Cash Ledger Empty/Not-Created.")
                 Exit Sub
             End If
+            If LedgerId(lna.Text) = 0 Then
+                MsgBox("Expense Ledger Empty/Not-Created.")
+                Exit Sub
+            End If
+            ' The voucher row is written after the ledger checks, so an early exit above uses no
+            ' number. A voucher loaded by a double click keeps its number.
+            If Not loadedVoucher Then VoucherSave()
             i = LedgerId(payTo.Text)
             Try
                 ' Positional values: vNo, date, side, other ledger, month, amount, 0, remark.
@@ -314,9 +320,10 @@ Partial Public Class WorkerSalary
                 cmd.Parameters.AddWithValue("?", CLng(vno.Text))
                 cmd.ExecuteNonQuery()
             End Try
+            loadedVoucher = False
             MsgBox("Save Successfully.")
         Catch ex As Exception
-            MsgBox("Payment Already Present.")
+            MsgBox("Not Saved." & ex.ToString)
         Finally
             ' The connection is closed after each save, so every handler reopens it when it finds
             ' it closed.
@@ -379,6 +386,7 @@ Partial Public Class WorkerSalary
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         pAmt.Text = 0
+        loadedVoucher = False
         eAmt.Text = 0
         pRem.Text = ""
         eRem.Text = ""
@@ -442,6 +450,8 @@ Partial Public Class WorkerSalary
 
         'creating object of application  Microsoft office excel
         Dim xlapp As Excel.Application = New Excel.ApplicationClass
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
         ' creating new WorkBook within Excel application  
         Dim xlworkbook As Excel.Workbook = xlapp.Workbooks.Add(misvalue)
         ' creating new Excelsheet in workbook 
@@ -474,17 +484,19 @@ Partial Public Class WorkerSalary
             Next
         Next
         xlworksheet.Cells.EntireColumn.AutoFit()
-        xlworksheet.SaveAs("report.xls")
+        xlworksheet.SaveAs(reportPath)
         xlworkbook.Close()
 
-        xlapp.Quit()
-
-        releaseObject(xlapp)
         releaseObject(xlworkbook)
         releaseObject(xlworksheet)
+        Finally
+            xlapp.DisplayAlerts = False
+            xlapp.Quit()
+            releaseObject(xlapp)
+        End Try
 
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -495,6 +507,10 @@ Partial Public Class WorkerSalary
         ' Only a non-empty month is required here. The rows come from the whole lna ledger,
         ' ordered by date and then voucher number.
         Dim i As Integer = LedgerId(lna.Text)
+        If i = 0 Then
+            MsgBox("Expense Ledger Empty/Not-Created.")
+            Exit Sub
+        End If
         st = "select * from L" & i & " order by cdate(VDate),VNo"
         adp = New OleDb.OleDbDataAdapter(st, cn)
         Dim ds As New DataSet
