@@ -83,12 +83,15 @@ Public Class stock
 
         'Start Excel and get Application object
         Dim oExcel As New Excel.Application
-        Dim oBook As Excel.Workbook
+        Dim oBook As Excel.Workbook = Nothing
+        Dim oSheet As Excel.Worksheet = Nothing
+        Dim savedPath As String = System.IO.Path.GetFullPath("report.xls")
+        oExcel.DisplayAlerts = False
+        Try
 
         'Get a new workbook
         oBook = oExcel.Workbooks.Add(misValue)
         'Add table headers going cell by cell
-        Dim oSheet As Excel.Worksheet
         'Get a reference to first sheet
         oSheet = oBook.Sheets.Item("sheet1")
 
@@ -103,17 +106,19 @@ Public Class stock
             Next
         Next
         'Save the Workbook and quit Excel
-        oSheet.SaveAs("report.xls")
+        oSheet.SaveAs(savedPath)
 
+        Finally
         'Now save, close and clean up.'
-        oBook.Close()
+        If oBook IsNot Nothing Then oBook.Close(False)
         oExcel.Quit()
 
         releaseObject(oExcel)
         releaseObject(oBook)
         releaseObject(oSheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & savedPath & """")
 
     End Sub
 
@@ -253,6 +258,8 @@ Public Class stock
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            cn.Close()
         End Try
         perrepo.Enabled = False
     End Sub
@@ -400,6 +407,7 @@ Public Class stock
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(RS(e).sdat & " * " & chh & "*" & ex.ToString)
                 End Try
             Next
 
@@ -609,6 +617,7 @@ lp1:
             startDat = ds1.Tables("cha").Rows(0).Item(3).ToString
         Else
             MsgBox("Opening Data Not Present.")
+            cn.Close()
             Exit Sub
         End If
 
