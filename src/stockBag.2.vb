@@ -85,6 +85,9 @@ Partial Public Class stockBag
         Dim exApp As New Excel.Application
         Dim exBook As Excel.Workbook = exApp.Workbooks.Add(missValue)
         Dim exSheet As Excel.Worksheet = exBook.Sheets("sheet1")
+        Dim fileName As String = System.IO.Path.GetFullPath("report.xls")
+        exApp.DisplayAlerts = False
+        Try
         'write header
         For i = 0 To dg1.ColumnCount - 1
             exSheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
@@ -96,15 +99,17 @@ Partial Public Class stockBag
             Next
         Next
 
-        exSheet.SaveAs("report.xls")
-        exBook.Close()
+        exSheet.SaveAs(fileName)
+        Finally
+        exBook.Close(False)
         exApp.Quit()
         ' Each COM object is released so the Excel process can end after Quit.
         releaseObject(exApp)
         releaseObject(exBook)
         releaseObject(exSheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
 
     End Sub
 
