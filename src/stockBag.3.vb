@@ -136,6 +136,7 @@ Partial Public Class stockBag
             Dim ds As New DataSet
 
             Try
+                If chh = "Milling" Then Exit Sub
                 If cn.State = ConnectionState.Closed Then cn.Open()
                 ' The delete fails when the Temp table does not exist yet, and the table is then
                 ' created empty.
@@ -195,37 +196,31 @@ Partial Public Class stockBag
             Dim ttq As String
             p = 1
             lr = r
-            ' Walks every calendar day. p points at the next unused source row and only moves on
-            ' when its date text equals the day.
+            ' Walks every calendar day. p points at the next unused source row and moves past
+            ' every row dated on or before the day.
             For i = 1 To ttd - 1
-                ' The day is matched as text, so SDate must be stored in the same form as the
-                ' first 10 characters of Date.ToString.
+                ' The day is compared as a date. sdat keeps the first 10 characters of
+                ' Date.ToString.
                 da1 = db.AddDays(i).ToString.Substring(0, 10)
-                If p < lr Then
-                    ttq = ds.Tables("cha").Rows(p).Item(0).ToString
-                    rec = ds.Tables("cha").Rows(p).Item(2).ToString
-                    dep = ds.Tables("cha").Rows(p).Item(3).ToString
-                Else
-                    ttq = da1
-                    rec = 0
-                    dep = 0
-                End If
                 commo(i).sdat = da1
                 ' Each day opens with the previous day's closing, so a day with no movement
                 ' carries the balance forward.
                 commo(i).open = commo(i - 1).clos
-                If da1 = ttq Then
-                    commo(i).rece = CDbl(rec)
-                    commo(i).tota = commo(i).open + commo(i).rece
-                    commo(i).deli = CDbl(dep)
-                    commo(i).clos = commo(i).tota - commo(i).deli
+                commo(i).rece = 0
+                commo(i).deli = 0
+                Do While p < lr
+                    ttq = ds.Tables("cha").Rows(p).Item(0).ToString
+                    If CDate(ttq).Date > db.AddDays(i).Date Then Exit Do
+                    If CDate(ttq).Date = db.AddDays(i).Date Then
+                        rec = ds.Tables("cha").Rows(p).Item(2).ToString
+                        dep = ds.Tables("cha").Rows(p).Item(3).ToString
+                        commo(i).rece = commo(i).rece + CDbl(rec)
+                        commo(i).deli = commo(i).deli + CDbl(dep)
+                    End If
                     p = p + 1
-                Else
-                    commo(i).rece = 0
-                    commo(i).tota = commo(i).open + commo(i).rece
-                    commo(i).deli = 0
-                    commo(i).clos = commo(i).tota - commo(i).deli
-                End If
+                Loop
+                commo(i).tota = commo(i).open + commo(i).rece
+                commo(i).clos = commo(i).tota - commo(i).deli
             Next
             For i = 0 To ttd - 1
                 Try
@@ -233,14 +228,15 @@ Partial Public Class stockBag
                     If chh = "Milling" Then
                         GoTo xn1
                     End If
-                    ' Only the date goes as a parameter. A failed insert is skipped, so the day is
-                    ' missing from the Temp table.
+                    ' Only the date goes as a parameter. A failed insert stops the rebuild and is
+                    ' reported by the outer handler.
                     st = "insert into stock" & chh & "Temp values(?," & commo(i).open & "," & commo(i).rece & "," & commo(i).tota & "," & commo(i).deli & "," & commo(i).clos & ",'','')"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", commo(i).sdat)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
 
+                    Throw
                 End Try
 xn1:
             Next
