@@ -262,7 +262,7 @@ Partial Public Class BSdisplay
                 cn.Open()
             End If
 
-            st = "update PLToByMaster set by1='Sales',by1amt=" & sumCH
+            st = "update PLToByMaster set by1='Sales',by1amt=" & sumCH.ToString(System.Globalization.CultureInfo.InvariantCulture)
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 
@@ -317,7 +317,7 @@ Partial Public Class BSdisplay
             If cn.State = 0 Then
                 cn.Open()
             End If
-            st = "update PLToByMaster set by2='Purchase Return',by2amt=" & value
+            st = "update PLToByMaster set by2='Purchase Return',by2amt=" & value.ToString(System.Globalization.CultureInfo.InvariantCulture)
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
