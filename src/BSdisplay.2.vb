@@ -65,7 +65,7 @@ Partial Public Class BSdisplay
                 cn.Open()
             End If
             ' No WHERE clause, so every row of PLToByMaster gets this value.
-            st = "update PLToByMaster set to3='Carriage Inward',to3amt=" & bala
+            st = "update PLToByMaster set to3='Carriage Inward',to3amt=" & bala.ToString(System.Globalization.CultureInfo.InvariantCulture)
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -110,7 +110,7 @@ Partial Public Class BSdisplay
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
             End If
-            st = "update PLToByMaster set by3='Closing Stock',by3amt=" & bala
+            st = "update PLToByMaster set by3='Closing Stock',by3amt=" & bala.ToString(System.Globalization.CultureInfo.InvariantCulture)
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -161,7 +161,7 @@ Partial Public Class BSdisplay
                 End Try
                 ' Single quotes in the ledger name are doubled so the name stays inside its SQL
                 ' string literal.
-                st = "update PLToByMaster set to" & tr & "='" & Replace(tnm, "'", "''") & "',to" & tr & "amt=" & adate
+                st = "update PLToByMaster set to" & tr & "='" & Replace(tnm, "'", "''") & "',to" & tr & "amt=" & adate.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 cmd = New OleDb.OleDbCommand(st, cn)
                 cmd.ExecuteNonQuery()
                 tr = tr + 1
@@ -195,7 +195,7 @@ Partial Public Class BSdisplay
                 Catch ex As Exception
                     MsgBox("524")
                 End Try
-                st = "update PLToByMaster set by" & tr & "='" & Replace(tnm, "'", "''") & "',by" & tr & "amt=" & adate
+                st = "update PLToByMaster set by" & tr & "='" & Replace(tnm, "'", "''") & "',by" & tr & "amt=" & adate.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 cmd = New OleDb.OleDbCommand(st, cn)
                 cmd.ExecuteNonQuery()
                 tr = tr + 1
@@ -281,13 +281,13 @@ Partial Public Class BSdisplay
                 ' Expense row z and income row z share one PLToByItem row; a side whose sum is
                 ' zero goes in as an empty name with amount 0.
                 If Not lC = 0 And Not lrec = 0 Then
-                    st = "Insert into PLToByItem values(1,'" & Replace(lname, "'", "''") & "'," & lC & ",'" & Replace(lrecname, "'", "''") & "'," & lrec & ")"
+                    st = "Insert into PLToByItem values(1,'" & Replace(lname, "'", "''") & "'," & lC.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & Replace(lrecname, "'", "''") & "'," & lrec.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
                 Else
                     If lC = 0 And Not lrec = 0 Then
-                        st = "Insert into PLToByItem values(1,'',0,'" & Replace(lrecname, "'", "''") & "'," & lrec & ")"
+                        st = "Insert into PLToByItem values(1,'',0,'" & Replace(lrecname, "'", "''") & "'," & lrec.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
                     Else
                         If lrec = 0 And Not lC = 0 Then
-                            st = "Insert into PLToByItem values(1,'" & Replace(lname, "'", "''") & "'," & lC & ",'',0)"
+                            st = "Insert into PLToByItem values(1,'" & Replace(lname, "'", "''") & "'," & lC.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'',0)"
                         End If
                     End If
                 End If
