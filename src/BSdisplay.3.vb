@@ -65,11 +65,6 @@ Partial Public Class BSdisplay
                     adp = New OleDbDataAdapter(st, cn)
                     adp.SelectCommand.Parameters.AddWithValue("@ToDate", dp2.Text)
                     r = adp.Fill(dsp, "INV")
-                    ' A ledger with no entries up to the date is skipped entirely, so the values
-                    ' from columns 8 and 9 count only when it has at least one entry.
-                    If r = 0 Then
-                        Continue For
-                    End If
 
                     For b = 0 To r - 1
                         ' Column 5 is summed into Pay and column 6 into Rec. Val takes the leading
@@ -319,9 +314,6 @@ Partial Public Class BSdisplay
                     adp.SelectCommand.Parameters.AddWithValue("@FromDate", dp1.Text)
                     adp.SelectCommand.Parameters.AddWithValue("@ToDate", dp2.Text)
                     r = adp.Fill(dsp, "INV")
-                    If r = 0 Then
-                        Continue For
-                    End If
 
                     For b = 0 To r - 1
                         Pay = Pay + Val(dsp.Tables("INV").Rows(b)(5).ToString)
@@ -398,9 +390,6 @@ Partial Public Class BSdisplay
                     adp.SelectCommand.Parameters.AddWithValue("@FromDate", dp1.Text)
                     adp.SelectCommand.Parameters.AddWithValue("@ToDate", dp2.Text)
                     r = adp.Fill(dsp, "INV")
-                    If r = 0 Then
-                        Continue For
-                    End If
 
                     For b = 0 To r - 1
                         Pay = Pay + Val(dsp.Tables("INV").Rows(b)(5).ToString)
