@@ -355,6 +355,7 @@ Public Class CashBook
                     st = "select * from BonusSalaryItem where vNo=" & vno
                     adp = New OleDbDataAdapter(st, cn)
                     Dim sm As Integer = adp.Fill(sim, "INV")
+                    If sm = 0 Then Continue For
                     Dim nn As String = sim.Tables("INV").Rows(0).Item(4).ToString
                     st = "update LedgerPrint set Lname=?&Lname where Lname='Salary, Wages, Bonus & Advance' and vNo=" & vno
                     cmd = New OleDbCommand(st, cn)
