@@ -225,9 +225,10 @@ Public Class DayBook
                     adp.SelectCommand.Parameters.AddWithValue("?", commodity)
                     Dim k As Integer = adp.Fill(ds2, "INV")
                     If k <> 0 Then
-                        st = "delete from LedgerPrint where Lname=? and vNo=" & vno
+                        st = "delete from LedgerPrint where Lname=? and vType=? and vNo=" & vno
                         cmd = New OleDb.OleDbCommand(st, cn)
                         cmd.Parameters.AddWithValue("?", commodity)
+                        cmd.Parameters.AddWithValue("?", vtype)
                         cmd.ExecuteNonQuery()
                         For II As Integer = 0 To k - 1
                             Dim challanno As String = ", P.Inv=" & ds2.Tables("INV").Rows(II).Item(0).ToString
