@@ -296,7 +296,7 @@ Public Class FinalAccountsTests
         f.dg1.Rows(0).Cells(3).Selected = True
         f.dgSum.PerformClick()
         Dim s = Application.OpenForms.OfType(Of Sum_Display)().Single()
-        Assert.Contains("Total:(2) = 1100", s.t1.Text)
+        Assert.Contains("Total:(2) = 1,100.00", s.t1.Text)
         s.Close()
         File.Delete("report.xls")
         f.exp_excel.PerformClick()

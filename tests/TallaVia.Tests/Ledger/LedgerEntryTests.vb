@@ -189,7 +189,7 @@ Public Class LedgerEntryTests
         s.Close()
         IO.File.Delete("report.xls")
         f.exp_excel.PerformClick()
-        Assert.EndsWith("excel.Exe report.xls ", EndStarted("excel.Exe"))
+        Assert.EndsWith("excel.Exe " & IO.Path.GetFullPath("report.xls") & " ", EndStarted("excel.Exe"))
         Dim lines = IO.File.ReadAllLines("report.xls")
         Assert.Equal(4, lines.Length)
         Assert.Contains("Shyam", lines(3))
