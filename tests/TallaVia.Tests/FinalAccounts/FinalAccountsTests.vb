@@ -247,6 +247,17 @@ Public Class FinalAccountsTests
     End Sub
 
     <Fact>
+    Public Sub DenaPaunaListsAPartyThatHasOnlyItsOpening()
+        Ledger(2, "Ram Traders", "Sundry Debtors")
+        Execute("update Ledger set OpenDebit=250 where LName='Ram Traders'")
+        Dim f = OpenBS()
+        Click(f.DenaPauna)
+        Assert.Equal("Ram Traders", f.dg1.Rows(0).Cells(2).Value)
+        Assert.Equal(250.0, CDbl(f.dg1.Rows(0).Cells(3).Value))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub BalanceSheetListsAreSavedResetFromTheSavedSheetAndRemoved()
         Ledger(2, "Bank Loan", "Loan", {"10-05-2025", "Bank", 0, 4000})
         Ledger(3, "Owner", "Capital Account", {"10-05-2025", "Cash", 0, 9000})

@@ -133,6 +133,15 @@ Public Class LedgerEntryTests
     End Sub
 
     <Fact>
+    Public Sub HeadBalanceListsALedgerThatHasOnlyItsOpening()
+        Open()
+        Create("Shyam", "Sundry Debtors", f.rAs, "100", "Shyam Lal")
+        f.lna.Text = "Shyam Lal"
+        f.Button11.PerformClick()
+        Assert.Equal(100.0, CDbl(Query("select CloseDebit from LedgerPrint where Lname='Shyam'").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub VoucherToolsFindRetypeAndRemoveAVoucherEverywhere()
         Open()
         Create("Shyam", "Sundry Debtors", f.rAs)
