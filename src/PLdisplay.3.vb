@@ -269,7 +269,7 @@ Partial Public Class PLdisplay
                     End Try
                 Next
                 total = Format(total, "##,##,##,##0.00")
-                str.Append("Total:(" & selectedCellCount & ") = " & total)
+                str.Append("Total:(" & selectedCellCount & ") = " & Format(total, "##,##,##,##0.00"))
                 Dim ob As New Sum_Display
                 ob.t1.Text = str.ToString
                 ob.Text = "Selected Cells Values."
