@@ -2,9 +2,9 @@
 ' implemented", and the Access engine behind them cannot run here. These classes keep the OleDb
 ' surface that TallaVia calls and hand the work on to Mono.Data.Sqlite: "?" parameters stay
 ' positional, Access's & joins text, and the Access functions that the SQL calls (cdate, format,
-' val, ucase) are registered with Access's meaning. The database file that the connection string
-' names is a SQLite file; when it does not exist yet it is made from the .sql file of the same base
-' name beside it, as an .mdb would ship with the program.
+' val, ucase, isdate) are registered with Access's meaning. The database file that the connection
+' string names is a SQLite file; when it does not exist yet it is made from the .sql file of the
+' same base name beside it, as an .mdb would ship with the program.
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -20,6 +20,7 @@ Namespace Global.System.Data.OleDb
             SqliteFunction.RegisterFunction(GetType(AccessFormat))
             SqliteFunction.RegisterFunction(GetType(AccessVal))
             SqliteFunction.RegisterFunction(GetType(AccessUCase))
+            SqliteFunction.RegisterFunction(GetType(AccessIsDate))
         End Sub
 
         Public Sub New()
@@ -333,6 +334,15 @@ Namespace Global.System.Data.OleDb
         Public Overrides Function Invoke(ByVal args() As Object) As Object
             If args(0) Is Nothing OrElse TypeOf args(0) Is DBNull Then Return DBNull.Value
             Return Microsoft.VisualBasic.Val(args(0).ToString())
+        End Function
+    End Class
+
+    ' isdate(text): True (-1) where cdate can read the text as a date, else False (0).
+    <SqliteFunction(Name:="isdate", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Friend Class AccessIsDate
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(ByVal args() As Object) As Object
+            Return If(ParseDate(args(0)) Is Nothing, 0, -1)
         End Function
     End Class
 
