@@ -251,9 +251,17 @@ Public Class DuePay
                     os = d31.Tables("cha").Rows(0).Item(9).ToString
                 End If
 
-                ' With no entries in the period, the summary uses the stored ob and os alone: os
-                ' 50000 and ob 20000 leave 30000 pending.
+                ' With no entries in the period, the summary uses the stored ob and os plus the
+                ' entries before the start date: os 50000 and ob 20000 leave 30000 pending.
                 If rr = 0 Then
+                    st = "SELECT * from L" & lid & " where cdate(vDate)< cdate(?)"
+                    adp = New OleDbDataAdapter(st, cn)
+                    adp.SelectCommand.Parameters.AddWithValue("?", dp1.Text)
+                    r = adp.Fill(ds3, "INV")
+                    For j As Integer = 0 To r - 1
+                        ob = ob + Val(ds3.Tables("INV").Rows(j).Item(5).ToString)
+                        os = os + Val(ds3.Tables("INV").Rows(j).Item(6).ToString)
+                    Next
                     If debtors Then oc = ob : ob = os : os = oc
                     st = "insert into DueRecePrint values('','','" & SqlText(pname) & "'," & os & "," & ob & "," & os - ob & ",'','','','')"
                     cmd = New OleDbCommand(st, cn)
