@@ -428,12 +428,13 @@ Public Class DuePay
         adp.Fill(dsDepo, "cha")
         dg1.DataSource = dsDepo
         dg1.DataMember = "cha"
+        Dim oExcel As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
 
             Dim oSheet(3) As Microsoft.Office.Interop.Excel.Worksheet
 
             Dim missing As Object = System.Reflection.Missing.Value
-            Dim oExcel As New Microsoft.Office.Interop.Excel.Application
+            oExcel = New Microsoft.Office.Interop.Excel.Application
             Dim oBooks As Microsoft.Office.Interop.Excel.Workbook
             Dim oSheet0 As Microsoft.Office.Interop.Excel.Worksheet
             Dim I, j As Integer
@@ -465,15 +466,19 @@ Public Class DuePay
             oSheet0.Cells.EntireColumn.AutoFit()
             oSheet0.SaveAs(fileName)
             oBooks.Close()
-            oExcel.Quit()
-            releaseObject(oExcel)
             releaseObject(oBooks)
             releaseObject(oSheet0)
             MsgBox("You can find the file " & fileName)
-            System.Diagnostics.Process.Start("excel.Exe", fileName)
+            System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
+            ' Excel is quit also when the export fails, so no hidden Excel stays running.
+            If oExcel IsNot Nothing Then
+                oExcel.DisplayAlerts = False
+                oExcel.Quit()
+                releaseObject(oExcel)
+            End If
         End Try
 
     End Sub
@@ -534,6 +539,7 @@ Public Class DuePay
     ''' Party_n sheet holding that creditor's ledger for the period.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim oXL As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             st = "select Lname from Ledger where gName='Sundry Creditors' order by 1"
@@ -548,7 +554,7 @@ Public Class DuePay
                 Exit Sub
             End If
             Dim row1 As Integer = rc + 1
-            Dim oXL As New Microsoft.Office.Interop.Excel.Application
+            oXL = New Microsoft.Office.Interop.Excel.Application
             If oXL Is Nothing Then
                 MessageBox.Show("Excel is not properly installed!!")
                 Exit Sub
@@ -673,14 +679,17 @@ Public Class DuePay
             Dim fileName As String = Application.StartupPath & "\" & dp2.Text & "-Payable.xls"
             oWB.SaveAs(fileName, Microsoft.Office.Interop.Excel.XlFileFormat.xlWorkbookNormal, , , , , Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
             oWB.Close(True)
-            oXL.Quit()
             releaseObject(oWB)
-            releaseObject(oXL)
-            System.Diagnostics.Process.Start("excel.Exe", fileName)
+            System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
 
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
+            If oXL IsNot Nothing Then
+                oXL.DisplayAlerts = False
+                oXL.Quit()
+                releaseObject(oXL)
+            End If
             Me.Cursor = Cursors.Default
         End Try
 
