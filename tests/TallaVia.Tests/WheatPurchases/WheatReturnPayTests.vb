@@ -121,4 +121,17 @@ Public Class WheatReturnPayTests
         Assert.Equal("Save Sundry Creditors=2", Messages.Last)
         Assert.Contains("Shyam Agro", IO.File.ReadAllText(book))
     End Sub
+
+    <Fact>
+    Public Sub BillsPayableSummaryCountsTheBillsBeforeThePeriod()
+        Pay("100000").Close()
+        Dim f As New DuePay
+        f.Show()
+        f.dp1.Value = New Date(2026, 2, 15)
+        f.dp2.Value = New Date(2026, 2, 28)
+        f.Button1.PerformClick()
+        Dim summ = OpenReport()
+        f.Close()
+        Assert.Equal({"Ram Traders|150000", "Shyam Agro|104000"}, summ.Rows.Cast(Of DataRow).Select(Function(x) x("Buyer").ToString & "|" & x("PendingAmt").ToString).ToArray)
+    End Sub
 End Class
