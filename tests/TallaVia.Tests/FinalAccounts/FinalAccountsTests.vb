@@ -149,6 +149,18 @@ Public Class FinalAccountsTests
     End Sub
 
     <Fact>
+    Public Sub PLClosingStockIsTheLastDaysClosingAtTheAverageRate()
+        Execute("insert into Commo values('PADDY_A',10,100,'01-04-2025',0)")
+        Execute("create table stockPADDY_ATemp(SDate text,Opening number,Production number,Total number,Delivered number,Closing number,Remark Text,Period Text)")
+        Execute("insert into stockPADDY_ATemp values('01-04-2025',100,0,100,0,100,'',''),('02-04-2025',100,50,150,30,120,'','')")
+        Execute("insert into PaddyItem(Receipt_NO,UnderPaddy,Rate) values(1,'PADDY_A',20),(2,'PADDY_A',30)")
+        Dim f = OpenPL()
+        Assert.Equal("3000", f.eCloseSto.Text)
+        f.Close()
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub PLListsAddRemoveAndPickRowsFromTheirGrids()
         Dim f = OpenPL()
         f.costAc.Text = "Diesel" : f.costAmt.Text = "250"
