@@ -579,7 +579,7 @@ Partial Public Class MainMenu
         Dim ff As New CommonExp
         ff.CommonExp_Load(sender, e)
         ff.Text = "Payment for Advance & Deposits"
-        ff.ti.Text = "Payment for Advance & Deposits"
+        ff.ti.Text = "Payment for Advance && Deposits"
         ff.lna.Text = "<Advance & Deposits>"
         ff.lnagrp.Text = "Advance & Deposits"
         ff.Show()
