@@ -252,20 +252,22 @@ Partial Public Class CommonExp
     End Sub
     ''' <summary>
     ''' Clicking either list refills both lists with every ledger outside the stock groups;
-    ''' on the deposits form lna keeps its deposit ledgers.
+    ''' on the deposits form lna keeps its deposit ledgers, and after RTGS/NEFT payTo keeps its
+    ''' bank ledgers.
     ''' </summary>
     Public Sub payTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles payTo.Click, lna.Click
         Try
             Dim keepLna As Boolean = (Text = "Advance & Security Deposits")
+            Dim keepPay As Boolean = rd22.Checked
             st = "select * from Ledger where gName not in('Stock-in-hand','Stock-in-Trade') order by Lname"
             adp = New OleDbDataAdapter(st, cn)
             ds1 = New DataSet
             r = adp.Fill(ds1, "cha")
             If Not keepLna Then lna.Items.Clear()
-            payTo.Items.Clear()
+            If Not keepPay Then payTo.Items.Clear()
             For i As Integer = 0 To r - 1
                 If Not keepLna Then lna.Items.Add(ds1.Tables("cha").Rows(i).Item(1).ToString)
-                payTo.Items.Add(ds1.Tables("cha").Rows(i).Item(1).ToString)
+                If Not keepPay Then payTo.Items.Add(ds1.Tables("cha").Rows(i).Item(1).ToString)
             Next i
         Catch ex As Exception
             MsgBox(ex.ToString)
