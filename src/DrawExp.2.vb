@@ -194,6 +194,7 @@ Partial Public Class DrawExp
             r = cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
     End Sub
