@@ -115,6 +115,7 @@ Partial Public Class WorkerSalary
             r = cmd.ExecuteNonQuery
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
     End Sub
@@ -282,7 +283,7 @@ Partial Public Class WorkerSalary
                 cmd = New OleDb.OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", pAmt.Text)
                 cmd.Parameters.AddWithValue("?", CLng(vno.Text))
-                cmd.ExecuteNonQuery()
+                If cmd.ExecuteNonQuery() = 0 Then Throw
             End Try
             i = LedgerId(lna.Text)
             Try
@@ -300,7 +301,7 @@ Partial Public Class WorkerSalary
                 cmd = New OleDb.OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", pAmt.Text)
                 cmd.Parameters.AddWithValue("?", CLng(vno.Text))
-                cmd.ExecuteNonQuery()
+                If cmd.ExecuteNonQuery() = 0 Then Throw
             End Try
             i = LedgerId(payThr.Text)
             Try
@@ -318,7 +319,7 @@ Partial Public Class WorkerSalary
                 cmd = New OleDb.OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", pAmt.Text)
                 cmd.Parameters.AddWithValue("?", CLng(vno.Text))
-                cmd.ExecuteNonQuery()
+                If cmd.ExecuteNonQuery() = 0 Then Throw
             End Try
             loadedVoucher = False
             MsgBox("Save Successfully.")
