@@ -275,6 +275,10 @@ Public Class VehicleExpense
                 MsgBox("Vehicle Ledger Empty/Not-Created.")
                 Exit Sub
             End If
+            If LedgerId(lna.Text) = 0 Then
+                MsgBox("Expense Ledger Empty/Not-Created.")
+                Exit Sub
+            End If
 
             ' This must run before the ledger inserts. It writes the new voucher number into vno,
             ' and VoucherValue reads it back for every row of this payment.
