@@ -469,6 +469,8 @@ Public Class VehicleIncome
 
         ' This needs Excel installed, since it starts Excel through COM interop.
         xlApp = New Excel.ApplicationClass
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
         xlWorkBook = xlApp.Workbooks.Add(misValue)
         xlWorkSheet = xlWorkBook.Sheets("sheet1")
         For i As Integer = 0 To dg1.ColumnCount - 1
@@ -497,16 +499,19 @@ Public Class VehicleIncome
 
 
         xlWorkSheet.Cells.EntireColumn.AutoFit()
-        xlWorkSheet.SaveAs("report.xls")
-        xlWorkBook.Close()
+        xlWorkSheet.SaveAs(reportPath)
+        Finally
+        xlApp.DisplayAlerts = False
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close()
         xlApp.Quit()
         ' Each COM object is released explicitly so the Excel process can exit. Setting obj to
         ' Nothing clears only the parameter, not the caller's variable.
         releaseObject(xlApp)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
+        End Try
 
         MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+        Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 End Class
