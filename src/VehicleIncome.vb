@@ -86,6 +86,7 @@ Public Class VehicleIncome
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
     End Sub
@@ -235,18 +236,21 @@ Public Class VehicleIncome
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
             End If
-            VoucherSave()
 
-            ' Val returns 0 for blank or non-numeric text. In that case no ledger is posted, yet
-            ' the voucher is still saved and success is reported.
+            ' Val returns 0 for blank or non-numeric text. In that case nothing is posted, yet
+            ' success is reported.
             If Val(pAmt.Text) > 0 Then
                 Dim hid As Integer = LedgerId(tno.Text)
-                ' This check runs after VoucherSave, so exiting here leaves the new Voucher row in
-                ' place.
+                ' This check runs before VoucherSave, so exiting here uses no voucher number.
                 If hid = 0 Then
                     MsgBox(" Vehicle Ledger Not Created. Create New Ledger.")
                     Exit Sub
                 End If
+                If LedgerId(lna.Text) = 0 Then
+                    MsgBox(" Income Ledger Not Created. Create New Ledger.")
+                    Exit Sub
+                End If
+                VoucherSave()
 
                 Try
                     ' Values are positional: VNo, VDate, side 'Dr', Particular, narration, 0,
@@ -266,7 +270,7 @@ Public Class VehicleIncome
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@Amount", CDbl(pAmt.Text))
                     cmd.Parameters.AddWithValue("@VNo", CLng(vno.Text))
-                    cmd.ExecuteNonQuery()
+                    If cmd.ExecuteNonQuery() = 0 Then Throw
                 End Try
 
                 ' secondly cash ledger 
@@ -287,7 +291,7 @@ Public Class VehicleIncome
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@Amount", CDbl(pAmt.Text))
                     cmd.Parameters.AddWithValue("@VNo", CLng(vno.Text))
-                    cmd.ExecuteNonQuery()
+                    If cmd.ExecuteNonQuery() = 0 Then Throw
                 End Try
 
                 hid = LedgerId(lna.Text)
@@ -306,15 +310,14 @@ Public Class VehicleIncome
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@Amount", CDbl(pAmt.Text))
                     cmd.Parameters.AddWithValue("@VNo", CLng(vno.Text))
-                    cmd.ExecuteNonQuery()
+                    If cmd.ExecuteNonQuery() = 0 Then Throw
                 End Try
             End If
 
             MsgBox("Save Successfully.")
 
         Catch ex As Exception
-            ' Any exception that reaches this block shows this same message, whatever caused it.
-            MsgBox("Payment Already Present.")
+            MsgBox("Not Saved." + ex.ToString)
         Finally
             ' The connection is closed whether the save succeeds or fails.
             cn.Close()
