@@ -88,6 +88,41 @@ Public Class VoucherFormsTests
     End Sub
 
     <Fact>
+    Public Sub SalaryEditedByDoubleClickUpdatesTheVoucherAndAMissingHeadSavesNothing()
+        Dim f As New WorkerSalary
+        f.Text = "Staff Salary" : f.ti.Text = "Staff Salary" : f.lna.Text = "Staff Salary"
+        f.Show()
+        f.payTo.Text = "Mohan" : f.payThr.Text = "Cash" : f.cMon.SelectedIndex = 0
+        Field(f, "pAmt").Text = "9000" : f.Button8.PerformClick()
+        f.pShow.PerformClick()
+        DoubleClickRow(f.dg1, 0)
+        Field(f, "pAmt").Text = "8000" : f.Button8.PerformClick()
+        Field(f, "pAmt").Text = "500" : f.Button8.PerformClick()
+        f.lna.Text = "Labour Salary" : f.Button8.PerformClick()
+        f.Close()
+        Dim month = f.cMon.Text
+        Assert.Equal({"1 Cr Cash " & month & " 8000 0", "2 Cr Cash " & month & " 500 0"}, Book(7))
+        Assert.Equal({"1 Dr Staff Salary " & month & " 0 8000", "2 Dr Staff Salary " & month & " 0 500"}, Book(LedgerId("Cash")))
+        Assert.Equal(2, Count("select count(*) from Voucher"))
+        Assert.Equal("Expense Ledger Empty/Not-Created.", Messages.Last())
+    End Sub
+
+    <Fact>
+    Public Sub VehicleExpenseForAnUnknownVehicleUsesNoVoucher()
+        Dim f As New VehicleExpense
+        f.Text = "Vehicle Fuel Expenses" : f.ti.Text = "Vehicle Fuel Expenses" : f.lna.Text = "Vehicle Fuel Expenses"
+        f.Show()
+        f.tno.Text = "No Such Truck"
+        Field(f, "pAmt").Text = "10" : f.Button8.PerformClick()
+        f.tno.Text = "WB 01 1234"
+        Field(f, "pAmt").Text = "700" : f.Button8.PerformClick()
+        f.Close()
+        Assert.Equal({"Vehicle Ledger Empty/Not-Created.", "Save Successfully."}, Messages)
+        Assert.Equal({"1 Cr Vehicle Fuel Expenses Payment 700 0"}, Book(3))
+        Assert.Equal(1, Count("select count(*) from Voucher"))
+    End Sub
+
+    <Fact>
     Public Sub CashReceiptPostsBothLedgersAndTheMillOwnerRow()
         ' MainMenu Button31 [Receive ].
         Dim f As New CashReceive
