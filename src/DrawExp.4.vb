@@ -196,6 +196,8 @@ Partial Public Class DrawExp
 
         Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Add(misval)
         Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet = CType(xlWorkBook.Sheets("sheet1"), Microsoft.Office.Interop.Excel.Worksheet)
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
         Dim i As Integer
         For i = 0 To dg1.ColumnCount - 1
             ' Column header text
@@ -214,15 +216,17 @@ Partial Public Class DrawExp
             Next
         Next
 
-        xlWorkSheet.SaveAs("report.xls")
-        xlWorkBook.Close()
+        xlWorkSheet.SaveAs(reportPath)
+        Finally
+        xlWorkBook.Close(False)
         xlApp.Quit()
 
         releaseObject(xlApp)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+        Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
 
