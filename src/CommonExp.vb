@@ -319,6 +319,10 @@ Partial Public Class CommonExp
             payTo.Text = toBan.Text & "-C/A, " & toAcno.Text
         Else
             MsgBox("A/C Type Not Given.")
+            payTo.Text = ""
+            toBal.Text = ""
+            bal.Text = ""
+            Exit Sub
         End If
 
         calBalance(payTo.Text)
