@@ -253,8 +253,7 @@ Partial Public Class DrawExp
             MsgBox("Bnak Data Not Valid.")
         Else
             idno.Text = (ds.Tables("cha").Rows(0)(0)).ToString
-            ' Column 2 holds the account type; any value other than OD or C/A only shows a
-            ' message, yet the balance is still worked out from whatever payTo holds.
+            ' Column 2 holds the account type; any other value clears the ledger and balance.
             If ds.Tables("cha").Rows(0)(2).ToString = "OD" Then
                 rd1.Checked = True
                 ' The built text becomes the ledger name passed to calBalance, so a bank ledger
@@ -265,6 +264,10 @@ Partial Public Class DrawExp
                 payTo.Text = toBan.Text + "-C/A, " + toAcno.Text
             Else
                 MsgBox("A/C Type Not Given.")
+                payTo.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
             calBalance(payTo.Text)
         End If
