@@ -476,9 +476,9 @@ Partial Public Class DrawExp
             st = ss
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            ' Names containing C/A, OD or Cash print as a book with a blank Type; for example,
+            ' Names containing C/A, -OD, or Cash print as a book with a blank Type; for example,
             ' "Cash" becomes "Cash Book". All other ledgers print as 'Ledger Account'.
-            If ltype.Contains("C/A") Or ltype.Contains("OD") Or ltype.Contains("Cash") Then
+            If ltype.Contains("C/A") Or ltype.Contains("-OD,") Or ltype.Contains("Cash") Then
                 st = "update LedgerPrint set HeadLedger=?,Type=''"
                 cmd = New OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("@HeadLedger", ltype & " Book")
