@@ -1066,6 +1066,8 @@ Public Class PayToParty
         Dim appbook As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim missing As Object = System.Reflection.Missing.Value
         Dim appsheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Dim reportPath As String = IO.Path.GetFullPath("report.xls")
+        exap.DisplayAlerts = False
         Try
             appbook = exap.Workbooks.Add(missing)
             appsheet = appbook.Sheets("sheet1")
@@ -1079,7 +1081,7 @@ Public Class PayToParty
                     appsheet.Cells(i + 2, j + 1) = Me.dg1(j, i).Value.ToString()
                 Next
             Next
-            appsheet.SaveAs("report.xls")
+            appsheet.SaveAs(reportPath)
         Finally
             If appbook IsNot Nothing Then appbook.Close(False)
             exap.Quit()
@@ -1088,7 +1090,7 @@ Public Class PayToParty
             releaseObject(appsheet)
         End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     Public Sub fun(ByVal n As Integer)
