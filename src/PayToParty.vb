@@ -284,6 +284,10 @@ Public Class PayToParty
                 payTo.Text = toBan.Text + "-C/A, " + toAcno.Text
             Else
                 MsgBox("A/C Type Not Given.")
+                payTo.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
             calBalance(payTo.Text) 'set ledbalance
         End If
