@@ -216,7 +216,7 @@ Partial Public Class PayToPartyWheat
             r = cmd.ExecuteNonQuery
 
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            Throw
 
         Finally
         End Try
