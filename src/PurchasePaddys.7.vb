@@ -17,7 +17,7 @@ Partial Public Class PurchasePaddys
             cmd.Parameters.AddWithValue("?", rdat.Text)
             r = cmd.ExecuteNonQuery
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            Throw
         End Try
     End Sub
 
