@@ -147,33 +147,40 @@ Partial Public Class PayToPartyWheat
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
         Dim misVal As Object = System.Reflection.Missing.Value
         Dim Excel = New Microsoft.Office.Interop.Excel.ApplicationClass()
-        Dim wBk As Microsoft.Office.Interop.Excel.Workbook = Excel.Workbooks.Add(misVal)
-        Dim wSheet As Microsoft.Office.Interop.Excel.Worksheet = CType(wBk.Sheets("sheet1"), Microsoft.Office.Interop.Excel.Worksheet)
+        Dim wBk As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim wSheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Dim reportPath As String = IO.Path.GetFullPath("report.xls")
+        Excel.DisplayAlerts = False
+        Try
+            wBk = Excel.Workbooks.Add(misVal)
+            wSheet = CType(wBk.Sheets("sheet1"), Microsoft.Office.Interop.Excel.Worksheet)
 
-        'export the Columns to excel file
-        Dim j, i As Integer
-        Dim cs As Integer = dg1.ColumnCount - 1
-        Dim rs As Integer = dg1.RowCount - 1
-        For j = 0 To cs
-            wSheet.Cells(1, j + 1) = dg1.Columns(j).HeaderText
-        Next
-        ' Data starts on sheet row 2, under the headers. rs is RowCount - 1, so the last grid row
-        ' is not written.
-        For i = 0 To rs - 1
+            'export the Columns to excel file
+            Dim j, i As Integer
+            Dim cs As Integer = dg1.ColumnCount - 1
+            Dim rs As Integer = dg1.RowCount - 1
             For j = 0 To cs
-                wSheet.Cells(i + 2, j + 1) = dg1.Item(j, i).Value.ToString()
-            Next j
-        Next i
-        wSheet.SaveAs("report.xls")
-        wBk.Close()
-        Excel.Quit()
-        ' Quit runs before the references are released, so Excel closes before its COM objects are
-        ' let go.
-        releaseObject(Excel)
-        releaseObject(wBk)
-        releaseObject(wSheet)
+                wSheet.Cells(1, j + 1) = dg1.Columns(j).HeaderText
+            Next
+            ' Data starts on sheet row 2, under the headers. rs is RowCount - 1, so the last grid
+            ' row is not written.
+            For i = 0 To rs - 1
+                For j = 0 To cs
+                    wSheet.Cells(i + 2, j + 1) = dg1.Item(j, i).Value.ToString()
+                Next j
+            Next i
+            wSheet.SaveAs(reportPath)
+        Finally
+            If wBk IsNot Nothing Then wBk.Close(False)
+            Excel.Quit()
+            ' Quit runs before the references are released, so Excel closes before its COM objects
+            ' are let go.
+            releaseObject(Excel)
+            releaseObject(wBk)
+            releaseObject(wSheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+        Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     ''' <summary>
