@@ -77,42 +77,47 @@ Partial Public Class PurchasePaddys
         Dim i As Integer, j As Integer
         Dim excel As New Microsoft.Office.Interop.Excel.Application
         Dim oMissing As Object = System.Reflection.Missing.Value
-        Dim excelbook As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Add(oMissing)
-        Dim excelsheet As Microsoft.Office.Interop.Excel.Worksheet =
-        CType(excelbook.Sheets("sheet1"),
-        Microsoft.Office.Interop.Excel.Worksheet)
-        ' Row 1 of the sheet holds the column headers, so grid row i goes to sheet row i + 2.
-        For i = 0 To dg1.ColumnCount - 1
-            excelsheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
-        Next
-        ' The loop stops one row short of RowCount, so the grid's last row is not exported.
-        For i = 0 To dg1.RowCount - 1 - 1
-            For j = 0 To dg1.ColumnCount - 1
-                ' The leading apostrophe makes Excel store the cell as text, so dates keep the
-                ' grid's format.
-                If dg1.Columns(j).HeaderText.ToLower().Contains("dat") Then
-                    excelsheet.Cells(i + 2, j + 1) = "'" + dg1.Item(j, i).Value.ToString()
-                Else
-                    excelsheet.Cells(i + 2, j + 1) = dg1.Item(j, i).Value.ToString()
-
-                End If
-
-                ' Runs after the date check, so a "code" column is written as text and keeps any
-                ' leading zeros.
-                If dg1.Columns(j).HeaderText.ToLower().Contains("code") Then
-                    excelsheet.Cells(i + 2, j + 1) = "'" + dg1.Item(j, i).Value.ToString()
-                End If
+        Dim excelbook As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim excelsheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Dim reportPath As String = IO.Path.GetFullPath("report.xls")
+        excel.DisplayAlerts = False
+        Try
+            excelbook = excel.Workbooks.Add(oMissing)
+            excelsheet = CType(excelbook.Sheets("sheet1"), Microsoft.Office.Interop.Excel.Worksheet)
+            ' Row 1 of the sheet holds the column headers, so grid row i goes to sheet row i + 2.
+            For i = 0 To dg1.ColumnCount - 1
+                excelsheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
             Next
-        Next
-        excelsheet.Cells.EntireColumn.AutoFit()
-        excelsheet.SaveAs("report.xls", oMissing, oMissing, oMissing, oMissing, oMissing, oMissing, oMissing, oMissing, oMissing)
-        excelbook.Close(oMissing, oMissing, oMissing)
-        excel.Quit()
-        releaseObject(excel)
-        releaseObject(excelbook)
-        releaseObject(excelsheet)
+            ' The loop stops one row short of RowCount, so the grid's last row is not exported.
+            For i = 0 To dg1.RowCount - 1 - 1
+                For j = 0 To dg1.ColumnCount - 1
+                    ' The leading apostrophe makes Excel store the cell as text, so dates keep the
+                    ' grid's format.
+                    If dg1.Columns(j).HeaderText.ToLower().Contains("dat") Then
+                        excelsheet.Cells(i + 2, j + 1) = "'" + dg1.Item(j, i).Value.ToString()
+                    Else
+                        excelsheet.Cells(i + 2, j + 1) = dg1.Item(j, i).Value.ToString()
+
+                    End If
+
+                    ' Runs after the date check, so a "code" column is written as text and keeps
+                    ' any leading zeros.
+                    If dg1.Columns(j).HeaderText.ToLower().Contains("code") Then
+                        excelsheet.Cells(i + 2, j + 1) = "'" + dg1.Item(j, i).Value.ToString()
+                    End If
+                Next
+            Next
+            excelsheet.Cells.EntireColumn.AutoFit()
+            excelsheet.SaveAs(reportPath, oMissing, oMissing, oMissing, oMissing, oMissing, oMissing, oMissing, oMissing, oMissing)
+        Finally
+            If excelbook IsNot Nothing Then excelbook.Close(oMissing, oMissing, oMissing)
+            excel.Quit()
+            releaseObject(excel)
+            releaseObject(excelbook)
+            releaseObject(excelsheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
     ''' <summary>
     ''' Returns 1 when at least one ledger has this name, otherwise 0, and then also clears the
