@@ -1312,7 +1312,8 @@ Public Class PayToParty
             Dim linesFilled As Integer
             Dim charsFitted As Integer
             e.Graphics.MeasureString(Mid(TextToPrint, g + 1), drawFont, New SizeF(CSng(PrintAreaWidth), CSng(PrintAreaHeight)), strFormat, charsFitted, linesFilled)
-            e.Graphics.DrawString(TextToPrint.Substring(g, charsFitted), New System.Drawing.Font("Courier New", 8, FontStyle.Bold), System.Drawing.Brushes.Black, printableArea, strFormat)
+            e.Graphics.DrawString(TextToPrint.Substring(g, charsFitted), drawFont, System.Drawing.Brushes.Black, printableArea, strFormat)
+            drawFont.Dispose()
 
             g += charsFitted
             If g < TextToPrint.Length Then
