@@ -1209,6 +1209,8 @@ Public Class PayToParty
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            cn.Close()
         End Try
     End Sub
     Public Sub PrintHeader()  'Print the Letter head details
