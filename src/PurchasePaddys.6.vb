@@ -267,9 +267,8 @@ Partial Public Class PurchasePaddys
 
                 Try
                     ' When the ledger's own OpenDate is on or after dp1, its stored opening
-                    ' replaces the computed one. When both stored amounts are nonzero, no branch
-                    ' sets st, so the earlier opening update runs again and the computed opening
-                    ' stays.
+                    ' replaces the computed one. When both stored amounts are nonzero, their
+                    ' difference is the opening.
                     st = "select * from Ledger where LName=? and cdate('" & dp1.Text & "')<=cdate(OpenDate) "
                     adp = New OleDbDataAdapter(st, cn)
                     adp.SelectCommand.Parameters.AddWithValue("?", lname)
@@ -287,6 +286,10 @@ Partial Public Class PurchasePaddys
                             st = "update LedgerPrint set OpenDate='" & opDate & "',OpenDrCr='Cr',OpenDebit=" & OpenAmt & ",OpenCredit=0"
                         ElseIf oop = 0 And OpenAmt = 0 Then
                             st = "update LedgerPrint set OpenDate='" & opDate & "',OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                        ElseIf OpenAmt - oop > 0 Then
+                            st = "update LedgerPrint set OpenDate='" & opDate & "',OpenDrCr='Cr',OpenDebit=" & (OpenAmt - oop) & ",OpenCredit=0"
+                        Else
+                            st = "update LedgerPrint set OpenDate='" & opDate & "',OpenDrCr='Dr',OpenDebit=0,OpenCredit=" & Math.Abs(OpenAmt - oop)
                         End If
                         cmd = New OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
