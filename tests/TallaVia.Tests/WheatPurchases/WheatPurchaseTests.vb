@@ -110,6 +110,21 @@ Public Class WheatPurchaseTests
     End Sub
 
     <Fact>
+    Public Sub BlankQuantityOrLessBoxLeavesTheNetQuantityAsItWas()
+        Dim f As New PurchasePaddys
+        f.Show()
+        f.pQty.Text = "50"
+        f.cqt.Text = ""
+        f.lpq.Text = "0.05"
+        LeaveBox(f.lpq)
+        f.kless.Text = ""
+        LeaveBox(f.kless)
+        Assert.Equal("50", f.pQty.Text)
+        f.Close()
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub RegistersBillReportAndPrintedBillShowTheBills()
         Dim f = SaveBill(10, "Ram Traders", "100", "2500")
         SaveBill(12, "Shyam Agro", "40", "2600").Close()

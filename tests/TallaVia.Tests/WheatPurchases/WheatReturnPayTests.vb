@@ -95,6 +95,19 @@ Public Class WheatReturnPayTests
     End Sub
 
     <Fact>
+    Public Sub DeletedPaymentTakesItsPostingsAndBillLinkWithIt()
+        loadTables()
+        Dim f = Pay("100000")
+        f.dele.PerformClick()
+        f.Close()
+        Assert.Equal({" Successfully Saved.", "Successfully Deleted."}, Messages.ToArray)
+        Assert.Equal(0L, Scalar("select count(*) from WheatMasterPay"))
+        Assert.Equal(0L, Scalar("select count(*) from Voucher where VNo=3"))
+        Assert.Equal(0L, Scalar("select count(*) from L" & LedgerId("Cash")))
+        Assert.Equal(1L, Scalar("select count(*) from L2"))
+    End Sub
+
+    <Fact>
     Public Sub BillsPayableShowBillWiseDuesSummaryAndClosingBalances()
         Pay("100000").Close()
         Messages.Clear()
