@@ -328,6 +328,10 @@ Public Class BankDepositAttaPartyGST
                 lna.Text = toBan.Text + "-C/A, " + toAcno.Text
             Else
                 MsgBox("A/C Type Not Given.")
+                lna.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
             ' The balance shown is computed as of dDat at this moment. Changing the date or the
             ' amount later does not refresh it.
