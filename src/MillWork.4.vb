@@ -168,6 +168,10 @@ Partial Public Class MillWork
             lna.Text = toBan.Text + "-C/A, " + toAcno.Text
         Else
             MsgBox("A/C Type Not Given.")
+            lna.Text = ""
+            toBal.Text = ""
+            bal.Text = ""
+            Exit Sub
         End If
         calBalance(lna.Text)
     End Sub
