@@ -303,8 +303,8 @@ Partial Public Class PurchaseBag
         Else
             ' Column 0 gives the id shown in idno, and column 2 holds the account type. Only "OD"
             ' and "C/A" are recognised, and the ledger name built from them, as "<bank>-OD,
-            ' <account>", is what calBalance and finalS use. For any other type, lna keeps its
-            ' previous text and calBalance still runs on it.
+            ' <account>", is what calBalance and finalS use. Any other type shows a message and
+            ' no balance.
             idno.Text = ds.Tables("cha").Rows(0)(0).ToString
 
             If ds.Tables("cha").Rows(0)(2).ToString = "OD" Then
@@ -316,6 +316,10 @@ Partial Public Class PurchaseBag
                 lna.Text = toBan.Text + "-C/A, " + toAcno.Text
             Else
                 MsgBox("A/C Type Not Given.")
+                lna.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
             calBalance(lna.Text)
         End If
