@@ -856,12 +856,12 @@ Public Class BankDepositAttaPartyGST
     End Sub
 
     ''' <summary>
-    ''' Runs the shared st, so callers set st first, as showDepre_Click does.
+    ''' Runs the query it is given, as showDepre_Click does with st.
     ''' </summary>
     Sub showGrid(ByVal ss As String)
         Try
 
-            adp = New OleDb.OleDbDataAdapter(st, cn)
+            adp = New OleDb.OleDbDataAdapter(ss, cn)
             Dim ds As New DataSet
             dg1.DataSource = ds
             r = adp.Fill(ds, "cha")
