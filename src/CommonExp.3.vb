@@ -423,7 +423,7 @@ Partial Public Class CommonExp
     End Sub
     Public Sub showGrid(ByVal ss As String)
         Try
-            adp = New OleDb.OleDbDataAdapter(st, cn)
+            adp = New OleDb.OleDbDataAdapter(ss, cn)
             Dim ds1 As New DataSet
             dg1.DataSource = ds1
             r = adp.Fill(ds1, "cha")
