@@ -217,8 +217,8 @@ Partial Public Class PurchaseRiceRetu
         End If
         idno.Text = ds.Tables("cha").Rows(0)(0).ToString
         ' The ledger name is built as "Bank-OD, AcNo" or "Bank-C/A, AcNo" and must equal
-        ' Ledger.Lname for calBalance to find it. Any other type leaves lna unchanged, and the
-        ' balance is still computed for that older name.
+        ' Ledger.Lname for calBalance to find it. Any other type clears lna and the balances, and
+        ' no balance is computed.
         If ds.Tables("cha").Rows(0)(2).ToString = "OD" Then
             rd1.Checked = True
             lna.Text = toBan.Text + "-" + "OD, " + toAcno.Text
@@ -227,6 +227,10 @@ Partial Public Class PurchaseRiceRetu
             lna.Text = toBan.Text + "-" + "C/A, " + toAcno.Text
         Else
             MsgBox("A/C Type Not Given.")
+            lna.Text = ""
+            toBal.Text = ""
+            bal.Text = ""
+            Exit Sub
         End If
 
         calBalance(lna.Text)
