@@ -381,8 +381,8 @@ Partial Public Class PurchaseRiceRetu
             lnFont = New Font("Courier New", 8, FontStyle.Bold)
             'Rectangle Coordinates
             With PrintDocument1.DefaultPageSettings
-                pHt = 0 'MaxHt
-                pWt = 0 'MaxWt
+                pHt = e.PageSettings.PrintableArea.Height 'MaxHt
+                pWt = e.PageSettings.PrintableArea.Width 'MaxWt
                 mx = 0 ''MarginX
                 rt = 0 ''MarginY
             End With
