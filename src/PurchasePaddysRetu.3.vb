@@ -19,9 +19,9 @@ Partial Public Class PurchasePaddysRetu
                 ds1 = New DataSet
                 r = adp.Fill(ds1, "cha")
                 If r = 0 Then
-                    st = "insert into stock" & chh & " values('" & rdat.Text & "',0," & qn & ",0,0)"
+                    st = "insert into stock" & chh & " values('" & rdat.Text & "',0," & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,0)"
                 Else
-                    st = "update stock" & chh & " set Production=Production+" & qn & _
+                    st = "update stock" & chh & " set Production=Production+" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & _
                       "  where cdate(SDate)=cdate('" & rdat.Text & "')"
                 End If
                 cmd = New OleDbCommand(st, cn)
@@ -33,7 +33,7 @@ Partial Public Class PurchasePaddysRetu
                 ds1 = New DataSet
                 r = adp.Fill(ds1, "cha")
                 If r <> 0 Then
-                    st = "update stock" & chh & " set Production=Production-" & qn & _
+                    st = "update stock" & chh & " set Production=Production-" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & _
                        "  where cdate(SDate)=cdate('" & rdat.Text & "')"
                     cmd = New OleDbCommand(st, cn)
                     r = cmd.ExecuteNonQuery
