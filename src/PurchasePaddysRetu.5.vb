@@ -122,7 +122,7 @@ Partial Public Class PurchasePaddysRetu
                     Try
                         ' When the ledger's own OpenDate falls on or after dp1, its stored opening
                         ' replaces the computed one and is dated mdat. If both stored figures are
-                        ' nonzero, openSet stays False and the computed opening is kept.
+                        ' nonzero, their difference is the opening.
                         st = "select * from Ledger where LName=? and cdate(?)<=cdate(OpenDate) "
 
                         adp = New OleDbDataAdapter(st, cn)
@@ -145,8 +145,10 @@ Partial Public Class PurchasePaddysRetu
                                 Else
                                     If closeBal = 0.0 And openBal = 0.0 Then
                                         st = "update LedgerPrint set OpenDate=?,OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                                    ElseIf openBal - closeBal > 0 Then
+                                        st = "update LedgerPrint set OpenDate=?,OpenDrCr='Cr',OpenDebit=" & (openBal - closeBal) & ",OpenCredit=0"
                                     Else
-                                        openSet = False
+                                        st = "update LedgerPrint set OpenDate=?,OpenDrCr='Dr',OpenDebit=0,OpenCredit=" & Math.Abs(openBal - closeBal)
                                     End If
                                 End If
                             End If
