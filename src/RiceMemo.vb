@@ -36,6 +36,7 @@ Module RiceMemo
             r = cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
             cn.Close()
         End Try
