@@ -293,7 +293,9 @@ Module RiceMemo
                 cmd.Parameters.AddWithValue("?", Ctl(f, "crem").Text)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(Ctl(f, "comm").Text & " Ledger entry not saved." & Environment.NewLine & ex.Message)
+                show("select  * from " & itemTable & " where Challan=" & CDbl(Ctl(f, "cNo").Text))
+                Exit Sub
             End Try
             MsgBox(" Successfully Saved Data.")
             show("select  * from " & itemTable & " where Challan=" & CDbl(Ctl(f, "cNo").Text))
