@@ -599,6 +599,7 @@ Module RiceMemo
     Sub MemoBank(ByVal f As Form)
         Ctl(f, "lna").Text = ""
         Ctl(f, "PanelBnk").Visible = True
+        Ctl(f, "PanelBnk").Enabled = True
         Ctl(f, "cBuy").Text = "Direct Purchase"
     End Sub
 
