@@ -181,19 +181,19 @@ Module RiceMemo
     ''' </summary>
     Sub PrintMemoPage(ByVal e As PrintPageEventArgs, ByVal text As String, ByRef m As Integer)
         Try
-            Dim lnFont As New Font("Courier New", 8, FontStyle.Bold)
-            Dim drect As New Rectangle(0, 0, e.MarginBounds.Width, e.MarginBounds.Height)
-            Dim sf As New StringFormat(StringFormatFlags.LineLimit)
-            Dim NextChar, linesFilled As Integer
-            e.Graphics.MeasureString(Mid(text, m + 1), lnFont, New SizeF(drect.Width, drect.Height), sf, NextChar, linesFilled)
-            e.Graphics.DrawString(text.Substring(m, NextChar), lnFont, Brushes.Black, drect, sf)
-            m = m + NextChar
-            If m < text.Length Then
-                e.HasMorePages = True
-            Else
-                e.HasMorePages = False
-                m = 0
-            End If
+            Using lnFont As New Font("Courier New", 8, FontStyle.Bold), sf As New StringFormat(StringFormatFlags.LineLimit)
+                Dim drect As New Rectangle(0, 0, e.MarginBounds.Width, e.MarginBounds.Height)
+                Dim NextChar, linesFilled As Integer
+                e.Graphics.MeasureString(Mid(text, m + 1), lnFont, New SizeF(drect.Width, drect.Height), sf, NextChar, linesFilled)
+                e.Graphics.DrawString(text.Substring(m, NextChar), lnFont, Brushes.Black, drect, sf)
+                m = m + NextChar
+                If m < text.Length Then
+                    e.HasMorePages = True
+                Else
+                    e.HasMorePages = False
+                    m = 0
+                End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
