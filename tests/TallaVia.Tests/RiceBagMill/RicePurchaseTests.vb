@@ -176,6 +176,41 @@ Public Class RicePurchaseTests
     End Sub
 
     <Fact>
+    Public Sub ChequeAfterCreditOpensTheBankPanel()
+        Dim f As New PurchaseRice
+        f.Show()
+        f.rd33.PerformClick()
+        f.rd22.PerformClick()
+        Assert.True(f.PanelBnk.Enabled)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ReturnItemKeepsItsAmountAndNet()
+        Dim f As New PurchaseRiceRetu
+        f.Show()
+        f.cdat.Value = New Date(2026, 1, 7)
+        f.rd33.PerformClick()
+        f.cBuy.Text = "Ram Traders"
+        f.saveMaster.PerformClick()
+        f.comm.Text = "RICE_A"
+        f.bag.Text = "10"
+        f.ckg.Text = "0"
+        f.qt.Text = "5"
+        f.rat.Text = "3000"
+        f.amt.Text = "15000"
+        f.CGSTrat.Text = "5"
+        f.CGSTamt.Text = "750"
+        f.net.Text = "15750"
+        f.TyNa.Text = "Gold"
+        f.bsave_1.PerformClick()
+        f.Close()
+        Assert.Equal(" Successfully Saved Data.", Messages.Last)
+        Assert.Equal(15000.0, CDbl(Scalar("select Amount from PurchaseRiceItemRetu")))
+        Assert.Equal(15750.0, CDbl(Scalar("select NetAmt from PurchaseRiceItemRetu")))
+    End Sub
+
+    <Fact>
     Public Sub SumOfSelectedCellsShowsTheTotal()
         Dim f = CreditMemo()
         f.dg1.ClearSelection()
