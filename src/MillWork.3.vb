@@ -23,9 +23,9 @@ Partial Public Class MillWork
                 ' No row for this date means a new stock row is inserted with qn as its fourth
                 ' value. An existing row has qn added to Delivered instead.
                 If r = 0 Then
-                    st = "insert into stock" & chh & " values(?,0,0," & qn & ",0)"
+                    st = "insert into stock" & chh & " values(?,0,0," & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0)"
                 Else
-                    st = "update stock" & chh & " set Delivered=Delivered+" & qn & "  where cdate(SDate)=cdate(?)"
+                    st = "update stock" & chh & " set Delivered=Delivered+" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where cdate(SDate)=cdate(?)"
                 End If
 
                 cmd = New OleDb.OleDbCommand(st, cn)
@@ -40,7 +40,7 @@ Partial Public Class MillWork
                 ' On delete, a date with no stock row is left unchanged; nothing is inserted to
                 ' hold a negative amount.
                 If r <> 0 Then
-                    st = "update stock" & chh & " set Delivered=Delivered-" & qn & "  where cdate(SDate)=cdate(?)"
+                    st = "update stock" & chh & " set Delivered=Delivered-" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where cdate(SDate)=cdate(?)"
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", cdat.Text)
                     r = cmd.ExecuteNonQuery()
