@@ -568,11 +568,11 @@ Partial Public Class MillWork
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Try
-            Dim printFont As New Font("Courier New", 8, FontStyle.Bold)
+            Using printFont As New Font("Courier New", 8, FontStyle.Bold)
 
             'define page settings
             Dim a4 As PageSettings = PrintDocument1.DefaultPageSettings
-            Dim margin As Integer = 0, height As Integer = 0, width As Integer = 0
+            Dim margin As Integer = 0, height As Integer = e.PageSettings.PrintableArea.Height, width As Integer = e.PageSettings.PrintableArea.Width
             Dim oi As Integer = 0
             a4 = Nothing
 
@@ -590,7 +590,7 @@ Partial Public Class MillWork
 
             'draw string for current page
             e.Graphics.DrawString(TextToPrint.Substring(f, charsFitted), _
-                                        New Font("Courier New", 8, FontStyle.Bold), _
+                                        printFont, _
                                         Brushes.Black, rectf, strf)
 
             'move to next page if any
@@ -605,6 +605,7 @@ Partial Public Class MillWork
                 ' the last page, so the next print starts again at the first character.
                 f = 0
             End If
+            End Using
 
 
         Catch ex As Exception
