@@ -193,9 +193,9 @@ Partial Public Class DailySheetCash
                 If r = 0 Then
                     ' qn is joined into the SQL text, so its string form must be a number Access
                     ' can parse.
-                    st = "insert into stock" & chh & " values(?,0,0," & qn & ",0)"
+                    st = "insert into stock" & chh & " values(?,0,0," & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0)"
                 Else
-                    st = "update stock" & chh & " set Delivered=Delivered+" & qn & "  where cdate(SDate)=cdate(?)"
+                    st = "update stock" & chh & " set Delivered=Delivered+" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where cdate(SDate)=cdate(?)"
                 End If
 
                 cmd = New OleDbCommand(st, cn)
@@ -211,7 +211,7 @@ Partial Public Class DailySheetCash
                 ' A delete for a date with no stock row changes nothing.
                 If r <> 0 Then
 
-                    st = "update stock" & chh & " set Delivered=Delivered-" & qn & "  where cdate(SDate)=cdate(?)"
+                    st = "update stock" & chh & " set Delivered=Delivered-" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where cdate(SDate)=cdate(?)"
 
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@dat", dDat.Text)
@@ -245,9 +245,9 @@ Partial Public Class DailySheetCash
                 ds1 = New DataSet
                 r = adp.Fill(ds1, "cha")
                 If r = 0 Then
-                    st = "insert into stock" & chh & " values(?,0,0," & qn & ",0)"
+                    st = "insert into stock" & chh & " values(?,0,0," & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0)"
                 Else
-                    st = "update stock" & chh & " set Delivered=Delivered+" & qn & "  where cdate(SDate)=cdate(?)"
+                    st = "update stock" & chh & " set Delivered=Delivered+" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where cdate(SDate)=cdate(?)"
                 End If
 
                 cmd = New OleDbCommand(st, cn)
@@ -262,7 +262,7 @@ Partial Public Class DailySheetCash
                 r = adp.Fill(ds1, "cha")
                 If r <> 0 Then
 
-                    st = "update stock" & chh & " set Delivered=Delivered-" & qn & "  where cdate(SDate)=cdate(?)"
+                    st = "update stock" & chh & " set Delivered=Delivered-" & qn.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where cdate(SDate)=cdate(?)"
 
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@dat", dDat.Text)
