@@ -39,6 +39,19 @@ Public Class WheatReturnPayTests
     End Sub
 
     <Fact>
+    Public Sub LossLeftBeforeTheQuantityIsWorkedOutOnceTheQuantityIsThere()
+        Dim f As New PurchasePaddysRetu
+        f.Show()
+        f.cqt.Text = ""
+        f.lpq.Text = "0.5"
+        LeaveBox(f.lpq)
+        f.cqt.Text = "120"
+        LeaveBox(f.lpq)
+        Assert.Equal("60.00", f.lessq.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub PurchaseRegisterListsTheBillsOfThePeriod()
         Dim f As New PurchaseRegist
         f.Show()
