@@ -109,14 +109,18 @@ Partial Public Class PurchasePaddysRetu
 
         Dim xlApp As Excel.Application
         Dim xlWorkBooks As Excel.Workbook
-        Dim xlWorkBook As Excel.Workbook
-        Dim xlWorkSheet As Excel.Worksheet
+        Dim xlWorkBook As Excel.Workbook = Nothing
+        Dim xlWorkSheet As Excel.Worksheet = Nothing
         Dim misValue As Object = System.Reflection.Missing.Value
 
         Dim i As Integer
         Dim j As Integer
+        Dim reportPath As String = Path.GetFullPath("report.xls")
 
         xlApp = New Excel.ApplicationClass
+        ' report.xls is written again on every export; Excel asks nothing before replacing it.
+        xlApp.DisplayAlerts = False
+        Try
         xlWorkBook = xlApp.Workbooks.Add(misValue)
 
         xlWorkSheet = xlWorkBook.Sheets("sheet1")
@@ -145,16 +149,18 @@ Partial Public Class PurchasePaddysRetu
         Next
 
         xlWorkSheet.Cells.EntireColumn.AutoFit()
-        xlWorkSheet.SaveAs("report.xls")
-        xlWorkBook.Close()
+        xlWorkSheet.SaveAs(reportPath)
+        Finally
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
         xlApp.Quit()
 
         releaseObject(xlApp)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
+        End Try
 
         MsgBox("You can find the file report.xls")
-        Diagnostics.Process.Start("excel.Exe", "report.xls")
+        Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     Function LedgerPresent(ByVal lna As String) As Integer
