@@ -272,9 +272,9 @@ Public Class DashBoardSelect
                     Dim dddd, j As Integer
                     Dim TdepiBag, TdepiQty, TGradewiseamt, Vamt, Brokamt As Double
                     Dim depiDate As String
-                    ' The summed bags and quantity are converted to Long, so fractions round to
-                    ' the nearest whole number, with ties going to even.
-                    Dim depiBag, depiQty As Long
+                    ' The summed bags are converted to Long, so fractions round to the nearest
+                    ' whole number, with ties going to even. The quantity keeps its fraction.
+                    Dim depiBag As Long, depiQty As Double
                     dddd = adp.Fill(dsDepo, "cha")
                     TdepiBag = 0
                     TdepiQty = 0
