@@ -571,12 +571,12 @@ Public Class DashBoardSelect
                     daudaQty = ds1.Tables("cha").Rows(0).Item(4).ToString
                     daudaAmt = ds1.Tables("cha").Rows(0).Item(5).ToString
                     Dim amopor As String
-                    amopor = SqlNumber(ds1.Tables("cha").Rows(0).Item(6).ToString)
+                    amopor = SqlNumber(Convert.ToString(ds1.Tables("cha").Rows(0).Item(6), CultureInfo.InvariantCulture))
                     Dim broke As Double
                     broke = ds1.Tables("cha").Rows(0).Item(7).ToString
                     ' Unlike the sale version, CDRate here holds the master percentage and Status
                     ' holds the master column at position 7.
-                    st = "INSERT INTO SaudaPurTemp(SaudaNo, SaudaDate, ReceiveDate, ValidityDate, Seller, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(" & sno & ",'" & SqlText(doda) & "','" & SqlText(valdate) & "','" & SqlText(delidate) & "','" & SqlText(buyer) & "','" & SqlText(broker) & "'," & daudaRate & ",'" & SqlText(comm1) & "'," & amopor & "," & daudaQty & "," & daudaBroPer & ",'" & SqlText(comm) & "')"
+                    st = "INSERT INTO SaudaPurTemp(SaudaNo, SaudaDate, ReceiveDate, ValidityDate, Seller, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(" & sno & ",'" & SqlText(doda) & "','" & SqlText(valdate) & "','" & SqlText(delidate) & "','" & SqlText(buyer) & "','" & SqlText(broker) & "'," & daudaRate.ToString(CultureInfo.InvariantCulture) & ",'" & SqlText(comm1) & "'," & amopor & "," & daudaQty.ToString(CultureInfo.InvariantCulture) & "," & daudaBroPer.ToString(CultureInfo.InvariantCulture) & ",'" & SqlText(comm) & "')"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                     st = "select BILL_Dat, sum(Bag), sum(Qty), sum(NetAmt) from WheatMaster where SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'  group by BILL_Dat"
@@ -626,7 +626,7 @@ Public Class DashBoardSelect
                     Vamt = Format(TGradewiseamt - (TGradewiseamt * daudaBroPer / 100), "0.00")
 
                     Brokamt = TdepiQty * daudaRate
-                    st = "update SaudaPurTemp set BrokerageAmt=" & Brokamt & ",ReceiveBag=" & TdepiBag & ", DueBag=" & Format((daudaQty - TdepiBag), "0.00") & ", PurchaseAmt=" & TGradewiseamt & ", AmtAfterCD=" & Vamt & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
+                    st = "update SaudaPurTemp set BrokerageAmt=" & Brokamt.ToString(CultureInfo.InvariantCulture) & ",ReceiveBag=" & TdepiBag.ToString(CultureInfo.InvariantCulture) & ", DueBag=" & (daudaQty - TdepiBag).ToString("0.00", CultureInfo.InvariantCulture) & ", PurchaseAmt=" & TGradewiseamt.ToString(CultureInfo.InvariantCulture) & ", AmtAfterCD=" & Vamt.ToString(CultureInfo.InvariantCulture) & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                     Dim ds3 As DataSet
@@ -643,7 +643,7 @@ Public Class DashBoardSelect
                     totalpaid1 = totalpaid
                     Dim totalamtdue As Double
                     totalamtdue = Vamt - totalpaid1
-                    st = "update SaudaPurTemp set AmtPaid=" & totalpaid1 & ", AmtDue=" & totalamtdue & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
+                    st = "update SaudaPurTemp set AmtPaid=" & totalpaid1.ToString(CultureInfo.InvariantCulture) & ", AmtDue=" & totalamtdue.ToString(CultureInfo.InvariantCulture) & "  where  SaudaNo=" & sno & " and Commodity='" & SqlText(comm1) & "'"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
 
