@@ -22,7 +22,7 @@ Partial Public Class SaudaSale
             Dim sd, vd As String
             Dim rr As Single
             Dim Invno As String
-            Dim DispQty, gpSum As Long
+            Dim DispQty, gpSum As Double
 
             st = "select SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, CDRate  from SaudaSaleMaster mm where Status='Valid'"
             adp = New OleDbDataAdapter(st, cn)
@@ -63,8 +63,6 @@ Partial Public Class SaudaSale
 
                     For nc As Integer = 0 To nr - 1
                         Invno = dsDepo.Tables("cha").Rows(nc).Item(0).ToString
-                        ' DispQty is a Long, so fractional dispatched quantities are rounded to
-                        ' whole numbers before they are summed.
                         DispQty = dsDepo.Tables("cha").Rows(nc).Item(1).ToString
                         gpSum = gpSum + DispQty
                         ' Each invoice date fills its own numbered pair of columns, counted from 1
@@ -148,7 +146,7 @@ Partial Public Class SaudaSale
             Dim rr As Single
             Dim ledgId As Integer
             Dim pa As Double
-            Dim DispQty, gpSum As Long
+            Dim DispQty, gpSum As Double
             Dim elnn, Invno As String
             Dim ck As Integer
             Dim bb1, rd, ta As Double
