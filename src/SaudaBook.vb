@@ -369,10 +369,12 @@ Public Class SaudaBook
     End Sub
 
     Public Sub exp_excel_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim ObjExcel As Excel.ApplicationClass = Nothing
+        Dim ObjBook As Excel.Workbook = Nothing
         Try
             Dim missvalue As Object = System.Reflection.Missing.Value
-            Dim ObjExcel As New Excel.ApplicationClass
-            Dim ObjBook As Excel.Workbook = ObjExcel.Workbooks.Add(missvalue)
+            ObjExcel = New Excel.ApplicationClass
+            ObjBook = ObjExcel.Workbooks.Add(missvalue)
             Dim ObjSheet As Excel.Worksheet = ObjBook.Sheets("sheet1")
             For j As Integer = 0 To dg1.ColumnCount - 1
                 ObjSheet.Cells(1, j + 1) = dg1.Columns(j).HeaderText
@@ -382,12 +384,22 @@ Public Class SaudaBook
                     ObjSheet.Cells(i + 2, j + 1) = dg1.Item(j, i).Value.ToString
                 Next
             Next
-            ObjSheet.SaveAs("report.xls")
+            Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+            ObjSheet.SaveAs(reportPath)
             ObjBook.Close()
             ObjExcel.Quit()
-            MsgBox("You can find the file report.xls")
-            System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+            ObjExcel = Nothing
+            MsgBox("You can find the file " & reportPath)
+            System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
         Catch ex As Exception
+            If ObjExcel IsNot Nothing Then
+                Try
+                    If ObjBook IsNot Nothing Then ObjBook.Close(False)
+                    ObjExcel.Quit()
+                Catch
+                End Try
+            End If
+            MsgBox("Error present." & ex.ToString)
         End Try
     End Sub
 End Class
