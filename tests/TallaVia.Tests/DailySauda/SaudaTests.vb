@@ -97,4 +97,46 @@ Public Class SaudaTests
         d.Close()
         Assert.Empty(Messages.Where(Function(m) m.StartsWith("Error")))
     End Sub
+
+    ''' <summary>Shyam's two valid sale saudas; sauda 1 has despatches in two invoice tables, one with a fractional quantity.</summary>
+    Private Sub TwoSaleSaudas()
+        Execute("insert into SaudaSaleMaster values(1,'01-04-2025','" & Today() & "','30-04-2025','Shyam Stores','Shyam Stores',1,'Valid',1,'')")
+        Execute("insert into SaudaSaleMaster values(2,'01-04-2025','" & Today() & "','30-04-2025','Shyam Stores','Shyam Stores',1,'Valid',1,'')")
+        Execute("insert into SaudaSaleItem values(1,'WHEAT','','',50,2500,30,75000)")
+        Execute("insert into SaudaSaleItem values(2,'WHEAT','','',10,500,30,15000)")
+        Execute("insert into SaleMasterATTA(Invoice,Invoice_Date,Buyer,SaudaNo,NetAmt) values(1,'02-04-2025','Shyam Stores',1,30015)")
+        Execute("insert into SaleItemATTA(Invoice,Commodity,Bags,Qty,Rate) values(1,'WHEAT',20,1000.5,30)")
+        Execute("insert into SaleMasterATTAGST(Invoice,Invoice_Date,Buyer,SaudaNo,NetAmt) values(1,'04-04-2025','Shyam Stores',1,15000)")
+        Execute("insert into SaleItemATTAGST(Invoice,Commodity,Bags,Qty,Rate) values(1,'WHEAT',10,500,30)")
+    End Sub
+
+    <Fact>
+    Public Sub ValidSaleListShowsEachSaudaOnceWithItsFractionalDespatch()
+        TwoSaleSaudas()
+        Dim f As New SaudaSale
+        f.Show()
+        f.Button2.PerformClick()
+        Assert.Equal("2", f.co.Text)
+        Assert.Equal("1000.5", Query("select DespatchQty from SaudaSaleTemp where SaudaNo=1").Rows(0)(0).ToString)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SaleDashboardsCountDespatchesOfEveryInvoiceTableWithTheirFraction()
+        TwoSaleSaudas()
+        Dim d As New DashSaleSauda
+        d.Show()
+        d.Button1.PerformClick()
+        Assert.Equal("1000.5", Query("select BrokerageAmt from SaudaSalTemp where SaudaNo=1").Rows(0)(0).ToString)
+        d.Close()
+        Dim f As New SaudaSale
+        f.Show()
+        f.bro.Text = "Shyam Stores" : f.Button1.PerformClick()
+        Dim b = Application.OpenForms.OfType(Of DashBoardSelect)().Last()
+        Assert.Equal("2", b.co1.Text)
+        Assert.Equal("20 10 30 20 1500.5", String.Join(" ", Query("select Bag1,Bag2,DespatchBag,DueBag,BrokerageAmt from SaudaSalTemp where SaudaNo=1").Rows(0).ItemArray))
+        b.Close()
+        f.Close()
+        Assert.Empty(Messages.Where(Function(m) m.StartsWith("Error")))
+    End Sub
 End Class
