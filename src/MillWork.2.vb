@@ -21,6 +21,9 @@ Partial Public Class MillWork
         Dim excelapp As Microsoft.Office.Interop.Excel.Application = New Microsoft.Office.Interop.Excel.ApplicationClass
         Dim excelbooks As Microsoft.Office.Interop.Excel.Workbook = excelapp.Workbooks.Add(oMissing)
         Dim excelsheet As Microsoft.Office.Interop.Excel.Worksheet = CType(excelbooks.Sheets("sheet1"), Microsoft.Office.Interop.Excel.Worksheet)
+        Dim fileName As String = System.IO.Path.GetFullPath("report.xls")
+        excelapp.DisplayAlerts = False
+        Try
         ' Excel cells are 1-based, so grid column 0 goes to sheet column 1 and the header row
         ' takes sheet row 1.
         For i As Integer = 0 To dg1.ColumnCount - 1
@@ -41,16 +44,18 @@ Partial Public Class MillWork
 
         Next
         'save the file'
-        excelsheet.SaveAs("report.xls")
-        excelbooks.Close()
+        excelsheet.SaveAs(fileName)
+        Finally
+        excelbooks.Close(False)
         excelapp.Quit()
         ' Excel has already been told to quit; these releases free the references held by this
         ' form.
         Call releaseObject(excelapp)
         Call releaseObject(excelbooks)
         Call releaseObject(excelsheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+        Process.Start("excel.Exe", """" & fileName & """")
     End Sub
 
     Public Sub init()
