@@ -33,6 +33,9 @@ Partial Public Class MillingProcess
         Dim exbook As Excel.Workbook = exapp.Workbooks.Add(System.Type.Missing)
 
         Dim exsheet As Excel.Worksheet = CType(exbook.Sheets("sheet1"), Excel.Worksheet)
+        Dim fileName As String = System.IO.Path.GetFullPath("report.xls")
+        exapp.DisplayAlerts = False
+        Try
 
         Dim i, j As Integer
 
@@ -55,9 +58,10 @@ Partial Public Class MillingProcess
 
         Next
 
-        exsheet.SaveAs("report.xls")
+        exsheet.SaveAs(fileName)
+        Finally
 
-        exbook.Close()
+        exbook.Close(False)
 
         ' Excel is told to quit before the wrappers are released, so the process is not left
         ' running.
@@ -67,10 +71,11 @@ Partial Public Class MillingProcess
         releaseObject(exbook)
 
         releaseObject(exsheet)
+        End Try
 
         MsgBox("You can find the file report.xls")
 
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
 
     End Sub
 
