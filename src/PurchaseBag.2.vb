@@ -35,6 +35,9 @@ Partial Public Class PurchaseBag
         xlWorkBook = xlApp.Workbooks.Add(misValue)
         ' Workbooks.Add creates the default sheet, which is fetched here by its name.
         xlWorkSheet = xlWorkBook.Sheets("sheet1")
+        Dim fileName As String = System.IO.Path.GetFullPath("report.xls")
+        xlApp.DisplayAlerts = False
+        Try
         For i = 0 To dg1.ColumnCount - 1
             xlWorkSheet.Cells(1, i + 1) = dg1.Columns(i).HeaderText
         Next
@@ -45,14 +48,16 @@ Partial Public Class PurchaseBag
                 xlWorkSheet.Cells(i + 2, j + 1) = dg1(j, i).Value.ToString()
             Next
         Next
-        xlWorkSheet.SaveAs("report.xls")
-        xlWorkBook.Close()
+        xlWorkSheet.SaveAs(fileName)
+        Finally
+        xlWorkBook.Close(False)
         xlApp.Quit()
         releaseObject(xlApp)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
     End Sub
 
     Public Sub init()
