@@ -319,6 +319,7 @@ Public Class stock
         Try
             Dim dss As New DataSet
             Try
+                If chh = "Milling" Then Exit Sub
                 If cn.State = ConnectionState.Closed Then cn.Open()
 
                 Try
@@ -370,31 +371,26 @@ Public Class stock
             Dim dd, de As String
             For c As Integer = 1 To th - 1
                 dd = da.AddDays(c).ToString.Substring(0, 10)
-                If p < r Then
-                    de = dss.Tables("cha").Rows(p).Item(0).ToString
-                    dat = dss.Tables("cha").Rows(p).Item(2).ToString
-                    deliQty = dss.Tables("cha").Rows(p).Item(3).ToString
-                Else
-                    de = dd
-                    dat = 0
-                    deliQty = 0
-                End If
 
                 RS(c).sdat = dd
                 RS(c).open = RS(c - 1).clos
 
-                If dd = de Then
-                    RS(c).rece = dat
-                    RS(c).tota = RS(c).open + RS(c).rece
-                    RS(c).deli = deliQty
-                    RS(c).clos = RS(c).tota - RS(c).deli
+                ' Every row dated on or before the day is passed, and those of the day are added.
+                RS(c).rece = 0
+                RS(c).deli = 0
+                Do While p < r
+                    de = dss.Tables("cha").Rows(p).Item(0).ToString
+                    If CDate(de).Date > da.AddDays(c).Date Then Exit Do
+                    If CDate(de).Date = da.AddDays(c).Date Then
+                        dat = dss.Tables("cha").Rows(p).Item(2).ToString
+                        deliQty = dss.Tables("cha").Rows(p).Item(3).ToString
+                        RS(c).rece = RS(c).rece + CDbl(dat)
+                        RS(c).deli = RS(c).deli + CDbl(deliQty)
+                    End If
                     p = p + 1
-                Else
-                    RS(c).rece = 0
-                    RS(c).tota = RS(c).open + RS(c).rece
-                    RS(c).deli = 0
-                    RS(c).clos = RS(c).tota - RS(c).deli
-                End If
+                Loop
+                RS(c).tota = RS(c).open + RS(c).rece
+                RS(c).clos = RS(c).tota - RS(c).deli
 
             Next
 
