@@ -103,6 +103,22 @@ Public Class StockBagMillTests
     End Sub
 
     <Fact>
+    Public Sub BagSaleThroughALedgerNotCreatedWritesNothing()
+        AddLedger(7, "Ram", "Sundry Debtors")
+        Dim f As New BagHandle
+        f.Show()
+        f.rdat.Value = d0.AddDays(1)
+        f.cnam.Text = "JUTE_BAG" : f.bag.Text = "5" : f.Trd1.Checked = True
+        f.rBuy.Text = "Ram" : f.lna.Text = "Cash Box" : f.drat.Text = "20" : f.damt.Text = "100"
+        f.saveMaster.PerformClick()
+        f.Close()
+        Assert.Contains("Invalid Pay-Through Ledger. Create New Ledger.", Messages)
+        Assert.Equal(0, Count("select count(*) from Bag"))
+        Assert.Equal(0, Count("select count(*) from Voucher"))
+        Assert.Empty(Book(7))
+    End Sub
+
+    <Fact>
     Public Sub MillingBatchSavesUpdatesPrintsAndDeletes()
         Dim f As New MillingProcess
         f.Show()
