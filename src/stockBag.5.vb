@@ -27,14 +27,6 @@ Partial Public Class stockBag
             Dim tDate As Date
             Dim tDate2 As String
             Dim pOpeBag As String
-            Dim pPurBag As String
-            Dim pPurQty As String
-            Dim pPurRat As String
-            Dim pPurAmt As String
-            Dim pIssBag As String
-            Dim pIssQty As String
-            Dim pIssRat As String
-            Dim pIssAmt As String
             Try
                 '***************************Stock Code 29 Dec 2010
                 If cn.State = ConnectionState.Closed Then
@@ -115,85 +107,43 @@ Partial Public Class stockBag
             End If
 
 
-            ' p walks the fetched rows in date order and moves forward only when a row's date
-            ' equals the current day. Rows must be one per date and sorted. A row whose date text
-            ' never matches holds p, so no later row is applied.
+            ' p walks the fetched rows in date order. Every row dated on or before the day is
+            ' passed, and the movements of the rows of that day are added, so a row whose date
+            ' text is in another form no longer holds p.
             p = 1
             rec = r
             For k = 1 To noDay - 1
 
                 tDate = d4.AddDays(k)
-                ' The first ten characters of the current culture's date text must match the
-                ' stored SDate text exactly, because day rows are found by string equality, not by
-                ' date value.
+                ' sdat keeps the first ten characters of the current culture's date text.
                 tDate2 = tDate.ToString.Substring(0, 10)
-                If p < rec Then
-                    ' pOpeBag holds column 0, the row's date text, which is compared with tDate2
-                    ' below. It is not a bag count.
-                    pOpeBag = cha1.Tables("cha").Rows(p).Item(0).ToString
-                    pPurBag = cha1.Tables("cha").Rows(p).Item(5).ToString
-                    pPurQty = cha1.Tables("cha").Rows(p).Item(6).ToString
-                    pPurRat = cha1.Tables("cha").Rows(p).Item(7).ToString
-                    pPurAmt = cha1.Tables("cha").Rows(p).Item(8).ToString
-                    pIssBag = cha1.Tables("cha").Rows(p).Item(9).ToString
-                    pIssQty = cha1.Tables("cha").Rows(p).Item(10).ToString
-                    pIssRat = cha1.Tables("cha").Rows(p).Item(11).ToString
-                    pIssAmt = cha1.Tables("cha").Rows(p).Item(12).ToString
-                Else
-                    ' Past the last fetched row, pOpeBag is set to tDate2 so the match below
-                    ' succeeds with all movements zero. The day then carries its balance forward.
-                    pOpeBag = tDate2
-                    pPurBag = 0
-                    pPurQty = 0
-                    pPurRat = 0
-                    pPurAmt = 0
-                    pIssBag = 0
-                    pIssQty = 0
-                    pIssRat = 0
-                    pIssAmt = 0
-                End If
                 arr(k).sdat = tDate2
                 arr(k).opeBag = arr(k - 1).cloBag
                 arr(k).opeQty = arr(k - 1).cloQty
                 arr(k).opeRat = arr(k - 1).cloRat
                 arr(k).opeAmt = arr(k - 1).cloAmt
-                If tDate2 = pOpeBag Then
-                    arr(k).purBag = pPurBag
-                    arr(k).purQty = pPurQty
-                    arr(k).purRat = pPurRat
-                    arr(k).purAmt = pPurAmt
-                    arr(k).issBag = pIssBag
-                    arr(k).issQty = pIssQty
-                    arr(k).issRat = pIssRat
-                    arr(k).issAmt = pIssAmt
-                    arr(k).cloBag = arr(k).opeBag + arr(k).purBag - arr(k).issBag - arr(k).issRat
-
-                    arr(k).cloQty = arr(k).opeQty + arr(k).purQty - arr(k).issQty
-                    arr(k).cloAmt = arr(k).opeAmt + arr(k).purAmt - arr(k).issAmt
-                    If arr(k).cloQty = 0 Then
-                        arr(k).cloRat = 0
-                    Else
-                        arr(k).cloRat = arr(k).cloAmt / arr(k).cloQty
+                Do While p < rec
+                    pOpeBag = cha1.Tables("cha").Rows(p).Item(0).ToString
+                    If CDate(pOpeBag).Date > tDate.Date Then Exit Do
+                    If CDate(pOpeBag).Date = tDate.Date Then
+                        arr(k).purBag = arr(k).purBag + CDbl(cha1.Tables("cha").Rows(p).Item(5).ToString)
+                        arr(k).purQty = arr(k).purQty + CDbl(cha1.Tables("cha").Rows(p).Item(6).ToString)
+                        arr(k).purRat = arr(k).purRat + CDbl(cha1.Tables("cha").Rows(p).Item(7).ToString)
+                        arr(k).purAmt = arr(k).purAmt + CDbl(cha1.Tables("cha").Rows(p).Item(8).ToString)
+                        arr(k).issBag = arr(k).issBag + CDbl(cha1.Tables("cha").Rows(p).Item(9).ToString)
+                        arr(k).issQty = arr(k).issQty + CDbl(cha1.Tables("cha").Rows(p).Item(10).ToString)
+                        arr(k).issRat = arr(k).issRat + CDbl(cha1.Tables("cha").Rows(p).Item(11).ToString)
+                        arr(k).issAmt = arr(k).issAmt + CDbl(cha1.Tables("cha").Rows(p).Item(12).ToString)
                     End If
-
                     p = p + 1
+                Loop
+                arr(k).cloBag = arr(k).opeBag + arr(k).purBag - arr(k).issBag - arr(k).issRat
+                arr(k).cloQty = arr(k).opeQty + arr(k).purQty - arr(k).issQty
+                arr(k).cloAmt = arr(k).opeAmt + arr(k).purAmt - arr(k).issAmt
+                If arr(k).cloQty = 0 Then
+                    arr(k).cloRat = 0
                 Else
-                    arr(k).purBag = 0
-                    arr(k).purQty = 0
-                    arr(k).purRat = 0
-                    arr(k).purAmt = 0
-                    arr(k).issBag = 0
-                    arr(k).issQty = 0
-                    arr(k).issRat = 0
-                    arr(k).issAmt = 0
-                    arr(k).cloBag = arr(k).opeBag + arr(k).purBag - arr(k).issBag - arr(k).issRat
-                    arr(k).cloQty = arr(k).opeQty + arr(k).purQty - arr(k).issQty
-                    arr(k).cloAmt = arr(k).opeAmt + arr(k).purAmt - arr(k).issAmt
-                    If arr(k).cloQty = 0 Then
-                        arr(k).cloRat = 0
-                    Else
-                        arr(k).cloRat = arr(k).cloAmt / arr(k).cloQty
-                    End If
+                    arr(k).cloRat = arr(k).cloAmt / arr(k).cloQty
                 End If
 
             Next
