@@ -119,6 +119,24 @@ Public Class StockBagMillTests
     End Sub
 
     <Fact>
+    Public Sub BagRowDatedInAnotherFormKeepsTheLaterMovementsInTheRegisters()
+        Opening(New SetOpeningBag, "JUTE_BAG", "20", "100", "100")
+        SaleTables()
+        Execute("insert into stockJUTE_BAG values('2-4-2025',0,40,0,0)")
+        Execute("insert into stockJUTE_BAG values('" & Day(3) & "',0,0,5,0)")
+        Execute("insert into Bag values(8,'2-4-2025','Receive',40,0,'','','JUTE_BAG','','','',0,0,'')")
+        Execute("insert into Bag values(9,'" & Day(3) & "','Sale',5,0,'','','JUTE_BAG','','','',0,0,'')")
+        Dim s As New stockBag
+        s.Show()
+        s.creat.Visible = True
+        s.creat.PerformClick()
+        s.newLocaStock.PerformClick()
+        s.Close()
+        Assert.Equal(135.0, CDbl(Query("select Closing from stockJUTE_BAGTemp where SDate='" & Day(3) & "'").Rows(0)(0)))
+        Assert.Equal(135.0, CDbl(Query("select CloBag from StockNewJUTE_BAGTemp where SDate='" & Day(3) & "'").Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub MillingBatchSavesUpdatesPrintsAndDeletes()
         Dim f As New MillingProcess
         f.Show()
