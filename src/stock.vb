@@ -987,7 +987,6 @@ lp1:
     Public Sub stockCommNew(ByVal chh As String)
         Dim RS() As commNew
         Dim dat As String
-        Dim bag, qty, Rat, issBag, issQty, issRat, issAmt As String
         Dim da, db As Date
         Dim th As Integer
 
@@ -1074,35 +1073,12 @@ lp1:
                 RS(0).cloRat = RS(0).cloAmt / RS(0).cloQty
             End If
 
+            ' Every row dated on or before the day is passed, and those of the day are added.
             p = 1
             Dim dd, de As String
 
             For c As Integer = 1 To th - 1
                 dd = da.AddDays(c).ToString.Substring(0, 10)
-
-                If p < r Then
-                    de = dss.Tables("cha").Rows(p).Item(0).ToString
-
-                    dat = dss.Tables("cha").Rows(p).Item(5).ToString
-                    bag = dss.Tables("cha").Rows(p).Item(6).ToString
-                    qty = dss.Tables("cha").Rows(p).Item(7).ToString
-                    Rat = dss.Tables("cha").Rows(p).Item(8).ToString
-                    issBag = dss.Tables("cha").Rows(p).Item(9).ToString
-                    issQty = dss.Tables("cha").Rows(p).Item(10).ToString
-                    issRat = dss.Tables("cha").Rows(p).Item(11).ToString
-                    issAmt = dss.Tables("cha").Rows(p).Item(12).ToString
-
-                Else
-                    de = dd
-                    dat = 0
-                    bag = 0
-                    qty = 0
-                    Rat = 0
-                    issBag = 0
-                    issQty = 0
-                    issRat = 0
-                    issAmt = 0
-                End If
 
                 RS(c).sdat = dd
                 RS(c).opeBag = RS(c - 1).cloBag
@@ -1110,42 +1086,28 @@ lp1:
                 RS(c).opeRat = RS(c - 1).cloRat
                 RS(c).opeAmt = RS(c - 1).cloAmt
 
-                If dd = de Then
-                    RS(c).purBag = dat
-                    RS(c).purQty = bag
-                    RS(c).purRat = qty
-                    RS(c).purAmt = Rat
-                    RS(c).issBag = issBag
-                    RS(c).issQty = issQty
-                    RS(c).issRat = issRat
-                    RS(c).issAmt = issAmt
-                    RS(c).cloBag = RS(c).opeBag + RS(c).purBag - RS(c).issBag
-                    RS(c).cloQty = RS(c).opeQty + RS(c).purQty - RS(c).issQty
-                    RS(c).cloAmt = RS(c).opeAmt + RS(c).purAmt - RS(c).issAmt
-                    If RS(c).cloQty = 0 Then
-                        RS(c).cloRat = 0
-                    Else
-                        RS(c).cloRat = RS(c).cloAmt / RS(c).cloQty
+                Do While p < r
+                    de = dss.Tables("cha").Rows(p).Item(0).ToString
+                    If CDate(de).Date > da.AddDays(c).Date Then Exit Do
+                    If CDate(de).Date = da.AddDays(c).Date Then
+                        RS(c).purBag = RS(c).purBag + CDbl(dss.Tables("cha").Rows(p).Item(5).ToString)
+                        RS(c).purQty = RS(c).purQty + CDbl(dss.Tables("cha").Rows(p).Item(6).ToString)
+                        RS(c).purRat = RS(c).purRat + CDbl(dss.Tables("cha").Rows(p).Item(7).ToString)
+                        RS(c).purAmt = RS(c).purAmt + CDbl(dss.Tables("cha").Rows(p).Item(8).ToString)
+                        RS(c).issBag = RS(c).issBag + CDbl(dss.Tables("cha").Rows(p).Item(9).ToString)
+                        RS(c).issQty = RS(c).issQty + CDbl(dss.Tables("cha").Rows(p).Item(10).ToString)
+                        RS(c).issRat = RS(c).issRat + CDbl(dss.Tables("cha").Rows(p).Item(11).ToString)
+                        RS(c).issAmt = RS(c).issAmt + CDbl(dss.Tables("cha").Rows(p).Item(12).ToString)
                     End If
                     p = p + 1
+                Loop
+                RS(c).cloBag = RS(c).opeBag + RS(c).purBag - RS(c).issBag
+                RS(c).cloQty = RS(c).opeQty + RS(c).purQty - RS(c).issQty
+                RS(c).cloAmt = RS(c).opeAmt + RS(c).purAmt - RS(c).issAmt
+                If RS(c).cloQty = 0 Then
+                    RS(c).cloRat = 0
                 Else
-                    RS(c).purBag = 0
-                    RS(c).purQty = 0
-                    RS(c).purRat = 0
-                    RS(c).purAmt = 0
-                    RS(c).issBag = 0
-                    RS(c).issQty = 0
-                    RS(c).issRat = 0
-                    RS(c).issAmt = 0
-                    RS(c).cloBag = RS(c).opeBag + RS(c).purBag - RS(c).issBag
-                    RS(c).cloQty = RS(c).opeQty + RS(c).purQty - RS(c).issQty
-                    RS(c).cloAmt = RS(c).opeAmt + RS(c).purAmt - RS(c).issAmt
-
-                    If RS(c).cloQty = 0 Then
-                        RS(c).cloRat = 0
-                    Else
-                        RS(c).cloRat = RS(c).cloAmt / RS(c).cloQty
-                    End If
+                    RS(c).cloRat = RS(c).cloAmt / RS(c).cloQty
                 End If
 
             Next
