@@ -91,6 +91,8 @@ Partial Public Class SaleOthersAttaRetu
                 sqt.Text = CDbl(sBag.Text) * 30
             End If
         Catch ex As Exception
+            sqt.Text = ""
+            MsgBox("Invalid Bags.")
         End Try
     End Sub
 
