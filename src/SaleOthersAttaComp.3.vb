@@ -194,6 +194,8 @@ Partial Public Class SaleOthersAttaComp
                 srat.Text = 0
             End If
         Catch ex As Exception
+            sqt.Text = ""
+            MsgBox("Invalid Bags.")
 
         End Try
 
