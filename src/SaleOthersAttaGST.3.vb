@@ -201,8 +201,8 @@ Partial Public Class SaleOthersAttaGST
         Try
             If sTy.Text = "ATTA - 1 Kg" Then
                 ' Quantity is bags times units per bag. For example, 4 bags of "ATTA - 5 Kg" gives
-                ' 4 * 5 * 5 = 100. A non-numeric bag count throws into the empty Catch, leaving
-                ' quantity and rate unchanged, as does a pack type not listed.
+                ' 4 * 5 * 5 = 100. A non-numeric bag count empties the quantity; a pack type not
+                ' listed leaves quantity and rate unchanged.
                 sqt.Text = sBag.Text * 25
                 srat.Text = a
             ElseIf sTy.Text = "ATTA - 5 Kg" Then
@@ -254,6 +254,8 @@ Partial Public Class SaleOthersAttaGST
             End If
 
         Catch ex As Exception
+            sqt.Text = ""
+            MsgBox("Invalid Bags.")
 
         End Try
 
