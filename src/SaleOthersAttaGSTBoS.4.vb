@@ -267,6 +267,8 @@ Partial Public Class SaleOthersAttaGSTBoS
                 srat.Text = brat2
             End If
         Catch ex As Exception
+            sqt.Text = ""
+            MsgBox("Invalid Bags.")
 
         End Try
     End Sub
