@@ -1084,26 +1084,31 @@ Public Class SaleBook
         F.Close()
     End Sub
 
-    ''' <summary>dg1 to report.xls (headers in row 1), then opens it in Excel.</summary>
+    ''' <summary>dg1 to report.xls in the working folder (headers in row 1), then opens it in Excel.</summary>
     Public Sub exp_excel_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim g As DataGridView = C("dg1")
         Dim xlApp As New Microsoft.Office.Interop.Excel.Application
-        Dim xlWB As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Add(System.Reflection.Missing.Value)
-        Dim xlWs As Microsoft.Office.Interop.Excel.Worksheet = xlWB.Sheets("sheet1")
-        For i As Integer = 0 To g.ColumnCount - 1
-            xlWs.Cells(1, i + 1) = g.Columns(i).HeaderText
-        Next
-        For i As Integer = 0 To g.RowCount - 2
-            For j As Integer = 0 To g.ColumnCount - 1
-                xlWs.Cells(i + 2, j + 1) = g(j, i).Value.ToString
-            Next
-        Next
-        xlWs.SaveAs("report.xls")
-        xlWB.Close()
-        xlApp.Quit()
-        MsgBox("You can find the file report.xls")
+        Dim xlWB As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
         Try
-            System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+            xlWB = xlApp.Workbooks.Add(System.Reflection.Missing.Value)
+            Dim xlWs As Microsoft.Office.Interop.Excel.Worksheet = xlWB.Sheets("sheet1")
+            For i As Integer = 0 To g.ColumnCount - 1
+                xlWs.Cells(1, i + 1) = g.Columns(i).HeaderText
+            Next
+            For i As Integer = 0 To g.RowCount - 2
+                For j As Integer = 0 To g.ColumnCount - 1
+                    xlWs.Cells(i + 2, j + 1) = g(j, i).Value.ToString
+                Next
+            Next
+            xlWs.SaveAs(reportPath)
+        Finally
+            If xlWB IsNot Nothing Then xlWB.Close(False)
+            xlApp.Quit()
+        End Try
+        MsgBox("You can find the file " & reportPath)
+        Try
+            System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
