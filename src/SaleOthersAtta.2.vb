@@ -24,8 +24,10 @@ Partial Public Class SaleOthersAtta
         Dim j As Integer
         Dim x As Object = System.Reflection.Missing.Value
         Dim xlApp As New Microsoft.Office.Interop.Excel.Application
-        Dim xlWB As Microsoft.Office.Interop.Excel.Workbook
-        Dim xlWs As Microsoft.Office.Interop.Excel.Worksheet
+        Dim xlWB As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Dim xlWs As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
         ' Passing Missing.Value leaves the template argument out, giving a default blank workbook.
         xlWB = xlApp.Workbooks.Add(x)
         ' Finds the sheet by name, so this depends on the new workbook having a sheet called
@@ -42,15 +44,17 @@ Partial Public Class SaleOthersAtta
                 xlWs.Cells(i + 2, j + 1) = Me.dg1(j, i).Value.ToString
             Next
         Next
-        xlWs.SaveAs("report.xls")
-        xlWB.Close()
+        xlWs.SaveAs(reportPath)
+        Finally
+        If xlWB IsNot Nothing Then xlWB.Close(False)
         ' The workbook is closed and Excel quit before the COM references are released.
         xlApp.Quit()
         releaseObject(xlApp)
         releaseObject(xlWB)
         releaseObject(xlWs)
-        MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        End Try
+        MsgBox("You can find the file " & reportPath)
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     Sub init()
