@@ -32,8 +32,12 @@ Partial Public Class SaleOthersAttaRetu
         Dim j As Integer
         Dim filenamefield As Object = Reflection.Missing.Value
         Dim xlApp As New Excel.Application()
-        Dim xlWorkBook As Excel.Workbook = xlApp.Workbooks.Add(filenamefield)
-        Dim xlWorkSheet As Excel.Worksheet = xlWorkBook.Sheets("sheet1")
+        Dim xlWorkBook As Excel.Workbook = Nothing
+        Dim xlWorkSheet As Excel.Worksheet = Nothing
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
+        xlWorkBook = xlApp.Workbooks.Add(filenamefield)
+        xlWorkSheet = xlWorkBook.Sheets("sheet1")
         For i = 0 To dg1.ColumnCount - 1
             ' Excel cells are 1-based, and row 1 holds the headers, so grid cell (column 0, row 0)
             ' lands in sheet cell (2, 1).
@@ -49,16 +53,18 @@ Partial Public Class SaleOthersAttaRetu
                 xlWorkSheet.Cells(i + 2, j + 1) = dg1(j, i).Value.ToString()
             Next
         Next
-        xlWorkSheet.SaveAs("report.xls")
-        xlWorkBook.Close()
+        xlWorkSheet.SaveAs(reportPath)
+        Finally
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
         xlApp.Quit()
 
         releaseObject(xlApp)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
+        End Try
 
-        MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+        MsgBox("You can find the file " & reportPath)
+        Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     ''' <summary>
