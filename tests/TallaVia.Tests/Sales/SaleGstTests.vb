@@ -161,6 +161,22 @@ Public Class SaleGstTests
     End Sub
 
     <Fact>
+    Public Sub BillOfSupplyTakesAnEmptyDiscountAndTaxRate()
+        Dim f As New SaleOthersAttaGSTBoS
+        f.Show()
+        NewInvoice(f, "Ram", "05-01-2026")
+        f.sTy.SelectedItem = "BHUSHI - 40 Kg"
+        AddItem(f, "ATTA", "BHUSHI - 40 Kg", 10, 0, 15)
+        f.sless.Text = ""
+        Raise(f.sless, "Leave")
+        f.CGSTrat.Text = ""
+        f.CGSTamt.Text = ""
+        Raise(f.net, "Leave")
+        Assert.Equal("6000", f.fAmt.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub DuesReportGivesEachInvoicesNetAmountOnce()
         For Each f As Form In New Form() {New SaleOthers, New SaleOthersAtta, New SaleOthersAttaComp, New SaleOthersAttaGST, New SaleOthersAttaGSTBoS}
             f.Show()
