@@ -87,7 +87,7 @@ Partial Public Class BSdisplay
     End Sub
 
     Private Sub disp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles disp.Click
-        ti.Text = "Profit & Loss Account for the Year Ended on " & dp2.Text
+        ti.Text = "Profit && Loss Account for the Year Ended on " & dp2.Text
 
         Try
             Try
