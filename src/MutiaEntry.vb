@@ -640,6 +640,7 @@ Public Class MutiaEntry
             r = cmd.ExecuteNonQuery()
         Catch ex As System.Exception
             MsgBox(ex.ToString())
+            Throw
         Finally
         End Try
     End Sub
