@@ -616,6 +616,7 @@ Partial Public Class PurchasePaddysRetu
             r = cmd.ExecuteNonQuery
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
     End Sub
