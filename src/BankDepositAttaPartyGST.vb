@@ -584,6 +584,7 @@ Public Class BankDepositAttaPartyGST
             r = cmd.ExecuteNonQuery
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
 
         End Try
