@@ -599,6 +599,7 @@ Public Class DailySheetBook
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
     End Sub
