@@ -232,15 +232,16 @@ Public Class PayToParty
     Public Sub payTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles payTo.Click, lna.Click 'show all item names
 
         Try
+            Dim keepPay As Boolean = rd22.Checked 'the bank mode keeps payTo's bank ledgers
             st = "select * from Ledger  order by 2"
             adp = New OleDbDataAdapter(st, cn)
             ds1 = New DataSet
             r = adp.Fill(ds1, "cha")
             lna.Items.Clear()
-            payTo.Items.Clear()
+            If Not keepPay Then payTo.Items.Clear()
             For j = 0 To r - 1
                 lna.Items.Add(ds1.Tables("cha").Rows(j).Item(1).ToString)
-                payTo.Items.Add(ds1.Tables("cha").Rows(j).Item(1).ToString)
+                If Not keepPay Then payTo.Items.Add(ds1.Tables("cha").Rows(j).Item(1).ToString)
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
