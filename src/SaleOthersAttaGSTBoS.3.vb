@@ -411,9 +411,11 @@ Partial Public Class SaleOthersAttaGSTBoS
                 lna.Text = toBan.Text + "-C/A, " + toAcno.Text
             Else
                 MsgBox("A/C Type Not Given.")
+                lna.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
-            ' This is reached even when the type matched neither case, and then it uses whatever
-            ' lna already held.
             calBalance(lna.Text)
         End If
     End Sub
