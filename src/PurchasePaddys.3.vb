@@ -251,8 +251,8 @@ Partial Public Class PurchasePaddys
             Dim printFont As New Font("Courier New", 8, FontStyle.Bold)
 
             Dim pageSettings As PageSettings = PrintDocument1.DefaultPageSettings
-            Dim pageHeight As Integer = 0
-            Dim pageWidth As Integer = 0
+            Dim pageHeight As Integer = e.PageSettings.PrintableArea.Height
+            Dim pageWidth As Integer = e.PageSettings.PrintableArea.Width
             Dim leftMargin As Integer = 0
             Dim topMargin As Integer = 0
             Dim lineCount As Integer
