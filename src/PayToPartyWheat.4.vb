@@ -401,8 +401,8 @@ Partial Public Class PayToPartyWheat
         Try
             Dim newFont As New Drawing.Font("Courier New", 8, FontStyle.Bold)
             Dim pagesetup As PageSettings = PrintDocument1.DefaultPageSettings
-            Dim printableHeight As Integer = 0
-            Dim printableWidth As Integer = 0
+            Dim printableHeight As Integer = e.PageSettings.PrintableArea.Height
+            Dim printableWidth As Integer = e.PageSettings.PrintableArea.Width
             Dim marginX As Integer = 0
             Dim marginY As Integer = 0
             Dim UpperMargin As Integer = 0
@@ -420,6 +420,7 @@ Partial Public Class PayToPartyWheat
             e.Graphics.MeasureString(Mid(TextToPrint, h + 1), newFont, New SizeF(printableWidth, printableHeight), format, charsFitted, linesFilled)
             e.Graphics.DrawString(TextToPrint.Substring(h, charsFitted), newFont, Brushes.Black, rectf, format)
             newFont.Dispose()
+            format.Dispose()
             h += charsFitted
             ' In a single-line If, the ": h = 0" belongs to the Else branch, so the offset is
             ' reset only after the last page and the next print starts from the top.
