@@ -467,8 +467,8 @@ Partial Public Class CommonExp
             Dim stringMeasured, linesFilled As Integer
             Dim stringToPrintFormat As StringFormat
             Dim pagesettings As System.Drawing.Printing.PageSettings = PrintDocument1.DefaultPageSettings
-            Dim leftMargin As Integer = 0
-            Dim rightMargin As Integer = 0
+            Dim leftMargin As Integer = e.PageSettings.PrintableArea.Height
+            Dim rightMargin As Integer = e.PageSettings.PrintableArea.Width
             Dim topMargin As Integer = 0
             Dim bottomMargin As Integer = 0
             pagesettings = Nothing
