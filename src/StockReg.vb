@@ -471,40 +471,11 @@ Public Class StockReg
                 p = 1
                 r1 = r
                 Dim startDate As Date
-                Dim purBag, purQty, purRat, purAmt, issBag, issQty, issRat, issAmt As String
 
                 For i = 1 To noOfDates - 1
                     startDate = d1.AddDays(i)
                     ' The first 10 characters of the culture's date-time text stand for the day.
-                    ' This text must equal a raw row's SDate text for that row's movements to be
-                    ' taken, and p moves on only after such a match.
                     Dim newstartDat As String = startDate.ToString.Substring(0, 10)
-                    If p < r1 Then
-                        endDat = ds.Tables("cha").Rows(p).Item(0).ToString
-                        purBag = ds.Tables("cha").Rows(p).Item(5).ToString
-                        purQty = ds.Tables("cha").Rows(p).Item(6).ToString
-                        purRat = ds.Tables("cha").Rows(p).Item(7).ToString
-                        purAmt = ds.Tables("cha").Rows(p).Item(8).ToString
-
-                        issBag = ds.Tables("cha").Rows(p).Item(9).ToString
-                        issQty = ds.Tables("cha").Rows(p).Item(10).ToString
-                        issRat = ds.Tables("cha").Rows(p).Item(11).ToString
-                        issAmt = ds.Tables("cha").Rows(p).Item(12).ToString
-
-                    Else
-                        endDat = newstartDat
-                        purBag = 0
-                        purQty = 0
-                        purRat = 0
-                        purAmt = 0
-
-                        issBag = 0
-                        issQty = 0
-                        issRat = 0
-                        issAmt = 0
-
-                    End If
-
 
                     c(i).sdat = newstartDat
                     c(i).opeBag = c(i - 1).cloBag
@@ -512,45 +483,29 @@ Public Class StockReg
                     c(i).opeRat = c(i - 1).cloRat
                     c(i).opeAmt = c(i - 1).cloAmt
 
+                    ' Every raw row dated on or before the day is passed, and the movements of
+                    ' the rows of that day are added. A day with none closes at its open.
+                    Do While p < r1
+                        endDat = ds.Tables("cha").Rows(p).Item(0).ToString
+                        If CDate(endDat).Date > startDate.Date Then Exit Do
+                        If CDate(endDat).Date = startDate.Date Then
+                            c(i).purBag = c(i).purBag + CDbl(ds.Tables("cha").Rows(p).Item(5).ToString)
+                            c(i).purQty = c(i).purQty + CDbl(ds.Tables("cha").Rows(p).Item(6).ToString)
+                            c(i).purRat = c(i).purRat + CDbl(ds.Tables("cha").Rows(p).Item(7).ToString)
+                            c(i).purAmt = c(i).purAmt + CDbl(ds.Tables("cha").Rows(p).Item(8).ToString)
 
-                    ' On a match the raw row's movements apply and p advances. Otherwise the day
-                    ' has no movement and its close equals its open.
-                    If newstartDat = endDat Then
-
-                        c(i).purBag = purBag
-                        c(i).purQty = purQty
-                        c(i).purRat = purRat
-                        c(i).purAmt = purAmt
-
-                        c(i).issBag = issBag
-                        c(i).issQty = issQty
-                        c(i).issRat = issRat
-                        c(i).issAmt = issAmt
-
-
-                        c(i).cloBag = c(i).opeBag + c(i).purBag - c(i).issBag
-                        c(i).cloQty = c(i).opeQty + c(i).purQty - c(i).issQty
-                        c(i).cloRat = c(i).opeRat + c(i).purRat - c(i).issRat
-                        c(i).cloAmt = c(i).opeAmt + c(i).purAmt - c(i).issAmt
+                            c(i).issBag = c(i).issBag + CDbl(ds.Tables("cha").Rows(p).Item(9).ToString)
+                            c(i).issQty = c(i).issQty + CDbl(ds.Tables("cha").Rows(p).Item(10).ToString)
+                            c(i).issRat = c(i).issRat + CDbl(ds.Tables("cha").Rows(p).Item(11).ToString)
+                            c(i).issAmt = c(i).issAmt + CDbl(ds.Tables("cha").Rows(p).Item(12).ToString)
+                        End If
                         p = p + 1
+                    Loop
 
-                    Else
-                        c(i).purBag = 0
-                        c(i).purQty = 0
-                        c(i).purRat = 0
-                        c(i).purAmt = 0
-
-                        c(i).issBag = 0
-                        c(i).issQty = 0
-                        c(i).issRat = 0
-                        c(i).issAmt = 0
-
-                        c(i).cloBag = c(i).opeBag + c(i).purBag - c(i).issBag
-                        c(i).cloQty = c(i).opeQty + c(i).purQty - c(i).issQty
-                        c(i).cloRat = c(i).opeRat + c(i).purRat - c(i).issRat
-                        c(i).cloAmt = c(i).opeAmt + c(i).purAmt - c(i).issAmt
-
-                    End If
+                    c(i).cloBag = c(i).opeBag + c(i).purBag - c(i).issBag
+                    c(i).cloQty = c(i).opeQty + c(i).purQty - c(i).issQty
+                    c(i).cloRat = c(i).opeRat + c(i).purRat - c(i).issRat
+                    c(i).cloAmt = c(i).opeAmt + c(i).purAmt - c(i).issAmt
                 Next
 
                 ' Each day is inserted on its own. A failed insert is shown with the date and
