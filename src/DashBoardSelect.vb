@@ -585,9 +585,9 @@ Public Class DashBoardSelect
                     Dim dddd, j As Integer
                     Dim TdepiBag, TdepiQty, TGradewiseamt, Vamt, Brokamt As Double
                     Dim depiDate As String
-                    ' depiAmt is a Long, so each date's NetAmt total is rounded to whole units
-                    ' before it is added.
-                    Dim depiBag, depiQty, depiAmt As Long
+                    ' depiBag is a Long, so the summed bags round to whole numbers. The quantity
+                    ' and NetAmt keep their fractions.
+                    Dim depiBag As Long, depiQty, depiAmt As Double
                     dddd = adp.Fill(dsDepo, "cha")
                     TdepiBag = 0
                     TdepiQty = 0
