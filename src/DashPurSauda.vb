@@ -233,10 +233,8 @@ Public Class DashPurSauda
                     For i = 0 To u - 1
                         RecDate = dsDepo.Tables("cha").Rows(i).Item(0).ToString
                         Bag = dsDepo.Tables("cha").Rows(i).Item(1).ToString
-                        ' These string-to-Long conversions round each date's Qty and NetAmt sums
-                        ' to whole numbers before they are added up.
-                        Dim d11 As Long = dsDepo.Tables("cha").Rows(i).Item(2).ToString
-                        Dim d22 As Long = dsDepo.Tables("cha").Rows(i).Item(3).ToString
+                        Dim d11 As Double = dsDepo.Tables("cha").Rows(i).Item(2).ToString
+                        Dim d22 As Double = dsDepo.Tables("cha").Rows(i).Item(3).ToString
                         RevBag = RevBag + Bag
                         Damt = Damt + d11
                         revamt = revamt + d22
