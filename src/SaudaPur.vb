@@ -71,10 +71,10 @@ Partial Public Class SaudaPur
                     adp.SelectCommand.Parameters.AddWithValue("@Commodity", Commodity)
                     dsDepo = New DataSet
                     Dim k As Integer = adp.Fill(dsDepo, "cha")
-                    Dim opq As Long = 0
+                    Dim opq As Double = 0
                     For s = 0 To k - 1
                         Dim deliverydate As String = CType(dsDepo.Tables("cha").Rows(s).Item(0).ToString, String)
-                        Dim DeliveryQuantity As Long = CType(dsDepo.Tables("cha").Rows(s).Item(1).ToString, Long)
+                        Dim DeliveryQuantity As Double = CType(dsDepo.Tables("cha").Rows(s).Item(1).ToString, Double)
                         opq = opq + DeliveryQuantity
 
 
@@ -192,10 +192,10 @@ Partial Public Class SaudaPur
                     adp.SelectCommand.Parameters.AddWithValue("@Commodity", Commodity)
                     dsDepo = New DataSet
                     Dim k As Integer = adp.Fill(dsDepo, "cha")
-                    Dim opq As Long = 0
+                    Dim opq As Double = 0
                     For s = 0 To k - 1
                         Dim deliverydate As String = CType(dsDepo.Tables("cha").Rows(s).Item(0).ToString, String)
-                        Dim DeliveryQuantity As Long = CType(dsDepo.Tables("cha").Rows(s).Item(1).ToString, Long)
+                        Dim DeliveryQuantity As Double = CType(dsDepo.Tables("cha").Rows(s).Item(1).ToString, Double)
                         opq = opq + DeliveryQuantity
 
                         Try
