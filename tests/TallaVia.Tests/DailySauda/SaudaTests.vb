@@ -98,6 +98,28 @@ Public Class SaudaTests
         Assert.Empty(Messages.Where(Function(m) m.StartsWith("Error")))
     End Sub
 
+    <Fact>
+    Public Sub PurchaseSaudaListsAndDashboardsKeepTheFractionOfTheReceivedQuantity()
+        Execute("insert into SaudaPurMaster values(1,'01-04-2025','" & Today() & "','30-04-2025','Ram Traders','Ram Traders',0,'Valid',1,'')")
+        Execute("insert into SaudaPurItem values(1,'WHEAT','','',100,5000,24.5,122500)")
+        Execute("insert into WheatMaster(BILL_NO,BILL_Dat,Supplier,SaudaNo,Commodity,Bag,Qty,NetAmt) values(1,'02-04-2025','Ram Traders','1','WHEAT',40,2000.4,49009.8)")
+        Dim f As New SaudaPur
+        f.Show()
+        f.Button2.PerformClick()
+        Assert.Equal("2000.4", Query("select ReceiveQty from SaudaPurTemp where SaudaNo=1").Rows(0)(0).ToString)
+        Dim d As New DashPurSauda
+        d.Show()
+        d.Button1.PerformClick()
+        Assert.Equal("2000.4 49009.8", String.Join(" ", Query("select BrokerageAmt,PurchaseAmt from SaudaPurTemp where SaudaNo=1").Rows(0).ItemArray))
+        d.Close()
+        f.bro.Text = "Ram Traders" : f.Button1.PerformClick()
+        Dim b = Application.OpenForms.OfType(Of DashBoardSelect)().Last()
+        Assert.Equal("2000.4 49009.8", String.Join(" ", Query("select BrokerageAmt,PurchaseAmt from SaudaPurTemp where SaudaNo=1").Rows(0).ItemArray))
+        b.Close()
+        f.Close()
+        Assert.Empty(Messages.Where(Function(m) m.StartsWith("Error")))
+    End Sub
+
     ''' <summary>Shyam's two valid sale saudas; sauda 1 has despatches in two invoice tables, one with a fractional quantity.</summary>
     Private Sub TwoSaleSaudas()
         Execute("insert into SaudaSaleMaster values(1,'01-04-2025','" & Today() & "','30-04-2025','Shyam Stores','Shyam Stores',1,'Valid',1,'')")
