@@ -74,6 +74,17 @@ Public Class StockBagMillStockRegTests
     End Sub
 
     <Fact>
+    Public Sub PurchaseDatedInAnotherFormKeepsTheLaterMovementsInTheRegister()
+        Execute("insert into CommoLocation values('WHEAT','GODOWN',1000,'" & Day(0) & "')")
+        Execute("insert into PurchaseItemPost values('" & d0.AddDays(1).ToString("yyyy-MM-dd") & "','WHEAT','GODOWN',400)")
+        Execute("insert into ShortageMaster values(1,'" & Day(3) & "','GODOWN')")
+        Execute("insert into ShortageItem values(1,'WHEAT',5)")
+        f.StockAll.PerformClick()
+        Assert.Equal(1395.0, CDbl(Query("select CloQty from StockGODOWN_WHEATTemp where SDate='" & Day(3) & "'").Rows(0)(0)))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub RegisterWithoutSiteOpeningIsRefused()
         f.cnam.Text = "WHEAT"
         f.StockItemBased.PerformClick()
