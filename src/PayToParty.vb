@@ -1303,8 +1303,8 @@ Public Class PayToParty
             Dim PrintAreaHeight, PrintAreaWidth As Integer
 
             With PrintDocument1.DefaultPageSettings  'set the default page settings
-                PrintAreaHeight = 0 / 1 'high
-                PrintAreaWidth = 0 'wid
+                PrintAreaHeight = e.PageSettings.PrintableArea.Height 'high
+                PrintAreaWidth = e.PageSettings.PrintableArea.Width 'wid
                 leftmargin = 0
                 topmargin = 0
             End With
@@ -1317,6 +1317,7 @@ Public Class PayToParty
             e.Graphics.MeasureString(Mid(TextToPrint, g + 1), drawFont, New SizeF(CSng(PrintAreaWidth), CSng(PrintAreaHeight)), strFormat, charsFitted, linesFilled)
             e.Graphics.DrawString(TextToPrint.Substring(g, charsFitted), drawFont, System.Drawing.Brushes.Black, printableArea, strFormat)
             drawFont.Dispose()
+            strFormat.Dispose()
 
             g += charsFitted
             If g < TextToPrint.Length Then
