@@ -328,6 +328,10 @@ Public Class BankDepositAttaPartyGST
                 lna.Text = toBan.Text + "-C/A, " + toAcno.Text
             Else
                 MsgBox("A/C Type Not Given.")
+                lna.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
             ' The balance shown is computed as of dDat at this moment. Changing the date or the
             ' amount later does not refresh it.
@@ -580,6 +584,7 @@ Public Class BankDepositAttaPartyGST
             r = cmd.ExecuteNonQuery
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
 
         End Try
@@ -852,12 +857,12 @@ Public Class BankDepositAttaPartyGST
     End Sub
 
     ''' <summary>
-    ''' Runs the shared st, so callers set st first, as showDepre_Click does.
+    ''' Runs the query it is given, as showDepre_Click does with st.
     ''' </summary>
     Sub showGrid(ByVal ss As String)
         Try
 
-            adp = New OleDb.OleDbDataAdapter(st, cn)
+            adp = New OleDb.OleDbDataAdapter(ss, cn)
             Dim ds As New DataSet
             dg1.DataSource = ds
             r = adp.Fill(ds, "cha")

@@ -3,6 +3,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.IO
 Imports System.Reflection
 Imports System.Text
+Imports System.Globalization
 ''' <summary>
 ''' Sale sauda screen. Button1 rebuilds the shared SaudaSalTemp table twice, once for today's deals
 ''' (dg1) and once for all deals (dg2).
@@ -30,10 +31,11 @@ Public Class DashSaleSauda
 #Disable Warning IDE1006 ' Naming Styles
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
 #Enable Warning IDE1006 ' Naming Styles
+        Dim XcelApp As Excel.Application = Nothing
         Try
             ''//////////////////  Export DATA GRIDE VIEW TO EXCEL  ////////////////////////////////
             Dim missing As Object = System.Reflection.Missing.Value
-            Dim XcelApp As New Excel.Application
+            XcelApp = New Excel.Application
             Dim Workbook As Excel.Workbook = XcelApp.Workbooks.Add(missing)
             Dim worksheet = CType(Workbook.Sheets("sheet1"), Excel.Worksheet)
             For i = 0 To dg1.ColumnCount - 1
@@ -41,7 +43,7 @@ Public Class DashSaleSauda
             Next
 
             ' Stops at RowCount - 2 so the grid's blank new-row line is not exported. A cell whose
-            ' Value is Nothing throws, and the empty Catch ends the export with no message.
+            ' Value is Nothing throws, and the Catch ends the export with the error message.
             For j = 0 To dg1.RowCount - 2
                 For i = 0 To dg1.ColumnCount - 1
                     ' Headers containing "dat" or "code" get a leading apostrophe so Excel keeps
@@ -59,19 +61,27 @@ Public Class DashSaleSauda
 
             Next
             worksheet.Cells.EntireColumn.AutoFit()
-            ' Only dg1 is exported. The relative name "report.xls" is resolved by Excel, and the
-            ' same name is passed when reopening it.
-            worksheet.SaveAs("report.xls")
+            ' Only dg1 is exported. "report.xls" is resolved to a full path in the current working
+            ' directory, and the same full path is passed when reopening it.
+            Dim reportPath As String = Path.GetFullPath("report.xls")
+            worksheet.SaveAs(reportPath)
             Workbook.Close()
             XcelApp.Quit()
             releaseObject(XcelApp)
+            XcelApp = Nothing
             releaseObject(Workbook)
             releaseObject(worksheet)
             MsgBox("You can find the file report.xls")
-            Process.Start("excel.Exe", "report.xls")
+            Process.Start("excel.Exe", """" & reportPath & """")
             ''//////////////////////////////////////////////////////
 
         Catch ex As Exception
+            If XcelApp IsNot Nothing Then
+                XcelApp.DisplayAlerts = False
+                XcelApp.Quit()
+                releaseObject(XcelApp)
+            End If
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -206,7 +216,7 @@ Public Class DashSaleSauda
                     ItemRate = CType(ds1.Tables("cha").Rows(0).Item(7).ToString, Double)
 
 
-                    st = "INSERT INTO SaudaSalTemp(SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(?,?,?,?,?,?," & BroPerQtl & ",?,?," & SaudaBag & "," & CDRate & ",?)"
+                    st = "INSERT INTO SaudaSalTemp(SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(?,?,?,?,?,?," & BroPerQtl.ToString(CultureInfo.InvariantCulture) & ",?,?," & SaudaBag.ToString(CultureInfo.InvariantCulture) & "," & CDRate.ToString(CultureInfo.InvariantCulture) & ",?)"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", SaudaNo)
                     cmd.Parameters.AddWithValue("?", SaudaDate)
@@ -228,7 +238,7 @@ Public Class DashSaleSauda
                     dsDepo = New DataSet
                     Dim r2 As Integer = adp.Fill(dsDepo, "cha")
 
-                    Dim a1, a2 As Int64
+                    Dim a1 As Int64, a2 As Double
                     Dim BrokerageAmt As Double
                     mm = 0 : bb = 0
                     SaleAmt = 0
@@ -291,7 +301,7 @@ Public Class DashSaleSauda
 
                     ' DueBag is contract bags minus despatched bags, e.g. 100 - 60 = 40.00. It
                     ' goes negative if more bags were despatched than the contract.
-                    st = "update SaudaSalTemp set BrokerageAmt=" & BrokerageAmt & ",DespatchBag=" & mm & ", DueBag=" & Format(SaudaBag - mm, "0.00") & ", SaleAmt=" & SaleAmt & ", AmtAfterCD=" & SaleAmtAfterCD & "  where  SaudaNo=? and Commodity=?"
+                    st = "update SaudaSalTemp set BrokerageAmt=" & BrokerageAmt.ToString(CultureInfo.InvariantCulture) & ",DespatchBag=" & mm.ToString(CultureInfo.InvariantCulture) & ", DueBag=" & (SaudaBag - mm).ToString("0.00", CultureInfo.InvariantCulture) & ", SaleAmt=" & SaleAmt.ToString(CultureInfo.InvariantCulture) & ", AmtAfterCD=" & SaleAmtAfterCD.ToString(CultureInfo.InvariantCulture) & "  where  SaudaNo=? and Commodity=?"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", SaudaNo)
                     cmd.Parameters.AddWithValue("?", Commodity)
@@ -317,7 +327,7 @@ Public Class DashSaleSauda
                     Dim Amtdue As Double
                     ' Negative when more has been received than is due after discount.
                     Amtdue = SaleAmtAfterCD - RecNo
-                    st = "update SaudaSalTemp set AmtReceive=" & RecNo & ", AmtDue=" & Amtdue & "  where  SaudaNo=? and Commodity=?"
+                    st = "update SaudaSalTemp set AmtReceive=" & RecNo.ToString(CultureInfo.InvariantCulture) & ", AmtDue=" & Amtdue.ToString(CultureInfo.InvariantCulture) & "  where  SaudaNo=? and Commodity=?"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", SaudaNo)
                     cmd.Parameters.AddWithValue("?", Commodity)

@@ -109,7 +109,7 @@ Partial Public Class DrawExp
                 MsgBox(ex.ToString)
             End Try
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
     End Sub
 
@@ -194,6 +194,7 @@ Partial Public Class DrawExp
             r = cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
         End Try
     End Sub
@@ -202,17 +203,20 @@ Partial Public Class DrawExp
         Try
             st = "select * from Ledger  order by 2"
             ' Clicking either list refills both with every ledger except those in Stock-in-Trade,
-            ' ordered by name.
+            ' ordered by name; a list already narrowed by the journal option or the deposits title
+            ' is left as it is.
             st = "select * from Ledger where gName not in('Stock-in-Trade') order by Lname"
+            Dim keepPay As Boolean = rd22.Checked
+            Dim keepLna As Boolean = (Me.Text = "Advance & Security Deposits")
 
             adp = New OleDbDataAdapter(st, cn)
             ds1 = New DataSet
             r = adp.Fill(ds1, "cha")
-            lna.Items.Clear()
-            payTo.Items.Clear()
+            If Not keepLna Then lna.Items.Clear()
+            If Not keepPay Then payTo.Items.Clear()
             For i = 0 To r - 1
-                lna.Items.Add(ds1.Tables("cha").Rows(i)(1).ToString)
-                payTo.Items.Add(ds1.Tables("cha").Rows(i)(1).ToString)
+                If Not keepLna Then lna.Items.Add(ds1.Tables("cha").Rows(i)(1).ToString)
+                If Not keepPay Then payTo.Items.Add(ds1.Tables("cha").Rows(i)(1).ToString)
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -249,8 +253,7 @@ Partial Public Class DrawExp
             MsgBox("Bnak Data Not Valid.")
         Else
             idno.Text = (ds.Tables("cha").Rows(0)(0)).ToString
-            ' Column 2 holds the account type; any value other than OD or C/A only shows a
-            ' message, yet the balance is still worked out from whatever payTo holds.
+            ' Column 2 holds the account type; any other value clears the ledger and balance.
             If ds.Tables("cha").Rows(0)(2).ToString = "OD" Then
                 rd1.Checked = True
                 ' The built text becomes the ledger name passed to calBalance, so a bank ledger
@@ -261,6 +264,10 @@ Partial Public Class DrawExp
                 payTo.Text = toBan.Text + "-C/A, " + toAcno.Text
             Else
                 MsgBox("A/C Type Not Given.")
+                payTo.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
             calBalance(payTo.Text)
         End If

@@ -196,6 +196,8 @@ Partial Public Class DrawExp
 
         Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Add(misval)
         Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet = CType(xlWorkBook.Sheets("sheet1"), Microsoft.Office.Interop.Excel.Worksheet)
+        Dim reportPath As String = System.IO.Path.GetFullPath("report.xls")
+        Try
         Dim i As Integer
         For i = 0 To dg1.ColumnCount - 1
             ' Column header text
@@ -214,15 +216,17 @@ Partial Public Class DrawExp
             Next
         Next
 
-        xlWorkSheet.SaveAs("report.xls")
-        xlWorkBook.Close()
+        xlWorkSheet.SaveAs(reportPath)
+        Finally
+        xlWorkBook.Close(False)
         xlApp.Quit()
 
         releaseObject(xlApp)
         releaseObject(xlWorkBook)
         releaseObject(xlWorkSheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        Process.Start("excel.Exe", "report.xls")
+        Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
 
@@ -482,8 +486,8 @@ Partial Public Class DrawExp
             With PrintDocument1.DefaultPageSettings
                 Dim xLeft As Integer = 0
                 Dim yTop As Integer = 0
-                Dim Width As Integer = 0
-                Dim Height As Integer = 0
+                Dim Width As Integer = e.PageSettings.PrintableArea.Width
+                Dim Height As Integer = e.PageSettings.PrintableArea.Height
                 Dim yBottom As Integer = CInt(Height / 1)
                 Dim t_lineCount As Integer
                 Dim t_textHeight As Integer
@@ -498,7 +502,8 @@ Partial Public Class DrawExp
                 ' Substring(b).
                 e.Graphics.MeasureString(Mid(TextToPrint, b + 1), printFont, New SizeF(Width, Height), drawFormat, t_lineCount, t_textHeight)
 
-                e.Graphics.DrawString(TextToPrint.Substring(b, t_lineCount), New Font("Courier New", 8, FontStyle.Bold), Brushes.Black, drawRectangle, drawFormat)
+                e.Graphics.DrawString(TextToPrint.Substring(b, t_lineCount), printFont, Brushes.Black, drawRectangle, drawFormat)
+                drawFormat.Dispose()
                 b = b + t_lineCount
 
                 If b < TextToPrint.Length Then
@@ -510,6 +515,7 @@ Partial Public Class DrawExp
                     b = 0
                 End If
             End With
+            printFont.Dispose()
 
 
         Catch ex As Exception

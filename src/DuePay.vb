@@ -251,16 +251,24 @@ Public Class DuePay
                     os = d31.Tables("cha").Rows(0).Item(9).ToString
                 End If
 
-                ' With no entries in the period, the summary uses the stored ob and os alone: os
-                ' 50000 and ob 20000 leave 30000 pending.
+                ' With no entries in the period, the summary uses the stored ob and os plus the
+                ' entries before the start date: os 50000 and ob 20000 leave 30000 pending.
                 If rr = 0 Then
+                    st = "SELECT * from L" & lid & " where cdate(vDate)< cdate(?)"
+                    adp = New OleDbDataAdapter(st, cn)
+                    adp.SelectCommand.Parameters.AddWithValue("?", dp1.Text)
+                    r = adp.Fill(ds3, "INV")
+                    For j As Integer = 0 To r - 1
+                        ob = ob + Val(ds3.Tables("INV").Rows(j).Item(5).ToString)
+                        os = os + Val(ds3.Tables("INV").Rows(j).Item(6).ToString)
+                    Next
                     If debtors Then oc = ob : ob = os : os = oc
                     st = "insert into DueRecePrint values('','','" & SqlText(pname) & "'," & os & "," & ob & "," & os - ob & ",'','','','')"
                     cmd = New OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 Else
                     ds3 = New DataSet
-                    st = "SELECT * from L" & lid & " where cdate(vDate)<= cdate('" & dp2.Text & "')"
+                    st = "SELECT * from L" & lid & " where cdate(vDate)< cdate('" & dp1.Text & "')"
                     adp = New OleDbDataAdapter(st, cn)
                     r = adp.Fill(ds3, "INV")
                     op = 0 : cr = 0
@@ -269,8 +277,8 @@ Public Class DuePay
                         op = op + Val(ds3.Tables("INV").Rows(j).Item(5).ToString)
                         cr = cr + Val(ds3.Tables("INV").Rows(j).Item(6).ToString)
                     Next
-                    ' oc covers every entry up to the end date, including the period itself, plus
-                    ' the stored ledger amounts. Debits of 70000 plus ob 5000, against credits of
+                    ' oc covers every entry before the start date, plus the stored ledger
+                    ' amounts. Debits of 70000 plus ob 5000, against credits of
                     ' 60000 plus os 0, give oc = 15000, written as 'Cr' in OpenDebit.
                     op = op + ob : cr = cr + os
                     'Update Opening Bal CB St
@@ -294,14 +302,15 @@ Public Class DuePay
                             od = d7.Tables("cha").Rows(0).Item(7).ToString
                             ob = d7.Tables("cha").Rows(0).Item(8).ToString
                             os = d7.Tables("cha").Rows(0).Item(9).ToString
-                            ' When ob and os are both non-zero, no branch builds an update, so the
-                            ' opening written from oc above is not replaced.
+                            ' These branches set only the open date, and when ob and os are both
+                            ' non-zero no branch builds an update, so the opening written from oc
+                            ' above is not replaced.
                             If ob = 0 And os <> 0 Then
-                                st = "update LedgerPrint set OpenDate='" & od & "',OpenDrCr='Dr',OpenDebit=0,OpenCredit=" & os
+                                st = "update LedgerPrint set OpenDate='" & od & "'"
                             ElseIf os = 0 And ob <> 0 Then
-                                st = "update LedgerPrint set OpenDate='" & od & "',OpenDrCr='Cr',OpenDebit=" & ob & ",OpenCredit=0"
+                                st = "update LedgerPrint set OpenDate='" & od & "'"
                             ElseIf os = 0 And ob = 0 Then
-                                st = "update LedgerPrint set OpenDate='" & od & "',OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                                st = "update LedgerPrint set OpenDate='" & od & "'"
                             End If
                             cmd = New OleDbCommand(st, cn)
                             cmd.ExecuteNonQuery()
@@ -410,15 +419,22 @@ Public Class DuePay
             st = "select Lname from Ledger where Lname='" & SqlText(rBuy.Text) & "' and gName='Sundry Creditors' order by 1"
         End If
 
-        ' This refreshes DueRecePrint but not dg1, so the sheet gets whatever the last summary
-        ' load left in the grid.
+        ' This refreshes DueRecePrint and reloads dg1 from it, so the sheet gets the summary for
+        ' the current period and filter.
         dueFuncSumm(st)
+        st = "select Buyer, NetAmt as BillAmt_With_PrevBal, RecAmt, PendingAmt   from DueRecePrint order by Buyer,Invoice"
+        adp = New OleDbDataAdapter(st, cn)
+        dsDepo = New DataSet
+        adp.Fill(dsDepo, "cha")
+        dg1.DataSource = dsDepo
+        dg1.DataMember = "cha"
+        Dim oExcel As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
 
             Dim oSheet(3) As Microsoft.Office.Interop.Excel.Worksheet
 
             Dim missing As Object = System.Reflection.Missing.Value
-            Dim oExcel As New Microsoft.Office.Interop.Excel.Application
+            oExcel = New Microsoft.Office.Interop.Excel.Application
             Dim oBooks As Microsoft.Office.Interop.Excel.Workbook
             Dim oSheet0 As Microsoft.Office.Interop.Excel.Worksheet
             Dim I, j As Integer
@@ -450,15 +466,19 @@ Public Class DuePay
             oSheet0.Cells.EntireColumn.AutoFit()
             oSheet0.SaveAs(fileName)
             oBooks.Close()
-            oExcel.Quit()
-            releaseObject(oExcel)
             releaseObject(oBooks)
             releaseObject(oSheet0)
             MsgBox("You can find the file " & fileName)
-            System.Diagnostics.Process.Start("excel.Exe", fileName)
+            System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
+            ' Excel is quit also when the export fails, so no hidden Excel stays running.
+            If oExcel IsNot Nothing Then
+                oExcel.DisplayAlerts = False
+                oExcel.Quit()
+                releaseObject(oExcel)
+            End If
         End Try
 
     End Sub
@@ -474,7 +494,13 @@ Public Class DuePay
         End If
         Dim xlBook As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Add()
         Dim xlSheet As New Microsoft.Office.Interop.Excel.Worksheet()
-        No = InputBox("enter no of sheet=")
+        If Not Integer.TryParse(InputBox("enter no of sheet="), No) Then
+            xlBook.Close(False)
+            xlApp.Quit()
+            releaseObject(xlBook)
+            releaseObject(xlApp)
+            Exit Sub
+        End If
         xlSheet = xlApp.Worksheets.Add(Count:=No)
 
         For I = 1 To No
@@ -486,12 +512,12 @@ Public Class DuePay
             xlSheet.Cells(1, 2).Value = "EmpName"
             xlSheet.Cells(1, 3).Value = "HireDate"
             xlSheet.Cells(1, 4).Value = "VacNo"
-            xlSheet.Cells(1, 4).Value = "VacName"
-            xlSheet.Cells(1, 5).Value = "VacDaysNo"
-            xlSheet.Cells(1, 6).Value = "BalanceDate"
-            xlSheet.Cells(1, 7).Value = "DueDate"
-            xlSheet.Cells(1, 8).Value = "Bal"
-            xlSheet.Cells(1, 9).Value = "ToDate"
+            xlSheet.Cells(1, 5).Value = "VacName"
+            xlSheet.Cells(1, 6).Value = "VacDaysNo"
+            xlSheet.Cells(1, 7).Value = "BalanceDate"
+            xlSheet.Cells(1, 8).Value = "DueDate"
+            xlSheet.Cells(1, 9).Value = "Bal"
+            xlSheet.Cells(1, 10).Value = "ToDate"
             Dim k, j As Integer
             For k = 0 To 2
                 For j = 0 To 3
@@ -513,6 +539,7 @@ Public Class DuePay
     ''' Party_n sheet holding that creditor's ledger for the period.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        Dim oXL As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             st = "select Lname from Ledger where gName='Sundry Creditors' order by 1"
@@ -527,7 +554,7 @@ Public Class DuePay
                 Exit Sub
             End If
             Dim row1 As Integer = rc + 1
-            Dim oXL As New Microsoft.Office.Interop.Excel.Application
+            oXL = New Microsoft.Office.Interop.Excel.Application
             If oXL Is Nothing Then
                 MessageBox.Show("Excel is not properly installed!!")
                 Exit Sub
@@ -652,14 +679,17 @@ Public Class DuePay
             Dim fileName As String = Application.StartupPath & "\" & dp2.Text & "-Payable.xls"
             oWB.SaveAs(fileName, Microsoft.Office.Interop.Excel.XlFileFormat.xlWorkbookNormal, , , , , Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange)
             oWB.Close(True)
-            oXL.Quit()
             releaseObject(oWB)
-            releaseObject(oXL)
-            System.Diagnostics.Process.Start("excel.Exe", fileName)
+            System.Diagnostics.Process.Start("excel.Exe", """" & fileName & """")
 
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
+            If oXL IsNot Nothing Then
+                oXL.DisplayAlerts = False
+                oXL.Quit()
+                releaseObject(oXL)
+            End If
             Me.Cursor = Cursors.Default
         End Try
 
@@ -698,8 +728,7 @@ Public Class DuePay
                 os = d31.Tables("cha").Rows(0).Item(9).ToString
             End If
             ds3 = New DataSet
-            ' The opening here counts only entries before the start date, whereas dueFuncSumm
-            ' counts entries up to the end date.
+            ' The opening here counts only entries before the start date, as dueFuncSumm does.
             st = "SELECT * from L" & lid & " where cdate(vDate)< cdate('" & dp1.Text & "')"
             adp = New OleDbDataAdapter(st, cn)
             rc = adp.Fill(ds3, "INV")

@@ -141,7 +141,7 @@ Public Class PayToParty
             End Try
 
         Catch ex As Exception
-
+            MsgBox(ex.ToString)
         End Try
 
     End Sub
@@ -224,7 +224,7 @@ Public Class PayToParty
             r = cmd.ExecuteNonQuery()
 
         Catch ex As Exception
-            MsgBox(ex.ToString) 'wrong entry
+            Throw 'wrong entry
         Finally
         End Try
     End Sub
@@ -232,15 +232,16 @@ Public Class PayToParty
     Public Sub payTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles payTo.Click, lna.Click 'show all item names
 
         Try
+            Dim keepPay As Boolean = rd22.Checked 'the bank mode keeps payTo's bank ledgers
             st = "select * from Ledger  order by 2"
             adp = New OleDbDataAdapter(st, cn)
             ds1 = New DataSet
             r = adp.Fill(ds1, "cha")
             lna.Items.Clear()
-            payTo.Items.Clear()
+            If Not keepPay Then payTo.Items.Clear()
             For j = 0 To r - 1
                 lna.Items.Add(ds1.Tables("cha").Rows(j).Item(1).ToString)
-                payTo.Items.Add(ds1.Tables("cha").Rows(j).Item(1).ToString)
+                If Not keepPay Then payTo.Items.Add(ds1.Tables("cha").Rows(j).Item(1).ToString)
             Next
         Catch ex As Exception
             MsgBox(ex.ToString)
@@ -284,6 +285,10 @@ Public Class PayToParty
                 payTo.Text = toBan.Text + "-C/A, " + toAcno.Text
             Else
                 MsgBox("A/C Type Not Given.")
+                payTo.Text = ""
+                toBal.Text = ""
+                bal.Text = ""
+                Exit Sub
             End If
             calBalance(payTo.Text) 'set ledbalance
         End If
@@ -422,9 +427,9 @@ Public Class PayToParty
         Else
 
             If ds.Tables("cha").Rows(0).Item(2).ToString = "OD" Then
-                rd11.Checked = True
+                rd1.Checked = True
             ElseIf ds.Tables("cha").Rows(0).Item(2).ToString = "C/A" Then
-                rd22.Checked = True
+                rd2.Checked = True
             Else
                 MsgBox("A/C Type Not Given.")
             End If
@@ -528,7 +533,7 @@ Public Class PayToParty
                 End Try
             End If
 
-            If rd22.Checked Then 'paying through banking account
+            If rd22.Checked Or rd33.Checked Then 'paying through banking account, or on credit
                 i = LedgerId(lna.Text)
                 st = "insert into L" & i & " values(?,'" & dDat.Text & "','" & "Cr" & "','" & SqlStr(payTo.Text) & "','Payment Journal',?,0,'" & SqlStr(rema.Text) & "')"
                 cmd = New OleDbCommand(st, cn)
@@ -844,7 +849,7 @@ Public Class PayToParty
     Public Sub showGrid(ByVal ss As String)
         Try   'SHOW THE ITEMS
 
-            adp = New OleDbDataAdapter(st, cn)
+            adp = New OleDbDataAdapter(ss, cn)
             Dim ds As DataSet = New DataSet
             dg1.DataSource = ds
             r = adp.Fill(ds, "cha")
@@ -1063,29 +1068,34 @@ Public Class PayToParty
     Private Sub exp_excel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exp_excel.Click
 
         Dim exap As New Microsoft.Office.Interop.Excel.Application
-        Dim appbook As Microsoft.Office.Interop.Excel.Workbook
+        Dim appbook As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim missing As Object = System.Reflection.Missing.Value
-        appbook = exap.Workbooks.Add(missing)
-        Dim appsheet As Microsoft.Office.Interop.Excel.Worksheet
-        appsheet = appbook.Sheets("sheet1")
-        Dim i As Integer
-        Dim j As Integer
-        For i = 0 To Me.dg1.ColumnCount - 1
-            appsheet.Cells(1, i + 1) = Me.dg1.Columns(i).HeaderText
-        Next
-        For i = 0 To Me.dg1.RowCount - 2
-            For j = 0 To Me.dg1.ColumnCount - 1
-                appsheet.Cells(i + 2, j + 1) = Me.dg1(j, i).Value.ToString()
+        Dim appsheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
+        Dim reportPath As String = IO.Path.GetFullPath("report.xls")
+        exap.DisplayAlerts = False
+        Try
+            appbook = exap.Workbooks.Add(missing)
+            appsheet = appbook.Sheets("sheet1")
+            Dim i As Integer
+            Dim j As Integer
+            For i = 0 To Me.dg1.ColumnCount - 1
+                appsheet.Cells(1, i + 1) = Me.dg1.Columns(i).HeaderText
             Next
-        Next
-        appsheet.SaveAs("report.xls")
-        appbook.Close()
-        exap.Quit()
-        releaseObject(exap)
-        releaseObject(appbook)
-        releaseObject(appsheet)
+            For i = 0 To Me.dg1.RowCount - 2
+                For j = 0 To Me.dg1.ColumnCount - 1
+                    appsheet.Cells(i + 2, j + 1) = Me.dg1(j, i).Value.ToString()
+                Next
+            Next
+            appsheet.SaveAs(reportPath)
+        Finally
+            If appbook IsNot Nothing Then appbook.Close(False)
+            exap.Quit()
+            releaseObject(exap)
+            releaseObject(appbook)
+            releaseObject(appsheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
     Public Sub fun(ByVal n As Integer)
@@ -1200,6 +1210,8 @@ Public Class PayToParty
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            cn.Close()
         End Try
     End Sub
     Public Sub PrintHeader()  'Print the Letter head details
@@ -1291,8 +1303,8 @@ Public Class PayToParty
             Dim PrintAreaHeight, PrintAreaWidth As Integer
 
             With PrintDocument1.DefaultPageSettings  'set the default page settings
-                PrintAreaHeight = 0 / 1 'high
-                PrintAreaWidth = 0 'wid
+                PrintAreaHeight = e.PageSettings.PrintableArea.Height 'high
+                PrintAreaWidth = e.PageSettings.PrintableArea.Width 'wid
                 leftmargin = 0
                 topmargin = 0
             End With
@@ -1303,7 +1315,9 @@ Public Class PayToParty
             Dim linesFilled As Integer
             Dim charsFitted As Integer
             e.Graphics.MeasureString(Mid(TextToPrint, g + 1), drawFont, New SizeF(CSng(PrintAreaWidth), CSng(PrintAreaHeight)), strFormat, charsFitted, linesFilled)
-            e.Graphics.DrawString(TextToPrint.Substring(g, charsFitted), New System.Drawing.Font("Courier New", 8, FontStyle.Bold), System.Drawing.Brushes.Black, printableArea, strFormat)
+            e.Graphics.DrawString(TextToPrint.Substring(g, charsFitted), drawFont, System.Drawing.Brushes.Black, printableArea, strFormat)
+            drawFont.Dispose()
+            strFormat.Dispose()
 
             g += charsFitted
             If g < TextToPrint.Length Then

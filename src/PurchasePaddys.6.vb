@@ -267,9 +267,8 @@ Partial Public Class PurchasePaddys
 
                 Try
                     ' When the ledger's own OpenDate is on or after dp1, its stored opening
-                    ' replaces the computed one. When both stored amounts are nonzero, no branch
-                    ' sets st, so the earlier opening update runs again and the computed opening
-                    ' stays.
+                    ' replaces the computed one. When both stored amounts are nonzero, their
+                    ' difference is the opening.
                     st = "select * from Ledger where LName=? and cdate('" & dp1.Text & "')<=cdate(OpenDate) "
                     adp = New OleDbDataAdapter(st, cn)
                     adp.SelectCommand.Parameters.AddWithValue("?", lname)
@@ -287,6 +286,10 @@ Partial Public Class PurchasePaddys
                             st = "update LedgerPrint set OpenDate='" & opDate & "',OpenDrCr='Cr',OpenDebit=" & OpenAmt & ",OpenCredit=0"
                         ElseIf oop = 0 And OpenAmt = 0 Then
                             st = "update LedgerPrint set OpenDate='" & opDate & "',OpenDrCr='',OpenDebit=0,OpenCredit=0"
+                        ElseIf OpenAmt - oop > 0 Then
+                            st = "update LedgerPrint set OpenDate='" & opDate & "',OpenDrCr='Cr',OpenDebit=" & (OpenAmt - oop) & ",OpenCredit=0"
+                        Else
+                            st = "update LedgerPrint set OpenDate='" & opDate & "',OpenDrCr='Dr',OpenDebit=0,OpenCredit=" & Math.Abs(OpenAmt - oop)
                         End If
                         cmd = New OleDbCommand(st, cn)
                         cmd.ExecuteNonQuery()
@@ -363,8 +366,13 @@ finloop:
 
     Private Sub kless_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kless.Leave, pQty.Click
         ' Net quantity is gross weight minus kless percent of it. For example, 1000 with 2 gives
-        ' 980.00. A blank or non-numeric trwt or kless raises an exception here.
-        pQty.Text = Format(CDbl(trwt.Text) - ((CDbl(trwt.Text) * CDbl(kless.Text)) / 100), "0.00")
+        ' 980.00. If trwt or kless is blank or non-numeric, the exception is swallowed and pQty
+        ' keeps its old text.
+        Try
+            pQty.Text = Format(CDbl(trwt.Text) - ((CDbl(trwt.Text) * CDbl(kless.Text)) / 100), "0.00")
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Private Sub kless_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kless.TextChanged

@@ -36,6 +36,7 @@ Module RiceMemo
             r = cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Throw
         Finally
             cn.Close()
         End Try
@@ -180,19 +181,19 @@ Module RiceMemo
     ''' </summary>
     Sub PrintMemoPage(ByVal e As PrintPageEventArgs, ByVal text As String, ByRef m As Integer)
         Try
-            Dim lnFont As New Font("Courier New", 8, FontStyle.Bold)
-            Dim drect As New Rectangle(0, 0, e.MarginBounds.Width, e.MarginBounds.Height)
-            Dim sf As New StringFormat(StringFormatFlags.LineLimit)
-            Dim NextChar, linesFilled As Integer
-            e.Graphics.MeasureString(Mid(text, m + 1), lnFont, New SizeF(drect.Width, drect.Height), sf, NextChar, linesFilled)
-            e.Graphics.DrawString(text.Substring(m, NextChar), lnFont, Brushes.Black, drect, sf)
-            m = m + NextChar
-            If m < text.Length Then
-                e.HasMorePages = True
-            Else
-                e.HasMorePages = False
-                m = 0
-            End If
+            Using lnFont As New Font("Courier New", 8, FontStyle.Bold), sf As New StringFormat(StringFormatFlags.LineLimit)
+                Dim drect As New Rectangle(0, 0, e.MarginBounds.Width, e.MarginBounds.Height)
+                Dim NextChar, linesFilled As Integer
+                e.Graphics.MeasureString(Mid(text, m + 1), lnFont, New SizeF(drect.Width, drect.Height), sf, NextChar, linesFilled)
+                e.Graphics.DrawString(text.Substring(m, NextChar), lnFont, Brushes.Black, drect, sf)
+                m = m + NextChar
+                If m < text.Length Then
+                    e.HasMorePages = True
+                Else
+                    e.HasMorePages = False
+                    m = 0
+                End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
@@ -292,7 +293,9 @@ Module RiceMemo
                 cmd.Parameters.AddWithValue("?", Ctl(f, "crem").Text)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                MsgBox(Ctl(f, "comm").Text & " Ledger entry not saved." & Environment.NewLine & ex.Message)
+                show("select  * from " & itemTable & " where Challan=" & CDbl(Ctl(f, "cNo").Text))
+                Exit Sub
             End Try
             MsgBox(" Successfully Saved Data.")
             show("select  * from " & itemTable & " where Challan=" & CDbl(Ctl(f, "cNo").Text))
@@ -596,6 +599,7 @@ Module RiceMemo
     Sub MemoBank(ByVal f As Form)
         Ctl(f, "lna").Text = ""
         Ctl(f, "PanelBnk").Visible = True
+        Ctl(f, "PanelBnk").Enabled = True
         Ctl(f, "cBuy").Text = "Direct Purchase"
     End Sub
 

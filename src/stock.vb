@@ -83,12 +83,15 @@ Public Class stock
 
         'Start Excel and get Application object
         Dim oExcel As New Excel.Application
-        Dim oBook As Excel.Workbook
+        Dim oBook As Excel.Workbook = Nothing
+        Dim oSheet As Excel.Worksheet = Nothing
+        Dim savedPath As String = System.IO.Path.GetFullPath("report.xls")
+        oExcel.DisplayAlerts = False
+        Try
 
         'Get a new workbook
         oBook = oExcel.Workbooks.Add(misValue)
         'Add table headers going cell by cell
-        Dim oSheet As Excel.Worksheet
         'Get a reference to first sheet
         oSheet = oBook.Sheets.Item("sheet1")
 
@@ -103,17 +106,19 @@ Public Class stock
             Next
         Next
         'Save the Workbook and quit Excel
-        oSheet.SaveAs("report.xls")
+        oSheet.SaveAs(savedPath)
 
+        Finally
         'Now save, close and clean up.'
-        oBook.Close()
+        If oBook IsNot Nothing Then oBook.Close(False)
         oExcel.Quit()
 
         releaseObject(oExcel)
         releaseObject(oBook)
         releaseObject(oSheet)
+        End Try
         MsgBox("You can find the file report.xls")
-        System.Diagnostics.Process.Start("excel.Exe", "report.xls")
+        System.Diagnostics.Process.Start("excel.Exe", """" & savedPath & """")
 
     End Sub
 
@@ -253,6 +258,8 @@ Public Class stock
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            cn.Close()
         End Try
         perrepo.Enabled = False
     End Sub
@@ -312,6 +319,7 @@ Public Class stock
         Try
             Dim dss As New DataSet
             Try
+                If chh = "Milling" Then Exit Sub
                 If cn.State = ConnectionState.Closed Then cn.Open()
 
                 Try
@@ -363,31 +371,26 @@ Public Class stock
             Dim dd, de As String
             For c As Integer = 1 To th - 1
                 dd = da.AddDays(c).ToString.Substring(0, 10)
-                If p < r Then
-                    de = dss.Tables("cha").Rows(p).Item(0).ToString
-                    dat = dss.Tables("cha").Rows(p).Item(2).ToString
-                    deliQty = dss.Tables("cha").Rows(p).Item(3).ToString
-                Else
-                    de = dd
-                    dat = 0
-                    deliQty = 0
-                End If
 
                 RS(c).sdat = dd
                 RS(c).open = RS(c - 1).clos
 
-                If dd = de Then
-                    RS(c).rece = dat
-                    RS(c).tota = RS(c).open + RS(c).rece
-                    RS(c).deli = deliQty
-                    RS(c).clos = RS(c).tota - RS(c).deli
+                ' Every row dated on or before the day is passed, and those of the day are added.
+                RS(c).rece = 0
+                RS(c).deli = 0
+                Do While p < r
+                    de = dss.Tables("cha").Rows(p).Item(0).ToString
+                    If CDate(de).Date > da.AddDays(c).Date Then Exit Do
+                    If CDate(de).Date = da.AddDays(c).Date Then
+                        dat = dss.Tables("cha").Rows(p).Item(2).ToString
+                        deliQty = dss.Tables("cha").Rows(p).Item(3).ToString
+                        RS(c).rece = RS(c).rece + CDbl(dat)
+                        RS(c).deli = RS(c).deli + CDbl(deliQty)
+                    End If
                     p = p + 1
-                Else
-                    RS(c).rece = 0
-                    RS(c).tota = RS(c).open + RS(c).rece
-                    RS(c).deli = 0
-                    RS(c).clos = RS(c).tota - RS(c).deli
-                End If
+                Loop
+                RS(c).tota = RS(c).open + RS(c).rece
+                RS(c).clos = RS(c).tota - RS(c).deli
 
             Next
 
@@ -400,6 +403,7 @@ Public Class stock
                     cmd = New OleDb.OleDbCommand(st, cn)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    MsgBox(RS(e).sdat & " * " & chh & "*" & ex.ToString)
                 End Try
             Next
 
@@ -609,6 +613,7 @@ lp1:
             startDat = ds1.Tables("cha").Rows(0).Item(3).ToString
         Else
             MsgBox("Opening Data Not Present.")
+            cn.Close()
             Exit Sub
         End If
 
@@ -982,7 +987,6 @@ lp1:
     Public Sub stockCommNew(ByVal chh As String)
         Dim RS() As commNew
         Dim dat As String
-        Dim bag, qty, Rat, issBag, issQty, issRat, issAmt As String
         Dim da, db As Date
         Dim th As Integer
 
@@ -1069,35 +1073,12 @@ lp1:
                 RS(0).cloRat = RS(0).cloAmt / RS(0).cloQty
             End If
 
+            ' Every row dated on or before the day is passed, and those of the day are added.
             p = 1
             Dim dd, de As String
 
             For c As Integer = 1 To th - 1
                 dd = da.AddDays(c).ToString.Substring(0, 10)
-
-                If p < r Then
-                    de = dss.Tables("cha").Rows(p).Item(0).ToString
-
-                    dat = dss.Tables("cha").Rows(p).Item(5).ToString
-                    bag = dss.Tables("cha").Rows(p).Item(6).ToString
-                    qty = dss.Tables("cha").Rows(p).Item(7).ToString
-                    Rat = dss.Tables("cha").Rows(p).Item(8).ToString
-                    issBag = dss.Tables("cha").Rows(p).Item(9).ToString
-                    issQty = dss.Tables("cha").Rows(p).Item(10).ToString
-                    issRat = dss.Tables("cha").Rows(p).Item(11).ToString
-                    issAmt = dss.Tables("cha").Rows(p).Item(12).ToString
-
-                Else
-                    de = dd
-                    dat = 0
-                    bag = 0
-                    qty = 0
-                    Rat = 0
-                    issBag = 0
-                    issQty = 0
-                    issRat = 0
-                    issAmt = 0
-                End If
 
                 RS(c).sdat = dd
                 RS(c).opeBag = RS(c - 1).cloBag
@@ -1105,42 +1086,28 @@ lp1:
                 RS(c).opeRat = RS(c - 1).cloRat
                 RS(c).opeAmt = RS(c - 1).cloAmt
 
-                If dd = de Then
-                    RS(c).purBag = dat
-                    RS(c).purQty = bag
-                    RS(c).purRat = qty
-                    RS(c).purAmt = Rat
-                    RS(c).issBag = issBag
-                    RS(c).issQty = issQty
-                    RS(c).issRat = issRat
-                    RS(c).issAmt = issAmt
-                    RS(c).cloBag = RS(c).opeBag + RS(c).purBag - RS(c).issBag
-                    RS(c).cloQty = RS(c).opeQty + RS(c).purQty - RS(c).issQty
-                    RS(c).cloAmt = RS(c).opeAmt + RS(c).purAmt - RS(c).issAmt
-                    If RS(c).cloQty = 0 Then
-                        RS(c).cloRat = 0
-                    Else
-                        RS(c).cloRat = RS(c).cloAmt / RS(c).cloQty
+                Do While p < r
+                    de = dss.Tables("cha").Rows(p).Item(0).ToString
+                    If CDate(de).Date > da.AddDays(c).Date Then Exit Do
+                    If CDate(de).Date = da.AddDays(c).Date Then
+                        RS(c).purBag = RS(c).purBag + CDbl(dss.Tables("cha").Rows(p).Item(5).ToString)
+                        RS(c).purQty = RS(c).purQty + CDbl(dss.Tables("cha").Rows(p).Item(6).ToString)
+                        RS(c).purRat = RS(c).purRat + CDbl(dss.Tables("cha").Rows(p).Item(7).ToString)
+                        RS(c).purAmt = RS(c).purAmt + CDbl(dss.Tables("cha").Rows(p).Item(8).ToString)
+                        RS(c).issBag = RS(c).issBag + CDbl(dss.Tables("cha").Rows(p).Item(9).ToString)
+                        RS(c).issQty = RS(c).issQty + CDbl(dss.Tables("cha").Rows(p).Item(10).ToString)
+                        RS(c).issRat = RS(c).issRat + CDbl(dss.Tables("cha").Rows(p).Item(11).ToString)
+                        RS(c).issAmt = RS(c).issAmt + CDbl(dss.Tables("cha").Rows(p).Item(12).ToString)
                     End If
                     p = p + 1
+                Loop
+                RS(c).cloBag = RS(c).opeBag + RS(c).purBag - RS(c).issBag
+                RS(c).cloQty = RS(c).opeQty + RS(c).purQty - RS(c).issQty
+                RS(c).cloAmt = RS(c).opeAmt + RS(c).purAmt - RS(c).issAmt
+                If RS(c).cloQty = 0 Then
+                    RS(c).cloRat = 0
                 Else
-                    RS(c).purBag = 0
-                    RS(c).purQty = 0
-                    RS(c).purRat = 0
-                    RS(c).purAmt = 0
-                    RS(c).issBag = 0
-                    RS(c).issQty = 0
-                    RS(c).issRat = 0
-                    RS(c).issAmt = 0
-                    RS(c).cloBag = RS(c).opeBag + RS(c).purBag - RS(c).issBag
-                    RS(c).cloQty = RS(c).opeQty + RS(c).purQty - RS(c).issQty
-                    RS(c).cloAmt = RS(c).opeAmt + RS(c).purAmt - RS(c).issAmt
-
-                    If RS(c).cloQty = 0 Then
-                        RS(c).cloRat = 0
-                    Else
-                        RS(c).cloRat = RS(c).cloAmt / RS(c).cloQty
-                    End If
+                    RS(c).cloRat = RS(c).cloAmt / RS(c).cloQty
                 End If
 
             Next

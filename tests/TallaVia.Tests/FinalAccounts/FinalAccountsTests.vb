@@ -149,6 +149,18 @@ Public Class FinalAccountsTests
     End Sub
 
     <Fact>
+    Public Sub PLClosingStockIsTheLastDaysClosingAtTheAverageRate()
+        Execute("insert into Commo values('PADDY_A',10,100,'01-04-2025',0)")
+        Execute("create table stockPADDY_ATemp(SDate text,Opening number,Production number,Total number,Delivered number,Closing number,Remark Text,Period Text)")
+        Execute("insert into stockPADDY_ATemp values('01-04-2025',100,0,100,0,100,'',''),('02-04-2025',100,50,150,30,120,'','')")
+        Execute("insert into PaddyItem(Receipt_NO,UnderPaddy,Rate) values(1,'PADDY_A',20),(2,'PADDY_A',30)")
+        Dim f = OpenPL()
+        Assert.Equal("3000", f.eCloseSto.Text)
+        f.Close()
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub PLListsAddRemoveAndPickRowsFromTheirGrids()
         Dim f = OpenPL()
         f.costAc.Text = "Diesel" : f.costAmt.Text = "250"
@@ -247,6 +259,17 @@ Public Class FinalAccountsTests
     End Sub
 
     <Fact>
+    Public Sub DenaPaunaListsAPartyThatHasOnlyItsOpening()
+        Ledger(2, "Ram Traders", "Sundry Debtors")
+        Execute("update Ledger set OpenDebit=250 where LName='Ram Traders'")
+        Dim f = OpenBS()
+        Click(f.DenaPauna)
+        Assert.Equal("Ram Traders", f.dg1.Rows(0).Cells(2).Value)
+        Assert.Equal(250.0, CDbl(f.dg1.Rows(0).Cells(3).Value))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub BalanceSheetListsAreSavedResetFromTheSavedSheetAndRemoved()
         Ledger(2, "Bank Loan", "Loan", {"10-05-2025", "Bank", 0, 4000})
         Ledger(3, "Owner", "Capital Account", {"10-05-2025", "Cash", 0, 9000})
@@ -296,7 +319,7 @@ Public Class FinalAccountsTests
         f.dg1.Rows(0).Cells(3).Selected = True
         f.dgSum.PerformClick()
         Dim s = Application.OpenForms.OfType(Of Sum_Display)().Single()
-        Assert.Contains("Total:(2) = 1100", s.t1.Text)
+        Assert.Contains("Total:(2) = 1,100.00", s.t1.Text)
         s.Close()
         File.Delete("report.xls")
         f.exp_excel.PerformClick()

@@ -39,6 +39,19 @@ Public Class WheatReturnPayTests
     End Sub
 
     <Fact>
+    Public Sub LossLeftBeforeTheQuantityIsWorkedOutOnceTheQuantityIsThere()
+        Dim f As New PurchasePaddysRetu
+        f.Show()
+        f.cqt.Text = ""
+        f.lpq.Text = "0.5"
+        LeaveBox(f.lpq)
+        f.cqt.Text = "120"
+        LeaveBox(f.lpq)
+        Assert.Equal("60.00", f.lessq.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub PurchaseRegisterListsTheBillsOfThePeriod()
         Dim f As New PurchaseRegist
         f.Show()
@@ -95,6 +108,19 @@ Public Class WheatReturnPayTests
     End Sub
 
     <Fact>
+    Public Sub DeletedPaymentTakesItsPostingsAndBillLinkWithIt()
+        loadTables()
+        Dim f = Pay("100000")
+        f.dele.PerformClick()
+        f.Close()
+        Assert.Equal({" Successfully Saved.", "Successfully Deleted."}, Messages.ToArray)
+        Assert.Equal(0L, Scalar("select count(*) from WheatMasterPay"))
+        Assert.Equal(0L, Scalar("select count(*) from Voucher where VNo=3"))
+        Assert.Equal(0L, Scalar("select count(*) from L" & LedgerId("Cash")))
+        Assert.Equal(1L, Scalar("select count(*) from L2"))
+    End Sub
+
+    <Fact>
     Public Sub BillsPayableShowBillWiseDuesSummaryAndClosingBalances()
         Pay("100000").Close()
         Messages.Clear()
@@ -120,5 +146,18 @@ Public Class WheatReturnPayTests
         f.Close()
         Assert.Equal("Save Sundry Creditors=2", Messages.Last)
         Assert.Contains("Shyam Agro", IO.File.ReadAllText(book))
+    End Sub
+
+    <Fact>
+    Public Sub BillsPayableSummaryCountsTheBillsBeforeThePeriod()
+        Pay("100000").Close()
+        Dim f As New DuePay
+        f.Show()
+        f.dp1.Value = New Date(2026, 2, 15)
+        f.dp2.Value = New Date(2026, 2, 28)
+        f.Button1.PerformClick()
+        Dim summ = OpenReport()
+        f.Close()
+        Assert.Equal({"Ram Traders|150000", "Shyam Agro|104000"}, summ.Rows.Cast(Of DataRow).Select(Function(x) x("Buyer").ToString & "|" & x("PendingAmt").ToString).ToArray)
     End Sub
 End Class
