@@ -16,13 +16,13 @@ INSERT INTO Ledger VALUES(8, 'Cash', 'Cash-in-hand', 'Assets', '', 'Cash', '', '
 INSERT INTO LGroup VALUES('Cash-in-hand', 'Assets');
 CREATE TABLE L8(vNo number primary key, vDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text);
 
--- Bank and cash forms (issue 3)
+-- Bank and cash forms
 CREATE TABLE BankMaster(IdNo number primary key, Lname Text, AType Text, BName Text, Branch Text, AcNo Text);
 CREATE TABLE BankItem(IdNo number, VNo number, ChequeNo Text, BankName Text, ChequeDate Text);
 CREATE TABLE SaleMasterATTARece(Invoice number, Buyer Text, ReceDate Text, ReceAmt number, Ledger Text, VNo number, Remark Text);
 CREATE TABLE SaleMasterATTAReceGST(Invoice number, Buyer Text, ReceDate Text, ReceAmt number, Ledger Text, VNo number, Remark Text);
 
--- Masters and registers (issue 4)
+-- Masters and registers
 -- Commo / CommoBag: 0 Commodity, 1 Rate, 2 OpeningQty, 3 OpeningDate (the start date), 4 OpeningBag.
 -- Each commodity's register stock<Commodity>(SDate, Opening, Production, Delivered, Closing) and
 -- its stock<Commodity>Temp are made by SetOpening / SetOpeningBag.
@@ -38,7 +38,7 @@ CREATE TABLE WorkerSales(IdNo number primary key, JoinDate Text, Mobile Text, WN
 -- DueRecePrint: the bills receivable/payable print table (DueRece, DuePay), 10 columns as DuePay inserts them.
 CREATE TABLE DueRecePrint(Invoice Text, InvDate Text, Buyer Text, NetAmt number, RecAmt number, PendingAmt number, DueDate Text, OverDays Text, Period Text, Note Text);
 
--- Ledgers and books (issue 6)
+-- Ledgers and books
 -- Opening balances carried from the previous year (DuePay writes them, LedgerEntry.Button12 reads 0-2).
 CREATE TABLE LedgerBalance(Lname Text, OpenDebit number, OpenCredit number, gName Text);
 -- Shared with other parts (the lead de-duplicates): the bank accounts (BankBook), the salary
@@ -48,7 +48,7 @@ CREATE TABLE BonusSalaryItem(vNo number, VDate Text, forMonth Text, PayFor Text,
 CREATE TABLE SalePrint(Challan number, Challan_Date Text, Buyer Text, BankDetails Text, Vehicle Text, Remark Text, vNo number, TotBags number, TotQty number, Note Text, Ledger Text, OtherCharge Text, OtherChargeAmt number, TotAmt number, LessTotal number, GSTTotal number, NetAmount number, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number, Commodity Text, Bags number, KgPerBag number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
 CREATE TABLE WheatMaster(BILL_NO number primary key, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, Bag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
 
--- Final accounts (issue 7)
+-- Final accounts
 -- BSdisplay's hand lists (ledger, amount) and the saved balance sheet: BSpint's 84 columns are
 -- 42 (head, amount) pairs; reset_Click reads 1 capital, 2-9 loans, 11 sundry creditors, 12-23
 -- liabilities, 62-69 security deposits, 71 GST, 73 closing, 75 sundry debtors, 76-83 banks.
@@ -72,8 +72,8 @@ CREATE TABLE PaddyMaster(Receipt_NO number primary key, Receipt_Dat Text, Seller
 CREATE TABLE PurchaseRiceMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
 CREATE TABLE PurchaseRiceItem(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
 
--- Payments, receipts, expenses and salaries (issue 8)
--- BankMaster and BankItem are shared with the bank forms (issue 3); SalePrint with the sale parts.
+-- Payments, receipts, expenses and salaries
+-- BankMaster and BankItem are shared with the bank forms; SalePrint with the sale parts.
 CREATE TABLE FualItem(VNo number, FualItem Text, Quantity Text, UsedFor Text);
 CREATE TABLE LoanInterestItem(VNo number, VDate Text, LoanLedger Text, Amount number);
 CREATE TABLE DepreItem(VNo number, AssetName Text, CurrValue number, DepreValue number, ValueAfter number, Notes Text);
@@ -83,9 +83,9 @@ CREATE TABLE DepositsMaster(AssetName Text, AssetNo Text, vNo number, Amount num
 CREATE TABLE Mill_Owner(VNo number, VDate Text, DrCr Text, Lname Text, vType Text, Debit number, Credit number, Remark Text, Category Text);
 CREATE TABLE ExpMonthTemp(Ledger Text, JAN number default 0, FEB number default 0, MAR number default 0, APRIL number default 0, MAY number default 0, JUNE number default 0, JULY number default 0, AUG number default 0, SEPT number default 0, OCT number default 0, NOV number default 0, DEC number default 0, TOTAL number default 0);
 
--- Daily sheets and sauda (issue 9)
+-- Daily sheets and sauda
 -- Daily sheets (DailySheetCash, DailySheetBank): the cash/bank sale memo. SaleMaster/SaleItem as
--- issue 7 defines them (shared; the lead de-duplicates). Bag: 14 values (TranNo, date, type, bags,
+-- the final accounts define them above. Bag: 14 values (TranNo, date, type, bags,
 -- vNo, buyer, remark, bag or commodity, brand, ledger, lock, rate, amount, note), as BagHandle and
 -- the daily sheets insert them.
 CREATE TABLE Bag(TranNo number primary key, TranDate Text, TranType Text, Bags number, VNo number, Buyer Text, Remark Text, BagName Text, BrandName Text, Ledger Text, Lock Text, Rate number, Amount number, Note Text);
@@ -102,8 +102,8 @@ CREATE TABLE SaudaSaleTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, Va
 CREATE TABLE SaudaSalTemp(SaudaNo number, SaudaDate Text, DespatchDate Text, ValidityDate Text, Buyer Text, Broker Text, BroPerQtl number, Commodity Text, SaudaRate number, SaudaBag number, CDRate number, Status Text, DespatchBag number, DueBag number, BrokerageAmt number, SaleAmt number, AmtAfterCD number, AmtReceive number, AmtDue number);
 CREATE TABLE WheatMasterPay(BILL_NO number, Supplier Text, PayDate Text, PayAmt number, PayThrough Text, VNo number, Remark Text);
 
--- Wheat purchases (issue 10)
--- WheatMaster (31 values, PurchasePaddys.saveMaster) is under issue 6; WheatPrint is its print
+-- Wheat purchases
+-- WheatMaster (31 values, PurchasePaddys.saveMaster) is under the ledgers and books; WheatPrint is its print
 -- copy (select *). A return (PurchasePaddysRetu.saveMaster, 27 values) has WheatMaster's first 27.
 CREATE TABLE WheatPrint(BILL_NO number, BILL_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, Bag number, SaudaNo Text, LessAmt number, Baksis number, InvoiceNo Text, InvoiceDate Text, Commodity Text, NetAmt number);
 CREATE TABLE WheatMasterRetu(Return_NO number primary key, Return_Dat Text, Supplier Text, Address Text, Vehicle Text, Remark Text, SupplierGST Text, Qty number, RatePerKg number, Amount number, VNo number, Unloading number, Freight number, Commission number, Note1 Text, Note2 Text, OtherCharge Text, OtherChargeAmt number, TruckWt number, KLess number, AdvanceAmt number, JuteBag number, PPBag number, TotalBag number, SaudaNo Text, LessAmt number, Baksis number);
@@ -117,7 +117,7 @@ CREATE TABLE WheatLedgerPrint(vDate Text, Supplier Text, Address Text, Remark Te
 -- Purchase contracts (sauda) that a bill's supplier runs: 0 SaudaNo, 6 Rate.
 CREATE TABLE SaudaPurchase(SaudaNo number, SaudaDate Text, ValidityDate Text, Party Text, Broker Text, Commodity Text, Rate number, Qty number, Status Text);
 
--- Rice and bag purchases, mill work (issue 11)
+-- Rice and bag purchases, mill work
 CREATE TABLE PurchaseRiceMasterRetu(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
 CREATE TABLE PurchaseRiceItemRetu(Challan number, Commodity Text, Bags number, Kg number, Qty number, Rate number, Amount number, GSTRate number, LessRate number, GSTAmt number, LessAmt number, NetAmt number, BrandName Text);
 CREATE TABLE PurchaseBagMaster(Challan number primary key, Challan_Date Text, Buyer Text, BuyerAddress Text, Vehicle Text, Remarks Text, vNo number, OtherChargeAmt number, NetAmount number, OtherCharge Text, Ledger Text, InvoiceDetails Text, OtherCharge2 Text, OtherChargeAmt2 number, OtherCharge3 Text, OtherChargeAmt3 number);
@@ -128,7 +128,7 @@ CREATE TABLE MillWorkPrint(Challan number, Challan_Date Text, Buyer Text, BuyerA
 CREATE TABLE MillWorkBng(WorkName Text primary key, Rate number);
 -- shared with other parts (defined here until their sections have them)
 
--- Stock, bags and milling (issue 12)
+-- Stock, bags and milling
 -- stock<Commodity> (SDate, Opening, Production, Delivered, Closing) and its 8-column Temp stay the
 -- live registers (SetOpening, the purchase, sale, bag and mill forms); the register that
 -- stock/stockBag "Create Stock Data" rebuild from the transactions is StockNew<Commodity> (13
@@ -159,7 +159,7 @@ CREATE TABLE Issue_Item(Issue_Id number, Commodity Text, Qty number);
 CREATE TABLE ShortageMaster(Id number primary key, tDate Text, FromSite Text);
 CREATE TABLE ShortageItem(Id number, Commodity Text, Qty number);
 
--- Sales without GST (issue 13)
+-- Sales without GST
 -- Every SaleMaster* has the same columns in the same order: the bill prints copy mm.* of several
 -- of them into one SalePrint* table (SaleRegist mixes ATTA, ATTAGST and ATTAGSTBoS). NetAmt is the
 -- masters' (the bill-of-supply items keep the GST and net that Update Bran writes); the dues reports
@@ -174,14 +174,14 @@ CREATE TABLE SaleMasterATTAComp(Invoice number primary key, Invoice_Date Text, B
 CREATE TABLE SaleItemATTAComp(Invoice number, Commodity Text, HSN Text, KgBag Text, Bags number, Qty number, Rate number, Amount number, BatchNo Text);
 CREATE TABLE SalePrintATTA(Invoice number, Invoice_Date Text, Buyer Text, Address Text, State Text, StateCode Text, GSTNo Text, Vehicle Text, VNo number, Ledger Text, TransMode Text, SupplyDate Text, SupplyPlace Text, ShipTo Text, PayMode Text, BankName Text, AcNo Text, FreightRec number, Discount number, TaxableAmt number, CGSTRate number, CGSTAmt number, SGSTRate number, SGSTAmt number, TotalTax number, AmtAfterTax number, RoundOff number, NetAmt number, SaudaNo number, Note1 Text, Note2 Text, Oil number, FFA number, OilPrem number, OilRebate number, FFARebate number, NetAmount number, Remark Text, Commodity Text, HSN Text, KgBag Text, Bags number, Qty number, Rate number, Amount number, BatchNo Text);
 
--- GST sales (issue 14)
+-- GST sales
 CREATE TABLE SaleMasterATTAGST(Invoice number primary key, Invoice_Date Text, Buyer Text, Address Text, State Text, StateCode Text, GSTNo Text, Vehicle Text, VNo number, Ledger Text, TransMode Text, SupplyDate Text, SupplyPlace Text, ShipTo Text, PayMode Text, BankName Text, AcNo Text, FreightRec number, Discount number, TaxableAmt number, CGSTRate number, CGSTAmt number, SGSTRate number, SGSTAmt number, TotalTax number, AmtAfterTax number, RoundOff number, NetAmt number, SaudaNo number, Note1 Text, Note2 Text, Oil number, FFA number, OilPrem number, OilRebate number, FFARebate number, NetAmount number, Remark Text);
 CREATE TABLE SaleItemATTAGST(Invoice number, Commodity Text, HSN Text, KgBag Text, Bags number, Qty number, Rate number, Amount number, BatchNo Text);
 CREATE TABLE SaleMasterATTAGSTBoS(Invoice number primary key, Invoice_Date Text, Buyer Text, Address Text, State Text, StateCode Text, GSTNo Text, Vehicle Text, VNo number, Ledger Text, TransMode Text, SupplyDate Text, SupplyPlace Text, ShipTo Text, PayMode Text, BankName Text, AcNo Text, FreightRec number, Discount number, TaxableAmt number, CGSTRate number, CGSTAmt number, SGSTRate number, SGSTAmt number, TotalTax number, AmtAfterTax number, RoundOff number, NetAmt number, SaudaNo number, Note1 Text, Note2 Text, Oil number, FFA number, OilPrem number, OilRebate number, FFARebate number, NetAmount number, Remark Text);
 CREATE TABLE SaleItemATTAGSTBoS(Invoice number, Commodity Text, HSN Text, KgBag Text, Bags number, Qty number, Rate number, Amount number, BatchNo Text, GSTRate number, CGSTAmt number, NetAmt number);
 CREATE TABLE SalePrintATTAGST(Invoice number, Invoice_Date Text, Buyer Text, Address Text, State Text, StateCode Text, GSTNo Text, Vehicle Text, VNo number, Ledger Text, TransMode Text, SupplyDate Text, SupplyPlace Text, ShipTo Text, PayMode Text, BankName Text, AcNo Text, FreightRec number, Discount number, TaxableAmt number, CGSTRate number, CGSTAmt number, SGSTRate number, SGSTAmt number, TotalTax number, AmtAfterTax number, RoundOff number, NetAmt number, SaudaNo number, Note1 Text, Note2 Text, Oil number, FFA number, OilPrem number, OilRebate number, FFARebate number, NetAmount number, Remark Text, Commodity Text, HSN Text, KgBag Text, Bags number, Qty number, Rate number, Amount number, BatchNo Text);
 
--- Sale returns and receipts (issue 15)
+-- Sale returns and receipts
 -- Sale returns (SaleOthersAttaRetu, SaleOthersAttaRetuGST): the sale masters' 38 columns with
 -- ReturnNo and Return_Date first (SaleBook saves and reads them by the same positions; the forms'
 -- reports copy them by position into SalePrintATTA, and with their items into SalePrintATTARetu).
