@@ -939,7 +939,7 @@ Public Class SaleBook
         FillList("bNam", "select LName from Ledger order by ucase(LName)")
     End Sub
 
-    '----- Buyer, bags, prints (as SaleOthersAttaGST.3.vb does them) -----
+    '----- Buyer, bags, prints (as SaleOthersAttaGST.BillPrints.vb does them) -----
 
     Public Sub bNam_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         If C("bNam").Text <> "Direct Sale" Then C("lna").Text = C("bNam").Text
