@@ -18,7 +18,7 @@ Imports System.Data.OleDb
 ''' stock&lt;Commodity&gt;; a return form sets VoucherType and ReturnPosting for the other way round.
 ''' A form then joins the shared handlers it has no method for: JoinRecord (new, save, items,
 ''' browse, delete, finalize, lists: every sale form), JoinCalc (the amount and bank handlers that
-''' SaleOthersAttaGSTBoS.3.vb has), JoinForm (new/close/export), JoinNew (new and refresh, also
+''' SaleOthersAttaGSTBoS.Amounts.vb has), JoinForm (new/close/export), JoinNew (new and refresh, also
 ''' after a form's own handlers), JoinPrints (bill prints), or one event with Join.
 ''' </summary>
 Public Class SaleBook
@@ -118,7 +118,7 @@ Public Class SaleBook
         Join("totType", "Click", AddressOf totType_Click)
     End Sub
 
-    ''' <summary>The amount, bank and bran handlers (as SaleOthersAttaGSTBoS.3.vb has them).</summary>
+    ''' <summary>The amount, bank and bran handlers (as SaleOthersAttaGSTBoS.Amounts.vb has them).</summary>
     Public Sub JoinCalc()
         Join("sqt", "TextChanged", AddressOf qt_TextChanged)
         Join("foil", "TextChanged", AddressOf foil_TextChanged)
@@ -744,7 +744,7 @@ Public Class SaleBook
         Return "select ii.*," & DateName & ",Buyer,Vehicle,SaudaNo from " & ItemTable & " ii," & MasterTable & " mm where mm." & KeyName & "=ii." & KeyName & " and cdate(" & DateName & ") between cdate('" & C("dp1").Text & "') and cdate('" & C("dp2").Text & "')" & cond & " order by ii." & KeyName
     End Function
 
-    '----- Amounts (the formulas of SaleOthersAttaGSTBoS.3.vb) -----
+    '----- Amounts (the formulas of SaleOthersAttaGSTBoS.Amounts.vb) -----
 
     Public Sub qt_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         C("brQ").Text = Val(C("sqt").Text) / 10
