@@ -1,4 +1,0 @@
-Partial Class SaleOthers
-    Inherits System.Windows.Forms.Form
-
-End Class
