@@ -1,4 +1,0 @@
-Partial Class SaudaPur
-    Inherits System.Windows.Forms.Form
-
-End Class
