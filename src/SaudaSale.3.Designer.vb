@@ -1,4 +1,0 @@
-Partial Class SaudaSale
-    Inherits System.Windows.Forms.Form
-
-End Class
