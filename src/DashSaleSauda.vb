@@ -3,7 +3,6 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.IO
 Imports System.Reflection
 Imports System.Text
-Imports System.Globalization
 ''' <summary>
 ''' Sale sauda screen. Button1 rebuilds the shared SaudaSalTemp table twice, once for today's deals
 ''' (dg1) and once for all deals (dg2).
@@ -216,7 +215,7 @@ Public Class DashSaleSauda
                     ItemRate = CType(ds1.Tables("cha").Rows(0).Item(7).ToString, Double)
 
 
-                    st = "INSERT INTO SaudaSalTemp(SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(?,?,?,?,?,?," & BroPerQtl.ToString(CultureInfo.InvariantCulture) & ",?,?," & SaudaBag.ToString(CultureInfo.InvariantCulture) & "," & CDRate.ToString(CultureInfo.InvariantCulture) & ",?)"
+                    st = "INSERT INTO SaudaSalTemp(SaudaNo, SaudaDate, DespatchDate, ValidityDate, Buyer, Broker, BroPerQtl, Commodity, SaudaRate, SaudaBag, CDRate, Status) VALUES(?,?,?,?,?,?," & BroPerQtl.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",?,?," & SaudaBag.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & CDRate.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",?)"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", SaudaNo)
                     cmd.Parameters.AddWithValue("?", SaudaDate)
@@ -301,7 +300,7 @@ Public Class DashSaleSauda
 
                     ' DueBag is contract bags minus despatched bags, e.g. 100 - 60 = 40.00. It
                     ' goes negative if more bags were despatched than the contract.
-                    st = "update SaudaSalTemp set BrokerageAmt=" & BrokerageAmt.ToString(CultureInfo.InvariantCulture) & ",DespatchBag=" & mm.ToString(CultureInfo.InvariantCulture) & ", DueBag=" & (SaudaBag - mm).ToString("0.00", CultureInfo.InvariantCulture) & ", SaleAmt=" & SaleAmt.ToString(CultureInfo.InvariantCulture) & ", AmtAfterCD=" & SaleAmtAfterCD.ToString(CultureInfo.InvariantCulture) & "  where  SaudaNo=? and Commodity=?"
+                    st = "update SaudaSalTemp set BrokerageAmt=" & BrokerageAmt.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",DespatchBag=" & mm.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", DueBag=" & (SaudaBag - mm).ToString("0.00", System.Globalization.CultureInfo.InvariantCulture) & ", SaleAmt=" & SaleAmt.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", AmtAfterCD=" & SaleAmtAfterCD.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where  SaudaNo=? and Commodity=?"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", SaudaNo)
                     cmd.Parameters.AddWithValue("?", Commodity)
@@ -327,7 +326,7 @@ Public Class DashSaleSauda
                     Dim Amtdue As Double
                     ' Negative when more has been received than is due after discount.
                     Amtdue = SaleAmtAfterCD - RecNo
-                    st = "update SaudaSalTemp set AmtReceive=" & RecNo.ToString(CultureInfo.InvariantCulture) & ", AmtDue=" & Amtdue.ToString(CultureInfo.InvariantCulture) & "  where  SaudaNo=? and Commodity=?"
+                    st = "update SaudaSalTemp set AmtReceive=" & RecNo.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", AmtDue=" & Amtdue.ToString(System.Globalization.CultureInfo.InvariantCulture) & "  where  SaudaNo=? and Commodity=?"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", SaudaNo)
                     cmd.Parameters.AddWithValue("?", Commodity)
