@@ -205,7 +205,7 @@ Partial Public Class CommonExp
     ''' Appends the words for n to w, for n from 1 to 99. Ten and the round tens use t alone. 11 to
     ''' 19 use teen. Other values join a tens word and a unit word, so 45 gives " Fourty  Five".
     ''' </summary>
-    Sub fun(ByVal n As Integer)
+    Sub TwoDigitsInWords(ByVal n As Integer)
         If n > 10 And n < 20 Then
             w &= teen(n Mod 10)
         ElseIf n > 0 And n < 10 Then
@@ -224,32 +224,32 @@ Partial Public Class CommonExp
     ''' Appends Indian-grouped words for n to w. For example, 1234567 gives Twelve Lac, Thirty Four
     ''' Thousand, Five Hundred, Sixty Seven.
     ''' </summary>
-    Sub nct(ByVal n As Integer)
+    Sub NumberInWords(ByVal n As Integer)
         ' Each branch takes the leading group with Int of a floating division and keeps the
         ' remainder for the smaller groups. No branch takes values of 1,000,000,000 or more.
         If n > 9999999 And n < 1000000000 Then
-            fun(Int(n / 10000000))
+            TwoDigitsInWords(Int(n / 10000000))
             w &= " Crore "
             n = n Mod 10000000
         End If
         If n > 99999 And n < 10000000 Then
-            fun(Int(n / 100000))
+            TwoDigitsInWords(Int(n / 100000))
             w &= " Lac "
             n = n Mod 100000
         End If
         If n > 999 And n < 100000 Then
-            fun(Int(n / 1000))
+            TwoDigitsInWords(Int(n / 1000))
             w &= " Thousand "
             n = n Mod 1000
         End If
         If n > 99 And n < 1000 Then
-            fun(Int(n / 100))
+            TwoDigitsInWords(Int(n / 100))
             w &= " Hundred "
             n = n Mod 100
         End If
         ' Zero adds nothing, so an amount of 0 yields empty words.
         If n <> 0 Then
-            fun(n)
+            TwoDigitsInWords(n)
         End If
     End Sub
 
@@ -258,7 +258,7 @@ Partial Public Class CommonExp
     ''' </summary>
     Private Sub PayPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PayPrint.Click
 
-        ' Index 0 of each word table stays unset. fun never uses u(0) or teen(0).
+        ' Index 0 of each word table stays unset. TwoDigitsInWords never uses u(0) or teen(0).
         u(1) = " One"
         u(2) = " Two"
         u(3) = " Three"
@@ -317,7 +317,7 @@ Partial Public Class CommonExp
             w = ""
             ' Int(Val(...)) drops the fraction, so 1250.75 is worded as One Thousand Two Hundred
             ' Fifty.
-            nct(Int(Val(amt)))
+            NumberInWords(Int(Val(amt)))
             res = w
             ' The columns are reused: DrCr holds the ledger name, Lname the address and vType the
             ' amount in words.

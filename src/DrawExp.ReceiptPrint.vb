@@ -235,7 +235,7 @@ Partial Public Class DrawExp
     ''' Ten". 45 gives t(4) &amp; " " &amp; u(5). Int(n / 10) truncates the Double quotient, so 45 /
     ''' 10 = 4.5 becomes 4.
     ''' </summary>
-    Sub fun(ByVal n As Integer)
+    Sub TwoDigitsInWords(ByVal n As Integer)
         If n > 10 And n < 20 Then
             w = w & teen(n Mod 10)
         ElseIf n > 0 And n < 10 Then
@@ -249,37 +249,37 @@ Partial Public Class DrawExp
 
     ''' <summary>
     ''' Splits n into Indian groups: crore, lac, thousand, hundred, then the rest. Each band's upper
-    ''' bound is 100 times its divisor, so every quotient handed to fun lies between 1 and 99. For
-    ''' example, 12345678 gives fun(1) Crore, fun(23) Lac, fun(45) Thousand, fun(6) Hundred and
-    ''' fun(78). Appends to w, so w must be cleared before each call.
+    ''' bound is 100 times its divisor, so every quotient handed to TwoDigitsInWords lies between 1 and 99. For
+    ''' example, 12345678 gives TwoDigitsInWords(1) Crore, TwoDigitsInWords(23) Lac, TwoDigitsInWords(45) Thousand, TwoDigitsInWords(6) Hundred and
+    ''' TwoDigitsInWords(78). Appends to w, so w must be cleared before each call.
     ''' </summary>
-    Sub nct(ByVal n As Integer)
+    Sub NumberInWords(ByVal n As Integer)
         If n > 9999999 And n < 1000000000 Then
-            fun(Int(n / 10000000))
+            TwoDigitsInWords(Int(n / 10000000))
             w = w & " Crore "
             n = n Mod 10000000
         End If
 
         If n > 99999 And n < 10000000 Then
-            fun(Int(n / 100000))
+            TwoDigitsInWords(Int(n / 100000))
             w = w & " Lac "
             n = n Mod 100000
         End If
 
         If n > 999 And n < 100000 Then
-            fun(Int(n / 1000))
+            TwoDigitsInWords(Int(n / 1000))
             w = w & " Thousand "
             n = n Mod 1000
         End If
 
         If n > 99 And n < 1000 Then
-            fun(Int(n / 100))
+            TwoDigitsInWords(Int(n / 100))
             w = w & " Hundred "
             n = n Mod 100
         End If
 
         If n <> 0 Then
-            fun(n)
+            TwoDigitsInWords(n)
         End If
 
     End Sub
@@ -342,7 +342,7 @@ Partial Public Class DrawExp
             w = ""
             ' Val reads the leading number and Int drops the fraction, so 1250.75 is spelled as
             ' whole rupees 1250. An empty amount gives 0, and w stays empty.
-            nct(Int(Val(Amt)))
+            NumberInWords(Int(Val(Amt)))
             st1 = w
             ' Fields are stored off their column names: ledger name goes in DrCr, address in
             ' Lname, the amount in words in vType and the amount in Debit. PrintHeader reads them

@@ -27,7 +27,7 @@ Module Module1
 
     Public smonth(12) As String
 
-    ' The amount in words: nct writes a number into w from the word lists u, teen and t.
+    ' The amount in words: NumberInWords writes a number into w from the word lists u, teen and t.
     Public w As String
     Public u(9) As String
     Public teen(9) As String
@@ -59,9 +59,9 @@ Module Module1
     End Sub
 
     ''' <summary>
-    ''' Appends the words for 1 to 99 to w. nct never passes 0 or more than 99.
+    ''' Appends the words for 1 to 99 to w. NumberInWords never passes 0 or more than 99.
     ''' </summary>
-    Sub fun(ByVal n As Int32)
+    Sub TwoDigitsInWords(ByVal n As Int32)
         If (n > 10 And n < 20) Then
             w = w + teen(n Mod 10)
         ElseIf (n > 0 And n < 10) Then
@@ -76,34 +76,34 @@ Module Module1
 
     ''' <summary>
     ''' Writes n into w in Indian grouping: crore (10,000,000), lac (100,000), thousand, hundred,
-    ''' then the last two digits. Each group passed to fun lies in 1 to 99, and groups that are zero
-    ''' add no word. Example: 1234567 gives fun(12) Lac, fun(34) Thousand, fun(5) Hundred, fun(67).
+    ''' then the last two digits. Each group passed to TwoDigitsInWords lies in 1 to 99, and groups that are zero
+    ''' add no word. Example: 1234567 gives TwoDigitsInWords(12) Lac, TwoDigitsInWords(34) Thousand, TwoDigitsInWords(5) Hundred, TwoDigitsInWords(67).
     ''' </summary>
-    Sub nct(ByVal n As Int32)
+    Sub NumberInWords(ByVal n As Int32)
         If (n > 9999999 And n < 1000000000) Then
-            fun(Int(n / 10000000))
+            TwoDigitsInWords(Int(n / 10000000))
             w = w + " Crore "
             n = n Mod 10000000
         End If
         If (n > 99999 And n < 10000000) Then
-            fun(Int(n / 100000))
+            TwoDigitsInWords(Int(n / 100000))
             w = w + " Lac "
             n = n Mod 100000
         End If
         If (n > 999 And n < 100000) Then
-            fun(Int(n / 1000))
+            TwoDigitsInWords(Int(n / 1000))
             w = w + " Thousand "
             n = n Mod 1000
         End If
         If (n > 99 And n < 1000) Then
-            fun(Int(n / 100))
+            TwoDigitsInWords(Int(n / 100))
             w = w + " Hundred "
             n = n Mod 100
         End If
         ' What is left here is 1 to 99. If it is zero nothing is added, so whole hundreds,
-        ' thousands and so on end with the group word, as 2000 gives fun(2) Thousand.
+        ' thousands and so on end with the group word, as 2000 gives TwoDigitsInWords(2) Thousand.
         If (n <> 0) Then
-            fun(n)
+            TwoDigitsInWords(n)
         End If
     End Sub
 

@@ -1098,7 +1098,7 @@ Public Class PayToParty
         System.Diagnostics.Process.Start("excel.Exe", """" & reportPath & """")
     End Sub
 
-    Public Sub fun(ByVal n As Integer)
+    Public Sub TwoDigitsInWords(ByVal n As Integer)
         If n > 10 And n < 20 Then
             w += teen(n Mod 10)
         ElseIf n > 0 And n < 10 Then
@@ -1110,29 +1110,29 @@ Public Class PayToParty
         End If
     End Sub
 
-    Public Sub nct(ByVal n As Integer)
+    Public Sub NumberInWords(ByVal n As Integer)
         If n > 9999999 And n < 1000000000 Then
-            fun(Int(n / 10000000))
+            TwoDigitsInWords(Int(n / 10000000))
             w += " Crore "
             n = n Mod 10000000
         End If
         If n > 99999 And n < 10000000 Then
-            fun(Int(n / 100000))
+            TwoDigitsInWords(Int(n / 100000))
             w += " Lac "
             n = n Mod 100000
         End If
         If n > 999 And n < 100000 Then
-            fun(Int(n / 1000))
+            TwoDigitsInWords(Int(n / 1000))
             w += " Thousand "
             n = n Mod 1000
         End If
         If n > 99 And n < 1000 Then
-            fun(Int(n / 100))
+            TwoDigitsInWords(Int(n / 100))
             w += " Hundred "
             n = n Mod 100
         End If
         If Not n = 0 Then
-            fun(n)
+            TwoDigitsInWords(n)
         End If
     End Sub
 
@@ -1186,7 +1186,7 @@ Public Class PayToParty
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()    'clear the print table
             w = ""
-            nct(Int(Val(amt)))
+            NumberInWords(Int(Val(amt)))
             Dim wordAmt As String = w
             st = "insert into LedgerPrint(vNo,vDate,DrCr,Lname,vType,Debit,Credit,Remark) values(?,'" & dDat.Text & "','" & SqlStr(lna.Text) & "','" & SqlStr(comAdd.Text) & "','" & wordAmt & "',?,0,'" & "" & "')"
             cmd = New OleDbCommand(st, cn)

@@ -187,7 +187,7 @@ Partial Public Class PayToPartyWheat
     ''' Appends the words for 1 to 99 to w. For 10, 20 and so on it takes the tens branch, so 10
     ''' gives Ten. Expects u, t and teen to be filled by PayPrint_Click first.
     ''' </summary>
-    Public Sub fun(ByVal n As Integer)
+    Public Sub TwoDigitsInWords(ByVal n As Integer)
         If n > 10 And n < 20 Then
             w = w & teen(n Mod 10)
         ElseIf n > 0 And n < 10 Then
@@ -203,29 +203,29 @@ Partial Public Class PayToPartyWheat
     ''' Thirty Four Thousand, Five Hundred, Sixty Seven. The crore step only takes n below
     ''' 1,000,000,000.
     ''' </summary>
-    Sub nct(ByVal n As Integer)
+    Sub NumberInWords(ByVal n As Integer)
         If n > 9999999 And n < 1000000000 Then
-            fun(Int(n / 10000000))
+            TwoDigitsInWords(Int(n / 10000000))
             w = w & " Crore "
             n = n Mod 10000000
         End If
         If n > 99999 And n < 10000000 Then
-            fun(Int(n / 100000))
+            TwoDigitsInWords(Int(n / 100000))
             w = w & " Lac "
             n = n Mod 100000
         End If
         If n > 999 And n < 100000 Then
-            fun(Int(n / 1000))
+            TwoDigitsInWords(Int(n / 1000))
             w = w & " Thousand "
             n = n Mod 1000
         End If
         If n > 99 And n < 1000 Then
-            fun(Int(n / 100))
+            TwoDigitsInWords(Int(n / 100))
             w = w & " Hundred "
             n = n Mod 100
         End If
         If n <> 0 Then
-            fun(n)
+            TwoDigitsInWords(n)
         End If
     End Sub
     Private Sub PayPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PayPrint.Click
@@ -280,7 +280,7 @@ Partial Public Class PayToPartyWheat
             w = ""
             ' Int drops the paise, so 1500.75 is written as One Thousand Five Hundred. An empty or
             ' zero amount leaves w empty.
-            nct(Int(Val(tem)))
+            NumberInWords(Int(Val(tem)))
             Dim inwords As String = w
             ' OLE DB binds the ? markers by position, not by name, so the columns are reused here:
             ' DrCr takes the supplier name, Lname the address, vType the amount in words and Debit

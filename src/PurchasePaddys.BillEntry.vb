@@ -9,7 +9,7 @@ Partial Public Class PurchasePaddys
     ''' Appends the words for 1 to 99 to w. Int floors the division, so 47 gives t(4) then u(7), "
     ''' Fourty Seven".
     ''' </summary>
-    Public Sub fun(ByVal n As Integer)
+    Public Sub TwoDigitsInWords(ByVal n As Integer)
         If n > 10 And n < 20 Then
             w += teen(n Mod 10)
         Else
@@ -30,34 +30,34 @@ Partial Public Class PurchasePaddys
     ''' takes the top part of n and keeps the rest: 1,23,45,067 gives " One Crore Twenty Three Lac
     ''' Fourty Five Thousand Sixty Seven".
     ''' </summary>
-    Public Sub nct(ByVal n As Integer)
+    Public Sub NumberInWords(ByVal n As Integer)
         ' Only values below 1,000,000,000 get a crore step.
         If n > 9999999 And n < 1000000000 Then
-            fun(Int(n / 10000000))
+            TwoDigitsInWords(Int(n / 10000000))
             w += " Crore "
             n = n Mod 10000000
         End If
         If n > 99999 And n < 10000000 Then
-            fun(Int(n / 100000))
+            TwoDigitsInWords(Int(n / 100000))
             w += " Lac "
             n = n Mod 100000
 
         End If
         If n > 999 And n < 100000 Then
-            fun(Int(n / 1000))
+            TwoDigitsInWords(Int(n / 1000))
             w += " Thousand "
             n = n Mod 1000
 
         End If
         If n > 99 And n < 1000 Then
-            fun(Int(n / 100))
+            TwoDigitsInWords(Int(n / 100))
             w += " Hundred "
             n = n Mod 100
 
         End If
         ' A zero remainder adds nothing, so 2,00,000 ends at " Two Lac ".
         If n <> 0 Then
-            fun(n)
+            TwoDigitsInWords(n)
         End If
     End Sub
 

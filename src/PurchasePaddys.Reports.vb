@@ -295,10 +295,10 @@ Partial Public Class PurchasePaddys
             st = "update WheatPrint set note1='" & "Contact No:-" + dp2.Text + ",  Email Id:-" + dp2.Text + "'"
             cmd = New OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
-            ' w is reset before nct runs. If the amount is zero, note2 holds only " Only.".
+            ' w is reset before NumberInWords runs. If the amount is zero, note2 holds only " Only.".
             w = ""
             If Val(pAmt.Text) <> 0 Then
-                nct(Val(pAmt.Text))
+                NumberInWords(Val(pAmt.Text))
             End If
             w = w & " Only."
             st = "update WheatPrint set note2='" & w & "'"

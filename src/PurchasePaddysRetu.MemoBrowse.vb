@@ -15,7 +15,7 @@ Partial Public Class PurchasePaddysRetu
 
     '=====Paise se rupees========
 
-    Public Sub fun(ByVal n As Integer)
+    Public Sub TwoDigitsInWords(ByVal n As Integer)
 
         ' Appends the words for 0 < n < 100 to w. Ten and other multiples of ten take the Mod 10 =
         ' 0 branch, 11 to 19 use teen, and 47 becomes t(4) + " " + u(7).
@@ -46,14 +46,14 @@ Partial Public Class PurchasePaddysRetu
 
     ''' <summary>
     ''' Spells n in Indian grouping by appending to w, so w must be cleared first. Each group goes
-    ''' through fun, which spells only 0 to 99. For example, 12345678 gives 1 Crore, 23 Lac, 45
+    ''' through TwoDigitsInWords, which spells only 0 to 99. For example, 12345678 gives 1 Crore, 23 Lac, 45
     ''' Thousand, 6 Hundred, then 78.
     ''' </summary>
-    Public Sub nct(ByVal n As Integer)
+    Public Sub NumberInWords(ByVal n As Integer)
 
         If (n > 9999999 And n < 1000000000) Then
 
-            fun(Int(n / 10000000))
+            TwoDigitsInWords(Int(n / 10000000))
             w = w + " Crore "
             n = n Mod 10000000
 
@@ -61,7 +61,7 @@ Partial Public Class PurchasePaddysRetu
 
         If (n > 99999 And n < 10000000) Then
 
-            fun(Int(n / 100000))
+            TwoDigitsInWords(Int(n / 100000))
             w = w + " Lac "
             n = n Mod 100000
 
@@ -69,7 +69,7 @@ Partial Public Class PurchasePaddysRetu
 
         If (n > 999 And n < 100000) Then
 
-            fun(Int(n / 1000))
+            TwoDigitsInWords(Int(n / 1000))
             w = w + " Thousand "
             n = n Mod 1000
 
@@ -77,7 +77,7 @@ Partial Public Class PurchasePaddysRetu
 
         If (n > 99 And n < 1000) Then
 
-            fun(Int(n / 100))
+            TwoDigitsInWords(Int(n / 100))
             w = w + " Hundred "
             n = n Mod 100
 
@@ -85,7 +85,7 @@ Partial Public Class PurchasePaddysRetu
 
         If (n <> 0) Then
 
-            fun(n)
+            TwoDigitsInWords(n)
 
         End If
 
@@ -404,7 +404,7 @@ Partial Public Class PurchasePaddysRetu
             t(9) = " Ninety"
 
             ' teen(k) holds the word for 10 + k. All three tables are filled from index 1,
-            ' matching the values fun passes.
+            ' matching the values TwoDigitsInWords passes.
             teen(1) = " Eleven"
             teen(2) = " Twelve"
             teen(3) = " Thirteen"

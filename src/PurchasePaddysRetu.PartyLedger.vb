@@ -303,7 +303,7 @@ Partial Public Class PurchasePaddysRetu
             w = ""
             If Val(pAmt.Text) <> 0 Then
                 ' The amount is rounded to whole units before it is turned into words.
-                nct(Math.Round(Val(pAmt.Text)))
+                NumberInWords(Math.Round(Val(pAmt.Text)))
             End If
             w = w & " Only."
             st = "update WheatPrint set note2=?"

@@ -156,7 +156,7 @@ Public Class RepotPRINT
                             ' Val gives 0 for empty or non-numeric text, and then w is just "
                             ' Only.". Passing the Double to the Int32 parameter rounds away any
                             ' fraction, so 1250.60 is written as 1251.
-                            If Val(TP) <> 0 Then nct(Val(TP))
+                            If Val(TP) <> 0 Then NumberInWords(Val(TP))
                             w = w & " Only."
 
                             ' There is no WHERE, so this sets BrandName on every SalePrint row.

@@ -1061,7 +1061,7 @@ Public Class SaleBook
             cmd.ExecuteNonQuery()
             w = ""
             If C("fAmt").Text = "0" Then Exit Sub
-            nct(Int(Val(C("fAmt").Text)))
+            NumberInWords(Int(Val(C("fAmt").Text)))
             cmd = New OleDbCommand("update " & PrintTable & " set Note1=?,Note2=?", cn)
             cmd.Parameters.AddWithValue("?", "INR " & w & " Only.")
             cmd.Parameters.AddWithValue("?", C("LA1").Text & Format(Val(C("cNo").Text), "0000"))

@@ -150,7 +150,7 @@ Partial Public Class SaleOthers
             ' memo opens. The Finally block still closes the connection.
             If fAmt.Text = "0" Then Exit Sub
             ' Int drops the fraction, so 1234.75 is put into words as 1234.
-            Call nct(Int(Val(fAmt.Text)))
+            Call NumberInWords(Int(Val(fAmt.Text)))
             Dim st1 As String = "INR " & w & " Only."
             st = "update SalePrintATTA  set Note1=?,Note2=?"
             cmd = New OleDbCommand(st, cn)

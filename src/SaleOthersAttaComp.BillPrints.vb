@@ -220,13 +220,13 @@ Partial Public Class SaleOthersAttaComp
             cmd = New OleDb.OleDbCommand(st, cn)
             cmd.ExecuteNonQuery()
 
-            ' w is cleared before nct runs, and the words text is then read from w.
+            ' w is cleared before NumberInWords runs, and the words text is then read from w.
             w = ""
             ' Only the exact text "0" stops here. Because the exit is inside Try, Finally still
             ' closes the connection, but no bill is shown.
             If fAmt.Text = "0" Then Exit Sub
             ' Int drops the fractional part, so 1234.75 is written in words as 1234.
-            nct(Int(Val(fAmt.Text)))
+            NumberInWords(Int(Val(fAmt.Text)))
             inWrd = "INR " & w & " Only."
             st = "update SalePrintATTA  set Note1=?,Note2=?"
             cmd = New OleDb.OleDbCommand(st, cn)

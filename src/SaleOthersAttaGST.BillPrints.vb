@@ -285,9 +285,9 @@ Partial Public Class SaleOthersAttaGST
 
                 Exit Sub
             Else
-                ' w is reset above and read back after nct, which works on the whole-rupee part
+                ' w is reset above and read back after NumberInWords, which works on the whole-rupee part
                 ' only. For example, 1234.75 is passed as 1234.
-                nct(Int(Val(fAmt.Text)))
+                NumberInWords(Int(Val(fAmt.Text)))
                 Dim nn As String
                 nn = "INR " & w & " Only."
 

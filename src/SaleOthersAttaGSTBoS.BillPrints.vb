@@ -299,7 +299,7 @@ Partial Public Class SaleOthersAttaGSTBoS
             If fAmt.Text = "0" Then Exit Sub
             ' Only the whole-rupee part is passed, so 1234.75 is spelled as 1234. w is cleared
             ' before this call and read after it.
-            nct(Int(Val(fAmt.Text)))
+            NumberInWords(Int(Val(fAmt.Text)))
             Dim netw As String
 
             netw = "INR " & w & " Only."

@@ -114,7 +114,7 @@ Partial Public Class SaleOthersAttaRetu
             cmd.ExecuteNonQuery()
             w = ""
             If fAmt.Text = "0" Then Exit Sub
-            nct(Int(Val(fAmt.Text)))
+            NumberInWords(Int(Val(fAmt.Text)))
             Dim bst As String = "INR " + w + " Only."
             st = "update SalePrintATTA  set Note1='" & bst & "',Note2='" & LA1.Text & Format(Val(cNo.Text), "0000") & "'"
             cmd = New OleDbCommand(st, cn)

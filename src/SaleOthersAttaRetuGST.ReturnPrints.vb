@@ -122,7 +122,7 @@ Partial Public Class SaleOthersAttaRetuGST
             If fAmt.Text = "0" Then
 
             Else
-                nct(Int(Val(fAmt.Text)))
+                NumberInWords(Int(Val(fAmt.Text)))
                 Dim p As String = "INR " + w + " Only."
                 st = "update SalePrintATTA  set Note1='" & p & "',Note2='" & LA1.Text & Format(Val(cNo.Text), "0000") & "'"
                 cmd = New OleDbCommand(st, cn)
