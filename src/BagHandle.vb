@@ -680,12 +680,11 @@ Public Class BagHandle
     End Sub
 
     ''' <summary>
-    ''' Amount = bags × rate to two decimals, e.g. 40 × 12.5 gives "500.00". The texts are converted
-    ''' to Double implicitly, so an empty or non-numeric box raises an exception that is not caught
-    ''' here.
+    ''' Amount = bags × rate to two decimals, e.g. 40 × 12.5 gives "500.00". The texts are read with
+    ''' Val, so an empty or non-numeric box counts as 0.
     ''' </summary>
     Private Sub drat_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles drat.Leave
-        damt.Text = Format(bag.Text * drat.Text, "0.00")
+        damt.Text = Format(Val(bag.Text) * Val(drat.Text), "0.00")
     End Sub
 
     Private Sub drat_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles drat.TextChanged
@@ -695,7 +694,7 @@ Public Class BagHandle
     ''' Recomputes the amount the same way, replacing any amount typed by hand.
     ''' </summary>
     Private Sub damt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles damt.Click
-        damt.Text = Format(bag.Text * drat.Text, "0.00")
+        damt.Text = Format(Val(bag.Text) * Val(drat.Text), "0.00")
     End Sub
 
     Private Sub damt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles damt.TextChanged

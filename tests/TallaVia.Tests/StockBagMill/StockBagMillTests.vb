@@ -119,6 +119,22 @@ Public Class StockBagMillTests
     End Sub
 
     <Fact>
+    Public Sub BagAmountWithAnEmptyBoxIsZeroAndBagsTimesRateOtherwise()
+        Dim f As New BagHandle
+        f.Show()
+        f.bag.Text = "" : f.drat.Text = ""
+        LeaveBox(f.drat)
+        Dim leftEmpty = f.damt.Text
+        f.bag.Text = "40"
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.damt, {EventArgs.Empty})
+        Dim clickedEmpty = f.damt.Text
+        f.drat.Text = "12.5"
+        LeaveBox(f.drat)
+        f.Close()
+        Assert.Equal({"0.00", "0.00", "500.00"}, {leftEmpty, clickedEmpty, f.damt.Text})
+    End Sub
+
+    <Fact>
     Public Sub BagRowDatedInAnotherFormKeepsTheLaterMovementsInTheRegisters()
         Opening(New SetOpeningBag, "JUTE_BAG", "20", "100", "100")
         SaleTables()
