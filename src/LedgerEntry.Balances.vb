@@ -119,12 +119,14 @@ Partial Public Class LedgerEntry
 
             If vty.Text = "" Then MsgBox("'Voucher Type' is empty.") : Exit Sub
 
+            ' Read outside the per-table Catch, so a voucher number that is not a number is reported.
+            Dim vNum As Double = CDbl(vno.Text)
             For cq As Integer = 0 To tables.Length - 1
                 Try
                     st = "Update " & tables(cq) & " set vType=? where VNo=?"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("?", vty.Text)
-                    cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
+                    cmd.Parameters.AddWithValue("?", vNum)
                     cmd.ExecuteNonQuery()
                 Catch ex As Exception
 

@@ -151,6 +151,10 @@ Public Class LedgerEntryTests
         Execute("insert into L" & LedgerId("Shyam") & " values(8,'02-04-2025','Dr','Cash','Receipt',0,5,'')")
         f.Close()
         Open()
+        ' With no voucher number nothing can be retyped, so it is not reported as done.
+        f.vty.Text = "Contra"
+        f.Button8.PerformClick()
+        Assert.DoesNotContain("'Voucher Type' Updated Successfully.", Messages)
         f.vno.Text = "7"
         f.Button5.PerformClick()
         Assert.Equal({"Cash", "Shyam"}, f.lb1.Items.Cast(Of String).OrderBy(Function(x) x).ToArray)
