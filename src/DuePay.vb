@@ -835,7 +835,7 @@ Public Class DuePay
 
     ''' <summary>
     ''' Saves every creditor's pending amount from a fresh summary as a closing balance in
-    ''' LedgerBalance.
+    ''' LedgerBalance, in place of the one saved before for that creditor.
     ''' </summary>
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Me.Cursor = Cursors.WaitCursor
@@ -861,13 +861,17 @@ Public Class DuePay
             End If
 
             Dim i As Integer
-            ' Rows are only added here; nothing removes rows saved by an earlier click for the
-            ' same name.
+            ' A row saved by an earlier click for the same name is removed before the new one goes in,
+            ' so each creditor keeps one closing balance.
             For i = 0 To cnt - 1
                 Dim pname As String
                 Dim amt As Double
                 pname = ds.Tables("cha").Rows(i).Item(0).ToString
                 amt = ds.Tables("cha").Rows(i).Item(3).ToString
+                st = "delete from LedgerBalance where Lname=? and gName='Sundry Creditors'"
+                cmd = New OleDbCommand(st, cn)
+                cmd.Parameters.AddWithValue("?", pname)
+                cmd.ExecuteNonQuery()
 
                 ' Zero or more goes in the third value; a negative amount goes in the second as
                 ' its absolute value, so -2500 is written as 2500 and 0.

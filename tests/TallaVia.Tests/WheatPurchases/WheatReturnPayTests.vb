@@ -135,6 +135,8 @@ Public Class WheatReturnPayTests
         f.Button1.PerformClick()
         Dim summ = OpenReport()
         Assert.Equal({"Ram Traders|150000", "Shyam Agro|104000"}, summ.Rows.Cast(Of DataRow).Select(Function(x) x("Buyer").ToString & "|" & x("PendingAmt").ToString).ToArray)
+        ' Saved twice, each creditor still has one closing balance.
+        f.Button5.PerformClick()
         f.Button5.PerformClick()
         Assert.Equal("Save Sundry Creditors=2", Messages.Last)
         Assert.Equal({"Ram Traders|0|150000", "Shyam Agro|0|104000"}, Col(Query("select Lname||'|'||cast(OpenDebit as integer)||'|'||cast(OpenCredit as integer) as x from LedgerBalance order by 1"), "x"))
