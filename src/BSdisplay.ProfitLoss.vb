@@ -215,8 +215,8 @@ Partial Public Class BSdisplay
     End Sub
 
     ''' <summary>
-    ''' Appends one PLToByItem row per indirect expense ledger, paired with an indirect income
-    ''' ledger by position in name order.
+    ''' Appends one PLToByItem row per position in the longer of the indirect expense and
+    ''' indirect income lists, pairing the two by position in name order.
     ''' </summary>
     Sub Indirect()
         Try
@@ -233,9 +233,9 @@ Partial Public Class BSdisplay
             Dim rB As Integer
             rB = adp.Fill(ds2, "cha")
             Dim z As Integer
-            ' Only the expense ledger count drives this loop, so income ledgers are read by the
-            ' same index z.
-            For z = 0 To r - 1
+            ' The longer of the two lists drives this loop; expense and income ledgers are read
+            ' by the same index z.
+            For z = 0 To Math.Max(r, rB) - 1
                 Dim lC As Double
                 Dim lrec As Double
                 Dim lcode As Integer
@@ -244,6 +244,8 @@ Partial Public Class BSdisplay
                 lname = ""
                 lC = 0
                 Try
+                    ' Past the last expense ledger the expense side stays empty.
+                    If z >= ds.Tables("cha").Rows.Count Then Exit Try
                     lcode = ds.Tables("cha").Rows(z).Item(0).ToString
                     lname = ds.Tables("cha").Rows(z).Item(1).ToString
                     lC = 0

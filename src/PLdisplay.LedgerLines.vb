@@ -109,8 +109,8 @@ Partial Public Class PLdisplay
 
     End Sub
     ''' <summary>
-    ''' Adds one PLToByItem row per indirect expense ledger, paired by position with an indirect
-    ''' income ledger. Both lists are read in ledger name order.
+    ''' Adds one PLToByItem row per position in the longer of the indirect expense and indirect
+    ''' income lists, pairing the two by position. Both lists are read in ledger name order.
     ''' </summary>
     Public Sub Indirect()
         Try
@@ -136,11 +136,13 @@ Partial Public Class PLdisplay
             Dim lname1 As String
             Dim llbal1 As Double
 
-            For i = 0 To r - 1
+            For i = 0 To Math.Max(r, r2) - 1
                 lno = 0
                 lname = ""
                 llbal = 0
                 Try
+                    ' Past the last expense ledger the expense side stays empty.
+                    If i >= r Then Exit Try
                     lno = ds1.Tables("cha").Rows(i).Item(0).ToString
                     lname = ds1.Tables("cha").Rows(i).Item(1).ToString
                     llbal = 0

@@ -122,6 +122,30 @@ Public Class FinalAccountsTests
         Assert.Equal({"Confirm Delete The PL A/c?"}, Messages.ToArray())
     End Sub
 
+    ''' <summary>Both builders of the P&amp;L (PLdisplay's BalSheet, BSdisplay's disp): the PLpint rows they print.</summary>
+    Private Shared Function BothAccounts() As DataTable()
+        Dim f = OpenPL()
+        f.BalSheet.PerformClick()
+        Dim pl = Report()
+        Dim b = OpenBS()
+        Click(b.disp)
+        Dim bs = Report()
+        b.Close() : f.Close()
+        Return {pl, bs}
+    End Function
+
+    <Fact>
+    Public Sub IndirectIncomesBeyondTheNumberOfIndirectExpensesAreListed()
+        Ledger(2, "Electricity", "Indirect Expenses", {"10-05-2025", "Cash", 500, 0})
+        Ledger(3, "Interest Received", "Indirect Incomes", {"11-05-2025", "Bank", 0, 80})
+        Ledger(4, "Rent Received", "Indirect Incomes", {"12-05-2025", "Bank", 0, 60})
+        Ledger(5, "Purchase Return", "Direct Incomes")
+        For Each rows In BothAccounts()
+            Assert.Equal({"=0|Rent Received=60", "Electricity=500|Interest Received=80"}, rows.Rows.Cast(Of DataRow).Select(Function(x) x("toLeg") & "=" & CDbl(x("toLegamt")) & "|" & x("ByLeg") & "=" & CDbl(x("ByLegamt"))).OrderBy(Function(x) x).ToArray())
+        Next
+        Assert.Empty(Messages)
+    End Sub
+
     <Fact>
     Public Sub PLLoadListsDirectAndIndirectExpensesCapitalStockAndPurchases()
         Ledger(2, "Electricity", "Indirect Expenses", {"10-05-2025", "Cash", 500, 0})
