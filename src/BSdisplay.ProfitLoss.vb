@@ -139,7 +139,7 @@ Partial Public Class BSdisplay
             Dim tnm As String
             Dim adate As Double
             ' Direct expense names go into the numbered columns to4 through to7, one per ledger in
-            ' the order returned.
+            ' the order returned; ledgers past the fourth are added into to7.
             tr = 4
             For av2 = 0 To r - 1
                 ' The code is converted to Integer here, outside the inner Try, so a non-numeric
@@ -163,6 +163,14 @@ Partial Public Class BSdisplay
                 ' string literal.
                 st = "update PLToByMaster set to" & tr & "='" & Replace(tnm, "'", "''") & "',to" & tr & "amt=" & adate.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 cmd = New OleDb.OleDbCommand(st, cn)
+                ' Only to4 to to7 exist: a fifth and later ledger is added into to7, its name
+                ' joined to to7's.
+                If tr > 7 Then
+                    st = "update PLToByMaster set to7=to7 & ', ' & ?,to7amt=to7amt+?"
+                    cmd = New OleDb.OleDbCommand(st, cn)
+                    cmd.Parameters.AddWithValue("?", tnm)
+                    cmd.Parameters.AddWithValue("?", adate)
+                End If
                 cmd.ExecuteNonQuery()
                 tr = tr + 1
             Next
@@ -197,6 +205,12 @@ Partial Public Class BSdisplay
                 End Try
                 st = "update PLToByMaster set by" & tr & "='" & Replace(tnm, "'", "''") & "',by" & tr & "amt=" & adate.ToString(System.Globalization.CultureInfo.InvariantCulture)
                 cmd = New OleDb.OleDbCommand(st, cn)
+                If tr > 7 Then
+                    st = "update PLToByMaster set by7=by7 & ', ' & ?,by7amt=by7amt+?"
+                    cmd = New OleDb.OleDbCommand(st, cn)
+                    cmd.Parameters.AddWithValue("?", tnm)
+                    cmd.Parameters.AddWithValue("?", adate)
+                End If
                 cmd.ExecuteNonQuery()
                 tr = tr + 1
             Next

@@ -43,6 +43,9 @@ Partial Public Class PLdisplay
                 ' This update has no WHERE clause, so it writes the slot into every row of
                 ' PLToByMaster; k picks the column pair to4 to to7.
                 st = "update PLToByMaster set to" & k & "=?,to" & k & "amt=?"
+                ' Only to4 to to7 exist: a fifth and later ledger is added into to7, its name
+                ' joined to to7's.
+                If k > 7 Then st = "update PLToByMaster set to7=to7 & ', ' & ?,to7amt=to7amt+?"
                 cmd = New OleDb.OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", lname)
                 cmd.Parameters.AddWithValue("?", llbal)
@@ -86,6 +89,7 @@ Partial Public Class PLdisplay
                 End Try
 
                 st = "update PLToByMaster set by" & k & "=?,by" & k & "amt=?"
+                If k > 7 Then st = "update PLToByMaster set by7=by7 & ', ' & ?,by7amt=by7amt+?"
                 cmd = New OleDb.OleDbCommand(st, cn)
                 cmd.Parameters.AddWithValue("?", lname1)
                 cmd.Parameters.AddWithValue("?", llbal1)

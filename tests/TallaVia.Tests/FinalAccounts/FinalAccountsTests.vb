@@ -147,6 +147,25 @@ Public Class FinalAccountsTests
     End Sub
 
     <Fact>
+    Public Sub DirectLedgersBeyondTheFourSlotsAreAddedIntoTheLastSlot()
+        Dim names = {"Wages", "Power", "Freight", "Packing", "Loading"}
+        For n = 0 To 4
+            Ledger(10 + n, names(n), "Direct Expenses", {"13-05-2025", "Cash", 100 * (n + 1), 0})
+            Ledger(20 + n, names(n) & " Income", "Direct Incomes", {"14-05-2025", "Cash", 0, 10 * (n + 1)})
+        Next
+        Ledger(2, "Electricity", "Indirect Expenses", {"10-05-2025", "Cash", 500, 0})
+        Ledger(5, "Purchase Return", "Direct Incomes")
+        For Each rows In BothAccounts()
+            Dim p = rows.Rows(0)
+            Assert.Equal("Wages", p("to4")) : Assert.Equal(100.0, CDbl(p("to4amt")))
+            Assert.Equal("Packing, Loading", p("to7")) : Assert.Equal(900.0, CDbl(p("to7amt")))
+            Assert.Equal("Wages Income", p("by4")) : Assert.Equal(10.0, CDbl(p("by4amt")))
+            Assert.Equal("Packing Income, Loading Income", p("by7")) : Assert.Equal(90.0, CDbl(p("by7amt")))
+        Next
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
     Public Sub PLLoadListsDirectAndIndirectExpensesCapitalStockAndPurchases()
         Ledger(2, "Electricity", "Indirect Expenses", {"10-05-2025", "Cash", 500, 0})
         Ledger(5, "Wages", "Direct Expenses", {"13-05-2025", "Cash", 400, 0})
