@@ -150,7 +150,7 @@ Partial Public Class BSdisplay
                 Try
                     ' Each ledger has its own table named L plus its code. A failed sum still
                     ' writes the slot, with amount 0.
-                    st = "select sum(Debit) from L" & lcode & " order by cdate(VDate),VNo"
+                    st = "select sum(Debit) from L" & lcode
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     Dim ds11 As New DataSet
                     Dim ra As Integer
@@ -194,7 +194,7 @@ Partial Public Class BSdisplay
                 adate = 0
                 Try
                     ' An income ledger's figure is its credit, as Indirect reads it.
-                    st = "select sum(Credit) from L" & lcode & " order by cdate(VDate),VNo"
+                    st = "select sum(Credit) from L" & lcode
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     Dim ds11 As New DataSet
                     Dim ra As Integer

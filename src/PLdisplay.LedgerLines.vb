@@ -27,7 +27,7 @@ Partial Public Class PLdisplay
                 Try
                     ' Each ledger's entries sit in their own table named L plus the ledger number,
                     ' taken from column 0 of Ledger; column 1 holds the name.
-                    st = "select sum(Debit) from L" & lno & " order by cdate(VDate),VNo"
+                    st = "select sum(Debit) from L" & lno
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     Dim ds As DataSet = New DataSet
                     Dim r1 As Integer = adp.Fill(ds, "cha")
@@ -77,7 +77,7 @@ Partial Public Class PLdisplay
                 llbal1 = 0
                 Try
                     ' An income ledger's figure is its credit, as Indirect reads it.
-                    st = "select sum(Credit) from L" & lno1 & " order by cdate(VDate),VNo"
+                    st = "select sum(Credit) from L" & lno1
                     adp = New OleDb.OleDbDataAdapter(st, cn)
                     Dim ds As DataSet = New DataSet
                     Dim r1 As Integer = adp.Fill(ds, "cha")
