@@ -160,9 +160,10 @@ Partial Public Class SaudaPur
 
 
                 ' show item
-                st = "select ii.SaudaNo, SaudaDate, ReceiveDate, ValidityDate, Seller, CDRate, Commodity, sum(Qty), sum(Amount)  from SaudaPurItem ii,SaudaPurMaster mm where mm.SaudaNo=ii.SaudaNo and Seller=? and  Status='Valid' group by ii.SaudaNo,Commodity,SaudaDate,ReceiveDate,ValidityDate,Seller,CDRate order by cdate(ReceiveDate),ii.SaudaNo"
+                st = "select ii.SaudaNo, SaudaDate, ReceiveDate, ValidityDate, Seller, CDRate, Commodity, sum(Qty), sum(Amount)  from SaudaPurItem ii,SaudaPurMaster mm where mm.SaudaNo=ii.SaudaNo and Seller=? and ii.SaudaNo=? and  Status='Valid' group by ii.SaudaNo,Commodity,SaudaDate,ReceiveDate,ValidityDate,Seller,CDRate order by cdate(ReceiveDate),ii.SaudaNo"
                 adp = New OleDbDataAdapter(st, cn)
                 adp.SelectCommand.Parameters.AddWithValue("@Seller", comm)
+                adp.SelectCommand.Parameters.AddWithValue("@SaudaNo", ds.Tables("cha").Rows(p).Item(0))
                 ds1 = New DataSet
                 r = adp.Fill(ds1, "cha")
                 For o = 0 To r - 1

@@ -161,4 +161,17 @@ Public Class SaudaTests
         f.Close()
         Assert.Empty(Messages.Where(Function(m) m.StartsWith("Error")))
     End Sub
+
+    <Fact>
+    Public Sub SellerListShowsEachOfTheSellersAgreementsOnce()
+        Execute("insert into SaudaPurMaster values(1,'01-04-2025','02-04-2025','30-04-2025','Ram Traders','Ram Traders',0,'Valid',1,'')")
+        Execute("insert into SaudaPurMaster values(2,'01-04-2025','03-04-2025','30-04-2025','Ram Traders','Ram Traders',0,'Valid',1,'')")
+        Execute("insert into SaudaPurItem values(1,'WHEAT','','',100,5000,24.5,122500)")
+        Execute("insert into SaudaPurItem values(2,'WHEAT','','',10,500,25,12500)")
+        Dim f As New SaudaPur
+        f.Show()
+        f.Button2.PerformClick()
+        Assert.Equal("2 5500 135000", f.co.Text & " " & f.totQ.Text & " " & f.stotAmt.Text)
+        f.Close()
+    End Sub
 End Class
