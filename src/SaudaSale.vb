@@ -221,9 +221,11 @@ Partial Public Class SaudaSale
                 ledgId = LedgerId(STBuyer)
                 Dim dsLedg As New DataSet
                 ' Each ledger's entries are kept in their own table, named L followed by the
-                ' ledger id.
-                st = "SELECT * from L" & ledgId
+                ' ledger id. Only the receipt vouchers booked against this contract's invoices
+                ' (SaleMasterATTARece by VNo) are read.
+                st = "SELECT * from L" & ledgId & " where vNo in (select VNo from SaleMasterATTARece where Invoice in (select Invoice from SaleMasterATTA where SaudaNo=?))"
                 adp = New OleDbDataAdapter(st, cn)
+                adp.SelectCommand.Parameters.AddWithValue("@SaudaNo", sno)
                 ck = adp.Fill(dsLedg, "INV")
 
                 Dim SaleValue As Double
@@ -239,9 +241,7 @@ Partial Public Class SaudaSale
                 ' = 29000. When a contract has no item rows, ta stays 0, so the due amount is the
                 ' negative of the receipts.
                 SaleValue = ta - bb1
-                ' This is keyed on SaudaNo only, so it sets every temp row of the contract. The
-                ' receipt total comes from the buyer's whole ledger, so every contract of the same
-                ' buyer shows the same AmtReceive.
+                ' This is keyed on SaudaNo only, so it sets every temp row of the contract.
                 st = "update SaudaSaleTemp set AmtReceive=" & bb1 & ", AmtDue=" & SaleValue & "  where  SaudaNo=" & sno
                 cmd = New OleDbCommand(st, cn)
                 cmd.ExecuteNonQuery()

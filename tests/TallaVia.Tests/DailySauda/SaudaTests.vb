@@ -174,4 +174,16 @@ Public Class SaudaTests
         Assert.Equal("2 5500 135000", f.co.Text & " " & f.totQ.Text & " " & f.stotAmt.Text)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub SaleListSetsOffReceiptsOnlyAgainstTheirOwnSauda()
+        TwoSaleSaudas()
+        Execute("insert into SaleMasterATTARece values(1,'Shyam Stores','03-04-2025',10000,'Cash',7,'')")
+        Execute("insert into L3 values(7,'03-04-2025','Dr','Cash','Receipt',0,10000,'')")
+        Dim f As New SaudaSale
+        f.Show()
+        f.cdisp.PerformClick()
+        Assert.Equal("1 10000 64250 2 0 14850", String.Join(" ", Query("select SaudaNo,AmtReceive,AmtDue from SaudaSaleTemp order by SaudaNo").Rows.Cast(Of DataRow)().SelectMany(Function(row) row.ItemArray)))
+        f.Close()
+    End Sub
 End Class
