@@ -51,7 +51,7 @@ Partial Public Class SaudaPur
                     Dim BroPerQtl As Single = CType(ds1.Tables("cha").Rows(o).Item(5).ToString, Single)
                     Dim Commodity As String = comm
                     Dim Quantity As Single = CType(ds1.Tables("cha").Rows(o).Item(7).ToString, Single)
-                    Dim Amount As Single = CType(ds1.Tables("cha").Rows(o).Item(8).ToString, Single)
+                    Dim Amount As Double = CType(ds1.Tables("cha").Rows(o).Item(8).ToString, Double)
                     ' The row must be inserted before the updates below, because they find it by
                     ' SaudaNo and Commodity. Without it, the updates change nothing.
                     st = "INSERT INTO SaudaPurTemp(SaudaNo,SaudaDate,ReceiveDate,ValidityDate,Seller,Commodity,SaudaQty,SaudaAmount) VALUES(" & SaudaNo & ",?,?,?,?,?," & Quantity & "," & Amount & ")"
@@ -177,7 +177,7 @@ Partial Public Class SaudaPur
                     Dim BroPerQtl As Single = CType(ds1.Tables("cha").Rows(o).Item(5).ToString, Single)
                     Dim Commodity As String = CType(ds1.Tables("cha").Rows(o).Item(6).ToString, String)
                     Dim Quantity As Single = CType(ds1.Tables("cha").Rows(o).Item(7).ToString, Single)
-                    Dim Amount As Single = CType(ds1.Tables("cha").Rows(o).Item(8).ToString, Single)
+                    Dim Amount As Double = CType(ds1.Tables("cha").Rows(o).Item(8).ToString, Double)
                     st = "INSERT INTO SaudaPurTemp(SaudaNo,SaudaDate,ReceiveDate,ValidityDate,Seller,Commodity,SaudaQty,SaudaAmount) VALUES(" & SaudaNo & ",?,?,?,?,?," & Quantity & "," & Amount & ")"
                     cmd = New OleDbCommand(st, cn)
                     cmd.Parameters.AddWithValue("@SaudaDate", SaudaDate)

@@ -17,7 +17,7 @@ Partial Public Class SaudaSale
             Dim STBuyer, STParty As String
             Dim STItemName, DatBoo As String
             Dim STQty1 As Single
-            Dim STPA As Single
+            Dim STPA As Double
             Dim sno, nr As Integer
             Dim sd, vd As String
             Dim rr As Single

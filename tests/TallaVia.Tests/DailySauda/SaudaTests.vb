@@ -186,4 +186,24 @@ Public Class SaudaTests
         Assert.Equal("1 10000 64250 2 0 14850", String.Join(" ", Query("select SaudaNo,AmtReceive,AmtDue from SaudaSaleTemp order by SaudaNo").Rows.Cast(Of DataRow)().SelectMany(Function(row) row.ItemArray)))
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub SaudaListsKeepAnAgreementAmountOfMoreThanSevenDigits()
+        Execute("insert into SaudaPurMaster values(1,'01-04-2025','02-04-2025','30-04-2025','Ram Traders','Ram Traders',0,'Valid',1,'')")
+        Execute("insert into SaudaPurItem values(1,'WHEAT','','',1000,5000,2469.1357,12345678.5)")
+        Execute("insert into SaudaSaleMaster values(1,'01-04-2025','02-04-2025','30-04-2025','Shyam Stores','Shyam Stores',1,'Valid',1,'')")
+        Execute("insert into SaudaSaleItem values(1,'WHEAT','','',1000,5000,2469.1357,12345678.5)")
+        Dim f As New SaudaPur
+        f.Show()
+        f.Button2.PerformClick()
+        Assert.Equal("12345678.5", f.stotAmt.Text)
+        f.comm1.Text = "WHEAT" : f.totType.PerformClick()
+        Assert.Equal("12345678.5", f.stotAmt.Text)
+        f.Close()
+        Dim g As New SaudaSale
+        g.Show()
+        g.Button2.PerformClick()
+        Assert.Equal("12345678.5", Query("select SaudaAmount from SaudaSaleTemp").Rows(0)(0).ToString)
+        g.Close()
+    End Sub
 End Class
