@@ -19,10 +19,13 @@ Partial Public Class SaleOthersAttaGST
             End If
 
             bAdd.Text = ds1.Tables("cha").Rows(0).Item(6).ToString
+            ' State, code and GST number start as on a new form, so none of the previous buyer's stay.
+            state.Text = "West Bengal"
+            code.Text = "19"
+            gstNo.Text = ""
 
-            ' The address or GST number is filled from the first earlier sale to this buyer only
-            ' when one of them is blank. With no earlier sale, the fields keep their current
-            ' values.
+            ' The GST number is now blank, so all four fields are filled from the first earlier sale
+            ' to this buyer. With no earlier sale, they keep the values just set.
             If bAdd.Text = "" Or gstNo.Text = "" Then
                 st = "select * from SaleMasterATTAGST where Buyer=?"
                 adp = New OleDbDataAdapter(st, cn)

@@ -20,6 +20,10 @@ Partial Public Class SaleOthersAttaGSTBoS
             End If
 
             bAdd.Text = ds1.Tables("cha").Rows(0).Item(6).ToString
+            ' State, code and GST number start as on a new form, so none of the previous buyer's stay.
+            state.Text = "West Bengal"
+            code.Text = "19"
+            gstNo.Text = ""
             ' The fallback fills all four fields from the first earlier invoice for this buyer. It
             ' does so only when such an invoice exists.
             If bAdd.Text = "" Or gstNo.Text = "" Then

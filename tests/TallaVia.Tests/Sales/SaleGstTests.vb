@@ -51,6 +51,27 @@ Public Class SaleGstTests
     End Sub
 
     <Fact>
+    Public Sub AnotherBuyerTakesNothingOfThePreviousBuyersGstData()
+        For Each t As String In New String() {"SaleMasterATTAGST", "SaleMasterATTAGSTBoS"}
+            Execute("insert into " & t & "(Invoice,Invoice_Date,Buyer,Address,State,StateCode,GSTNo,VNo) values(1,'02-01-2026','Ram','Patna','Bihar','10','10ABCDE1234F1Z5',0)")
+        Next
+        Execute("update Ledger set Address='Howrah' where LName='Shyam'")
+        For Each f As Form In New Form() {New SaleOthersAttaGST, New SaleOthersAttaGSTBoS}
+            f.Show()
+            Ctl(f, "new_inv").PerformClick()
+            Ctl(f, "cdat").Text = "05-01-2026"
+            Ctl(f, "bNam").SelectedItem = "Ram"
+            Assert.Equal("Bihar", Ctl(f, "state").Text)
+            Ctl(f, "bNam").SelectedItem = "Shyam"
+            Assert.Equal("Howrah", Ctl(f, "bAdd").Text)
+            Assert.Equal("", Ctl(f, "gstNo").Text)
+            Assert.Equal("West Bengal", Ctl(f, "state").Text)
+            Assert.Equal("19", Ctl(f, "code").Text)
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub TaxIsSplitIntoCgstAndSgstAndRoundedOff()
         Dim f = GstInvoice()
         Assert.Equal("1047.10", f.stotAmt.Text)
