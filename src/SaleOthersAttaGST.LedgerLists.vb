@@ -56,7 +56,8 @@ Partial Public Class SaleOthersAttaGST
                     mc(i).fd10 = CDbl(dsalla.Tables("cha").Rows(0).Item(1).ToString)
                     mc(i).fd11 = CDbl(dsalla.Tables("cha").Rows(0).Item(2).ToString)
                 Else
-                    st = "select  Vehicle, sum(Qty), avg(Rate) from SaleMasterATTAGST mm, SaleItemATTAGST ii where mm.Invoice=ii.Invoice  and VNo=" & mc(i).fd0 & " group by Vehicle"
+                    ' Not a GST invoice: the voucher may be the buyer's bill of supply.
+                    st = "select  Vehicle, sum(Qty), avg(Rate) from SaleMasterATTAGSTBoS mm, SaleItemATTAGSTBoS ii where mm.Invoice=ii.Invoice  and VNo=" & mc(i).fd0 & " group by Vehicle"
                     adp = New OleDbDataAdapter(st, cn)
                     Dim dspur As New DataSet
                     Dim salpu As Integer

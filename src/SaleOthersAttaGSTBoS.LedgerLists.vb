@@ -79,7 +79,8 @@ Partial Public Class SaleOthersAttaGSTBoS
                     l(i).fd10 = CDbl(dsP.Tables("cha").Rows(0)(1).ToString)
                     l(i).fd11 = CDbl(dsP.Tables("cha").Rows(0)(2).ToString)
                 Else
-                    st = "select  Vehicle, sum(Qty), avg(Rate) from SaleMasterATTAGSTBoS mm, SaleItemATTAGSTBoS ii " & _
+                    ' Not a bill of supply: the voucher may be the buyer's GST invoice.
+                    st = "select  Vehicle, sum(Qty), avg(Rate) from SaleMasterATTAGST mm, SaleItemATTAGST ii " & _
                         "where mm.Invoice=ii.Invoice  and VNo=" & l(i).fd0 & " group by Vehicle"
                     adp = New OleDbDataAdapter(st, cn)
                     Dim dsPP As New DataSet

@@ -182,6 +182,29 @@ Public Class SaleGstTests
     End Sub
 
     <Fact>
+    Public Sub PartyLedgerShowsQuantityOfGstInvoicesAndBillsOfSupplyAlike()
+        Dim g = GstInvoice()
+        g.rd33.PerformClick()
+        g.finalS.PerformClick()
+        Dim b As New SaleOthersAttaGSTBoS
+        b.Show()
+        NewInvoice(b, "Ram", "06-01-2026")
+        AddItem(b, "ATTA", "BHUSHI - 40 Kg", 10, 0, 15)
+        b.rd33.PerformClick()
+        b.finalS.PerformClick()
+        For Each f As Form In New Form() {g, b}
+            Ctl(f, "dp1").Text = "01-01-2026"
+            Ctl(f, "dp2").Text = "31-01-2026"
+            ' Print Party Ledger is hidden in both designers; the test shows it to click.
+            Ctl(f, "newPrint").Visible = True
+            Ctl(f, "newPrint").PerformClick()
+            Dim rows = ReportRows()
+            Assert.Equal("37 WB01 1234, 400 WB01 1234", String.Join(", ", rows.Rows.Cast(Of DataRow)().Select(Function(x) x("Qty") & " " & x("Vehicle"))))
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub BillOfSupplyTakesAnEmptyDiscountAndTaxRate()
         Dim f As New SaleOthersAttaGSTBoS
         f.Show()
