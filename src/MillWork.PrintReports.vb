@@ -270,6 +270,7 @@ Partial Public Class MillWork
             Exit Sub
         End If
 
+        Dim tr As OleDb.OleDbTransaction = Nothing
         Try
             If cNo.Text = "" Then
                 MsgBox(" Empty Data.")
@@ -279,11 +280,12 @@ Partial Public Class MillWork
                 cn.Open()
             End If
 
-            ' Each delete runs as its own command with no transaction. An exception partway
-            ' through leaves the earlier deletes in place, and only the generic message below is
-            ' shown.
+            ' All the deletes run in one transaction (the helpers' commands too, on the same
+            ' connection): an exception partway through rolls back the earlier ones, so the memo
+            ' is deleted whole or not at all.
+            tr = cn.BeginTransaction()
             st = "delete from MillWorkMaster where Challan=?"
-            cmd = New OleDb.OleDbCommand(st, cn)
+            cmd = New OleDb.OleDbCommand(st, cn, tr)
             ' OLE DB parameters are bound by position, not by name, so the AddWithValue calls must
             ' follow the order of the "?" marks.
             cmd.Parameters.AddWithValue("?", CDbl(cNo.Text))
@@ -291,7 +293,7 @@ Partial Public Class MillWork
 
             ' Each work's ledger loses the entry its item save (bsave_1) wrote under this voucher.
             st = "select WorkName from MillWorkItem where Challan=?"
-            adp = New OleDb.OleDbDataAdapter(st, cn)
+            adp = New OleDb.OleDbDataAdapter(New OleDb.OleDbCommand(st, cn, tr))
             adp.SelectCommand.Parameters.AddWithValue("?", CDbl(cNo.Text))
             Dim works As New DataTable
             adp.Fill(works)
@@ -300,7 +302,7 @@ Partial Public Class MillWork
             Next
 
             st = "delete from MillWorkItem where Challan=?"
-            cmd = New OleDb.OleDbCommand(st, cn)
+            cmd = New OleDb.OleDbCommand(st, cn, tr)
             cmd.Parameters.AddWithValue("?", CDbl(cNo.Text))
             cmd.ExecuteNonQuery()
 
@@ -309,7 +311,7 @@ Partial Public Class MillWork
             ' voucher number.
             Dim nume As Integer = LedgerId(cBuy.Text)
             st = "delete from L" & nume & " where vNo=?"
-            cmd = New OleDb.OleDbCommand(st, cn)
+            cmd = New OleDb.OleDbCommand(st, cn, tr)
             ' An empty or non-numeric voucher number makes CDbl throw, which lands in the generic
             ' Catch.
             cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
@@ -317,21 +319,23 @@ Partial Public Class MillWork
 
             Dim num As Integer = LedgerId(lna.Text)
             st = "delete from L" & num & " where vNo=?"
-            cmd = New OleDb.OleDbCommand(st, cn)
+            cmd = New OleDb.OleDbCommand(st, cn, tr)
             cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
             cmd.ExecuteNonQuery()
 
 
             st = "delete from Voucher where VNo=?"
-            cmd = New OleDb.OleDbCommand(st, cn)
+            cmd = New OleDb.OleDbCommand(st, cn, tr)
             cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
             cmd.ExecuteNonQuery()
+            tr.Commit()
 
 
             MsgBox(" Successfully Delete Receipt.")
 
 
         Catch ex As Exception
+            If tr IsNot Nothing AndAlso tr.Connection IsNot Nothing Then tr.Rollback()
             MsgBox("Duplicate Challanor Empty Data or Improper Data Enter. Check Properly.")
 
         Finally

@@ -105,6 +105,20 @@ Public Class MillWorkTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub DeleteThatFailsPartwayDeletesNothing()
+        Memo("Ramu Agent", 2).Close()
+        Dim f As New MillWork
+        f.Show()
+        f.cNo.Text = "1"
+        ' The voucher number box cleared: the deletes by voucher fail, after the master's.
+        f.vno.Text = ""
+        f.cDELETE.PerformClick()
+        f.Close()
+        Assert.Equal("Duplicate Challanor Empty Data or Improper Data Enter. Check Properly.", Messages.Last)
+        Assert.Equal("1|2|1", Scalar("select (select count(*) from MillWorkMaster)||'|'||(select count(*) from MillWorkItem)||'|'||(select count(*) from L" & LedgerId("Loading") & ")"))
+    End Sub
+
     ''' <summary>Runs the click and returns the rows of the report window it opened.</summary>
     Private Function Report(ByVal click As Action, ByVal typ As String) As DataTable
         click()
