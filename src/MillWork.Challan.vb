@@ -344,7 +344,12 @@ dd:
             ' Opens the shared connection only when it is closed; the Finally block closes it
             ' again whether the write succeeds or fails.
             If cn.State = ConnectionState.Closed Then cn.Open()
+            ' The note's fields in MillWorkMaster's column order, as cNo_SelectedIndexChanged reads them.
+            st = "insert into MillWorkMaster values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
             cmd = New OleDb.OleDbCommand(st, cn)
+            For Each b As Control In New Control() {cNo, cdat, cBuy, cAdd, tno, crem, vno, OtherAmt1, fAmt, OtherLess1, lna, invDetail, OtherLess2, OtherAmt2, OtherLess3, OtherAmt3}
+                cmd.Parameters.AddWithValue("?", b.Text)
+            Next
             cmd.ExecuteNonQuery()
             ' Disabling the button after a successful write stops the same note from being sent
             ' twice.
