@@ -410,7 +410,7 @@ Partial Public Class MillWork
         '--------------------------------
         st = "select  * from MillWorkMaster mm where Challan=?"
         adp = New OleDb.OleDbDataAdapter(st, cn)
-        adp.SelectCommand.Parameters.AddWithValue("?", CDbl(cNo.Text))
+        adp.SelectCommand.Parameters.AddWithValue("?", Val(cNo.Text))
         ds1 = New DataSet
         r = adp.Fill(ds1, "cha")
 
