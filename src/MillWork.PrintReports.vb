@@ -280,9 +280,9 @@ Partial Public Class MillWork
                 cn.Open()
             End If
 
-            ' All the deletes run in one transaction (the helpers' commands too, on the same
-            ' connection): an exception partway through rolls back the earlier ones, so the memo
-            ' is deleted whole or not at all.
+            ' All the deletes run in one transaction, which the helpers' commands are given too: an
+            ' exception partway through rolls back the earlier ones, so the memo is deleted whole or
+            ' not at all.
             tr = cn.BeginTransaction()
             st = "delete from MillWorkMaster where Challan=?"
             cmd = New OleDb.OleDbCommand(st, cn, tr)
@@ -298,7 +298,7 @@ Partial Public Class MillWork
             Dim works As New DataTable
             adp.Fill(works)
             For Each w As DataRow In works.Rows
-                DeleteVoucherEntries(w.Item(0).ToString, CDbl(vno.Text))
+                DeleteVoucherEntries(w.Item(0).ToString, CDbl(vno.Text), tr)
             Next
 
             st = "delete from MillWorkItem where Challan=?"
@@ -309,7 +309,7 @@ Partial Public Class MillWork
             ' The ledger table name is "L" followed by the number LedgerId returns, so 7 names
             ' table L7. The buyer's ledger and the lna ledger each lose their rows for this
             ' voucher number.
-            Dim nume As Integer = LedgerId(cBuy.Text)
+            Dim nume As Integer = LedgerId(cBuy.Text, tr)
             st = "delete from L" & nume & " where vNo=?"
             cmd = New OleDb.OleDbCommand(st, cn, tr)
             ' An empty or non-numeric voucher number makes CDbl throw, which lands in the generic
@@ -317,7 +317,7 @@ Partial Public Class MillWork
             cmd.Parameters.AddWithValue("?", CDbl(vno.Text))
             cmd.ExecuteNonQuery()
 
-            Dim num As Integer = LedgerId(lna.Text)
+            Dim num As Integer = LedgerId(lna.Text, tr)
             st = "delete from L" & num & " where vNo=?"
             cmd = New OleDb.OleDbCommand(st, cn, tr)
             cmd.Parameters.AddWithValue("?", CDbl(vno.Text))

@@ -108,13 +108,14 @@ Module Module1
     End Sub
 
     ''' <summary>
-    ''' Returns column 0 of the first ledger with this exact name, or 0 when no ledger has it.
+    ''' Returns column 0 of the first ledger with this exact name, or 0 when no ledger has it; tr is
+    ''' the connection's pending transaction, if any.
     ''' </summary>
-    Public Function LedgerId(ByVal ln As String) As Integer
+    Public Function LedgerId(ByVal ln As String, Optional ByVal tr As OleDbTransaction = Nothing) As Integer
         Try
             Dim ds As DataSet
             st = "select * from Ledger  where Lname=?"
-            adp = New OleDbDataAdapter(st, cn)
+            adp = New OleDbDataAdapter(New OleDbCommand(st, cn, tr))
             adp.SelectCommand.Parameters.AddWithValue("?", ln)
             ds = New DataSet
             r = adp.Fill(ds, "cha")

@@ -47,27 +47,27 @@ Module RiceMemo
     ''' Production of the row of stock&lt;chh&gt; dated sDate, making the row when there is none;
     ''' "delete" takes qn off an existing row.
     ''' </summary>
-    Sub StockPurchase(ByVal oper As String, ByVal chh As String, ByVal qn As Double, ByVal sDate As String)
+    Sub StockPurchase(ByVal oper As String, ByVal chh As String, ByVal qn As Double, ByVal sDate As String, Optional ByVal tr As OleDbTransaction = Nothing)
         Try
             If cn.State = ConnectionState.Closed Then cn.Open()
             st = "select * from stock" & chh & " where SDate=?"
-            adp = New OleDbDataAdapter(st, cn)
+            adp = New OleDbDataAdapter(New OleDbCommand(st, cn, tr))
             adp.SelectCommand.Parameters.AddWithValue("?", sDate)
             ds1 = New DataSet
             r = adp.Fill(ds1, "cha")
             If oper = "save" And r = 0 Then
                 st = "insert into stock" & chh & " values(?,0,?,0,0)"
-                cmd = New OleDbCommand(st, cn)
+                cmd = New OleDbCommand(st, cn, tr)
                 cmd.Parameters.AddWithValue("?", sDate)
                 cmd.Parameters.AddWithValue("?", qn)
             ElseIf oper = "save" Then
                 st = "update stock" & chh & " set Production=Production+?  where cdate(SDate)=cdate(?)"
-                cmd = New OleDbCommand(st, cn)
+                cmd = New OleDbCommand(st, cn, tr)
                 cmd.Parameters.AddWithValue("?", qn)
                 cmd.Parameters.AddWithValue("?", sDate)
             ElseIf oper = "delete" And r <> 0 Then
                 st = "update stock" & chh & " set Production=Production-?  where cdate(SDate)=cdate(?)"
-                cmd = New OleDbCommand(st, cn)
+                cmd = New OleDbCommand(st, cn, tr)
                 cmd.Parameters.AddWithValue("?", qn)
                 cmd.Parameters.AddWithValue("?", sDate)
             Else
@@ -337,10 +337,13 @@ Module RiceMemo
         End Try
     End Sub
 
-    ''' <summary>Deletes the entries of voucher v from the ledger table of the ledger named ln.</summary>
-    Sub DeleteVoucherEntries(ByVal ln As String, ByVal v As Object)
-        st = "delete from L" & LedgerId(ln) & " where vNo=?"
-        cmd = New OleDbCommand(st, cn)
+    ''' <summary>
+    ''' Deletes the entries of voucher v from the ledger table of the ledger named ln, within tr if
+    ''' the connection has a pending transaction.
+    ''' </summary>
+    Sub DeleteVoucherEntries(ByVal ln As String, ByVal v As Object, Optional ByVal tr As OleDbTransaction = Nothing)
+        st = "delete from L" & LedgerId(ln, tr) & " where vNo=?"
+        cmd = New OleDbCommand(st, cn, tr)
         cmd.Parameters.AddWithValue("?", v)
         cmd.ExecuteNonQuery()
     End Sub
@@ -355,39 +358,44 @@ Module RiceMemo
                                   MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.No Then
             Exit Sub
         End If
+        Dim tr As OleDbTransaction = Nothing
         Try
             If Ctl(f, "cNo").Text = "" Then
                 MsgBox(" Empty Data.")
                 Exit Sub
             End If
             If cn.State = ConnectionState.Closed Then cn.Open()
+            ' One transaction, handed to the helpers too: a failure partway deletes nothing.
+            tr = cn.BeginTransaction()
             st = "delete from " & masterTable & " where Challan=?"
-            cmd = New OleDbCommand(st, cn)
+            cmd = New OleDbCommand(st, cn, tr)
             cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "cNo").Text))
             cmd.ExecuteNonQuery()
             ' Each item's ledger loses this voucher's entries, and its quantity leaves stock.
             st = "select * from " & itemTable & " where Challan=?"
-            adp = New OleDbDataAdapter(st, cn)
+            adp = New OleDbDataAdapter(New OleDbCommand(st, cn, tr))
             adp.SelectCommand.Parameters.AddWithValue("?", CDbl(Ctl(f, "cNo").Text))
             dsDepo = New DataSet
             r = adp.Fill(dsDepo, "cha")
             Dim i As Integer
             For i = 0 To r - 1
-                DeleteVoucherEntries(dsDepo.Tables("cha").Rows(i).Item(1).ToString, CDbl(Ctl(f, "vno").Text))
-                StockPurchase("delete", dsDepo.Tables("cha").Rows(i).Item(1).ToString, Val(dsDepo.Tables("cha").Rows(i).Item(qtyCol).ToString), Ctl(f, "cdat").Text)
+                DeleteVoucherEntries(dsDepo.Tables("cha").Rows(i).Item(1).ToString, CDbl(Ctl(f, "vno").Text), tr)
+                StockPurchase("delete", dsDepo.Tables("cha").Rows(i).Item(1).ToString, Val(dsDepo.Tables("cha").Rows(i).Item(qtyCol).ToString), Ctl(f, "cdat").Text, tr)
             Next
             st = "delete from " & itemTable & " where Challan=?"
-            cmd = New OleDbCommand(st, cn)
+            cmd = New OleDbCommand(st, cn, tr)
             cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "cNo").Text))
             cmd.ExecuteNonQuery()
-            DeleteVoucherEntries(Ctl(f, "cBuy").Text, CDbl(Ctl(f, "vno").Text))
-            DeleteVoucherEntries(Ctl(f, "lna").Text, CDbl(Ctl(f, "vno").Text))
+            DeleteVoucherEntries(Ctl(f, "cBuy").Text, CDbl(Ctl(f, "vno").Text), tr)
+            DeleteVoucherEntries(Ctl(f, "lna").Text, CDbl(Ctl(f, "vno").Text), tr)
             st = "delete from Voucher where VNo=?"
-            cmd = New OleDbCommand(st, cn)
+            cmd = New OleDbCommand(st, cn, tr)
             cmd.Parameters.AddWithValue("?", CDbl(Ctl(f, "vno").Text))
             cmd.ExecuteNonQuery()
+            tr.Commit()
             MsgBox(" Successfully Delete Receipt.")
         Catch ex As Exception
+            If tr IsNot Nothing AndAlso tr.Connection IsNot Nothing Then tr.Rollback()
             MsgBox("Duplicate Challanor Empty Data or Improper Data Enter. Check Properly.")
         Finally
             cn.Close()

@@ -124,6 +124,20 @@ Public Class RicePurchaseTests
     End Sub
 
     <Fact>
+    Public Sub DeleteThatFailsPartwayDeletesNothing()
+        CreditMemo().Close()
+        Dim f As New PurchaseRice
+        f.Show()
+        f.cNo.Text = "1"
+        ' The voucher number box cleared: the deletes by voucher fail, after the master's.
+        f.vno.Text = ""
+        f.cDELETE.PerformClick()
+        f.Close()
+        Assert.Equal("Duplicate Challanor Empty Data or Improper Data Enter. Check Properly.", Messages.Last)
+        Assert.Equal("1|2", Scalar("select (select count(*) from PurchaseRiceMaster)||'|'||(select count(*) from PurchaseRiceItem)"))
+    End Sub
+
+    <Fact>
     Public Sub BrowsingLoadsTheNextMemo()
         CreditMemo().Close()
         Dim f = CreditMemo()
