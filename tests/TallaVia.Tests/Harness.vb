@@ -128,6 +128,14 @@ Public Module Harness
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Raises a control's Click as the form would, for one PerformClick cannot reach (a button in
+    ''' a hidden panel, a text box).
+    ''' </summary>
+    Public Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Clicks a grid cell as a person does: the grid raises CellClick.</summary>
     Public Sub ClickCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer)
         Dim raise = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

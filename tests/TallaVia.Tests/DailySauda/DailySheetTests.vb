@@ -10,11 +10,6 @@ Public Class DailySheetTests
         Execute("create table stockATTA(SDate Text, Opening number, Production number, Delivered number, Closing number)")
     End Sub
 
-    ''' <summary>Leaves a box as a person does (its Leave handler runs).</summary>
-    Private Sub LeaveBox(ByVal c As Control)
-        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Types one item as the memo's boxes compute it: 10 bags of 50 kg at 1250, 2 % less, 5 % GST.</summary>
     Private Sub TypeItem(ByVal comm As ComboBox, ByVal boxes As Control())
         comm.Text = "ATTA"

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 
 ''' <summary>
 ''' The final accounts: BSdisplay (menu Balance Sheet) and PLdisplay (menu Profit && Loss A/c),
@@ -34,11 +33,6 @@ Public Class FinalAccountsTests
             v += 1
             Execute("insert into L" & id & " values(" & v & ",'" & row(0) & "','','" & row(1) & "',''," & row(2) & "," & row(3) & ",'')")
         Next
-    End Sub
-
-    ' A button in a hidden panel cannot be clicked: raise its Click as the form would.
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
     Private Shared Function Report() As DataTable
@@ -226,7 +220,7 @@ Public Class FinalAccountsTests
         ' A grid row picks the account for Remove.
         f.costAc.Text = "" : f.costAmt.Text = ""
         f.dg2.CurrentCell = f.dg2.Rows(0).Cells(0)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dg2, New Object() {New DataGridViewCellEventArgs(0, 0)})
+        ClickCell(f.dg2, 0, 0)
         Assert.Equal("Diesel", f.costAc.Text)
         Assert.Equal("250", f.costAmt.Text)
         f.CostRemo.PerformClick()

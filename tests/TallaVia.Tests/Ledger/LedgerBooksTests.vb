@@ -51,7 +51,7 @@ Public Class LedgerBooksTests
         Assert.Equal("150.50", f.totc.Text)
         f.vno.Text = ""
         f.adjAmt.Text = ""
-        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.dg1, {New DataGridViewCellEventArgs(0, 0)})
+        ClickCell(f.dg1, 0, 0)
         Assert.Equal("1", f.vno.Text)
         Assert.Equal("150.5", f.adjAmt.Text)
         f.dele.PerformClick()
@@ -108,7 +108,7 @@ Public Class LedgerBooksTests
         f.Show()
         f.dp1.Value = New Date(2025, 4, 1)
         f.dp2.Value = New Date(2025, 4, 30)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.toBan, {EventArgs.Empty})
+        Click(f.toBan)
         f.toBan.SelectedItem = "SBI"
         f.toAcno.SelectedItem = "123"
         Assert.Equal("SBI-C/A, 123", f.leg.Text)

@@ -108,8 +108,7 @@ Public Class LedgerEntryTests
         ' Rows are in LName order: Mohan first.
         f.dg1.CurrentCell = f.dg1.Rows(0).Cells(1)
         f.dg1.Rows(0).Cells(1).Selected = True
-        Dim click = GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        click.Invoke(f.dg1, {New DataGridViewCellEventArgs(1, 0)})
+        ClickCell(f.dg1, 0, 1)
         Assert.Equal("Mohan", f.leg.Text)
         Assert.Equal(CStr(LedgerId("Mohan")), f.idno.Text)
     End Sub

@@ -126,7 +126,7 @@ Public Class StockBagMillTests
         LeaveBox(f.drat)
         Dim leftEmpty = f.damt.Text
         f.bag.Text = "40"
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.damt, {EventArgs.Empty})
+        Click(f.damt)
         Dim clickedEmpty = f.damt.Text
         f.drat.Text = "12.5"
         LeaveBox(f.drat)

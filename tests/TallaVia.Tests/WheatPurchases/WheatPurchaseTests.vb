@@ -56,7 +56,7 @@ Public Class WheatPurchaseTests
         Assert.Equal("Ram Traders", f.rBuy.Text)
         f.new_inv.PerformClick()
         Assert.Equal("|0|3", f.rBuy.Text & "|" & f.pQty.Text & "|" & f.rNo.Text)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.tno, {EventArgs.Empty})
+        Click(f.tno)
         Assert.Equal({"WB-010", "WB-012"}, f.tno.Items.Cast(Of String).ToArray)
         f.Close()
         Assert.Empty(Messages)
